@@ -1,0 +1,490 @@
+using System;
+using System.ComponentModel;
+using System.Diagnostics;
+using System.Drawing;
+using System.IO;
+using System.Runtime.InteropServices;
+using System.Threading;
+using System.Windows.Forms;
+using Microsoft.Win32;
+
+public sealed class MainForm : BaseForm
+{
+    [DllImport("shell32.dll", EntryPoint="SHChangeNotify", CharSet=CharSet.Auto)]
+    public static extern void SHChangeNotify(uint A_0, uint A_1, IntPtr A_2, IntPtr A_3);
+    private PageItem currentPage;
+    private readonly Thread workerThread;
+    public bool isRunning;
+    private IContainer components;
+    private NavigationTree navigationTree;
+    private Panel contentPanel;
+    private StatusLabel statusLabel;
+    private SidePanel sidePanel;
+    private PictureBox resizeGrip;
+
+    private readonly NotifyIcon trayIcon = new NotifyIcon();
+    public MainForm(SplashForm splash)
+    {
+        this.InitializeComponent();
+        this.isRunning = true;
+        this.workerThread = new Thread(new ThreadStart(this.RunWorker));
+        this.workerThread.IsBackground = true;
+        this.workerThread.Start();
+        this.BackColor = AppInfo.AccentColor;
+        this.ForeColor = AppInfo.ak;
+        this.Text = string.Format("{0} ({1}.{2}.{3})", "Dishonored Tweak", AppInfo.m, AppInfo.n, AppInfo.o);
+        base.Size = new Size(SettingsStore.d<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 16), 746), SettingsStore.d<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 16), 439));
+        ErrorLogger.f = this;
+        base.f.Visible = true;
+        base.f.Click += new EventHandler(this.MinimizeToTray);
+        base.g.Visible = false;
+        base.b(new EventHandler(MainForm.OnHelpClick));
+        if (AppInfo.c || AppInfo.a)
+        {
+            base.g.Visible = false;
+        }
+        StartupRegistrar.b(AppInfo.t);
+        this.sidePanel.a(AppInfo.a());
+        ((StyledPanel)this.sidePanel).b(AppInfo.ak);
+        this.sidePanel.BackColor = AppInfo.AccentColor;
+        this.sidePanel.ForeColor = AppInfo.ak;
+        LayoutManager.a((IPanelContent)this.sidePanel);
+        this.Closing += new CancelEventHandler(this.OnClosing);
+        this.Closed += new EventHandler(this.OnClosed);
+        this.Shown += new EventHandler(this.OnShown);
+        this.LoadPages(TweakCatalog.CreatePages(splash));
+        this.navigationTree.a(new EventHandler<ItemSelectionEventArgs>(this.OnItemSelected));
+        this.navigationTree.c(true);
+        this.navigationTree.d = false;
+        WindowManager.a(this);
+        this.ApplySessionState();
+        ShellEvents.b(new EventHandler(this.OnShellEvent));
+        this.SetupTrayIcon();
+        this.sidePanel.a(new EventHandler(this.OnPanelRestoreRequested));
+        if (AppInfo.c)
+        {
+            this.resizeGrip.Image = ImageLoader.a(Module.Decode("", 16));
+        }
+        else
+        {
+            this.resizeGrip.Image = ImageLoader.a(Module.Decode("hNKAP+oIqdNxgdrwxeWcuGiRLK2KZYqHT9PXFd9yatA=", 16));
+        }
+        this.resizeGrip.MouseMove += new MouseEventHandler(this.OnResizeGripMouseMove);
+    }
+
+    private void OnClosing(object sender, CancelEventArgs e)
+    {
+        this.isRunning = false;
+    }
+
+    private void RunWorker()
+    {
+        WorkerService.a();
+    }
+
+    private void OnPanelRestoreRequested(object sender, EventArgs e)
+    {
+        this.RestoreFromTray(this, EventArgs.Empty);
+    }
+
+    private void SetupTrayIcon()
+    {
+        this.trayIcon.Icon = base.Icon;
+        this.trayIcon.Text = AppInfo.Suffix;
+        this.trayIcon.DoubleClick += new EventHandler(this.OnTrayDoubleClick);
+        ContextMenuStrip menu = new ContextMenuStrip();
+        ToolStripMenuItem restoreItem = new ToolStripMenuItem(Module.Decode("jxX/PxEUZ3lepXQUqzVxAQ==", 0), null, new EventHandler(this.RestoreFromTray));
+        try
+        {
+            restoreItem.Font = new Font(restoreItem.Font, FontStyle.Bold);
+        }
+        catch (Exception exception)
+        {
+            ErrorLogger.b(exception);
+        }
+
+        ToolStripMenuItem exitItem = new ToolStripMenuItem(Module.Decode("I0b9TLScqw0fsglds9kOig==", 0), null, new EventHandler(this.OnExitClick));
+        menu.Items.AddRange(new ToolStripItem[]
+        {
+            restoreItem,
+            exitItem
+        });
+        this.trayIcon.ContextMenuStrip = menu;
+    }
+
+    private void MinimizeToTray(object sender, EventArgs e)
+    {
+        this.trayIcon.Visible = true;
+        this.sidePanel.k();
+        base.WindowState = FormWindowState.Minimized;
+        base.Hide();
+        this.sidePanel.i();
+    }
+
+    private void RestoreFromTray(object sender, EventArgs e)
+    {
+        this.trayIcon.Visible = false;
+        base.Show();
+        base.WindowState = FormWindowState.Normal;
+        base.Activate();
+        this.sidePanel.h();
+    }
+
+    private void OnExitClick(object sender, EventArgs e)
+    {
+        if (LicenseChecker.a())
+        {
+            base.Show();
+            this.OnStartupCheck(sender, e);
+            return;
+        }
+
+        base.Close();
+    }
+
+    private void OnTrayDoubleClick(object sender, EventArgs e)
+    {
+        this.RestoreFromTray(sender, e);
+    }
+
+    private void OnShown(object sender, EventArgs e)
+    {
+        base.Activate();
+        ScreenUpdater.d();
+        ShellEvents.q();
+        this.statusLabel.e();
+        this.Refresh();
+    }
+
+    private void OnItemSelected(object sender, ItemSelectionEventArgs e)
+    {
+        NavigationItem item = (NavigationItem)e.a;
+        if (item.e() != null)
+        {
+            if (item.e().Length > 0)
+            {
+                if (this.currentPage != item.e()[0])
+                {
+                    this.ShowPage(item.f());
+                }
+            }
+        }
+    }
+
+    private void ShowPage(PageItem page)
+    {
+        try
+        {
+            if (this.currentPage == page)
+            {
+                return;
+            }
+
+            NavigationTree view = page.e();
+            this.contentPanel.Controls.Clear();
+            view.Size = this.contentPanel.Size;
+            view.Location = new Point(0, 0);
+            view.Dock = DockStyle.Fill;
+            this.contentPanel.Controls.Add(view);
+            this.currentPage = page;
+            view.g();
+            view.i();
+        }
+        catch (Exception exception)
+        {
+            if (exception.Message.Contains("selection"))
+            {
+                ErrorLogger.b(Module.Decode("", 1));
+                return;
+            }
+
+            ErrorLogger.c(exception);
+        }
+    }
+
+    private static PageItem FindFirstPage(params NavigationItem[] items)
+    {
+        PageItem[] pages = items[0].e();
+        for (int i = 0; i < pages.Length; i++)
+        {
+            PageItem page = pages[i];
+            if (!page.a())
+            {
+                return page;
+            }
+        }
+
+        return null;
+    }
+
+    private void LoadPages(params NavigationItem[] items)
+    {
+        PageItem firstPage = MainForm.FindFirstPage(items);
+        this.ShowPage(firstPage);
+        items[0].c(firstPage);
+        for (int i = 0; i < items.Length; i++)
+        {
+            NavigationItem item = items[i];
+            item.b(new EventHandler<PageRequestEventArgs>(this.OnPageRequested));
+        }
+
+        this.navigationTree.a(items);
+    }
+
+    private void ApplySessionState()
+    {
+        StyledPanel[] panels = this.navigationTree.h();
+        for (int i = 0; i < panels.Length; i++)
+        {
+            NavigationItem item = (NavigationItem)panels[i];
+            item.b(SessionManager.d());
+        }
+
+        if (this.currentPage == ((NavigationItem)this.navigationTree.h()[0]).e()[0])
+        {
+            return;
+        }
+
+        ((NavigationItem)this.navigationTree.h()[0]).d();
+        this.navigationTree.e();
+    }
+
+    private void OnPageRequested(object sender, PageRequestEventArgs e)
+    {
+        if ((object)e.a != (object)this.currentPage)
+        {
+            this.ShowPage(e.a);
+        }
+    }
+
+    private void OnClosed(object sender, EventArgs e)
+    {
+        SettingsStore.c<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 6), base.Size.Width);
+        SettingsStore.c<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 6), base.Size.Height);
+        Registry.ClassesRoot.Close();
+        Registry.CurrentUser.Close();
+        Registry.LocalMachine.Close();
+        Registry.Users.Close();
+        Registry.CurrentConfig.Close();
+        Scaners.Base.UnselectedItems.b(AppInfo.t).a();
+        this.sidePanel.b(AppInfo.a());
+        this.trayIcon.Visible = false;
+        StartupRegistrar.a(AppInfo.t);
+        MainForm.SHChangeNotify(0x8000000u, 0u, IntPtr.Zero, IntPtr.Zero);
+    }
+
+    protected override void OnStartupCheck(object sender, EventArgs e)
+    {
+        if (LicenseChecker.a())
+        {
+            if (new ConfirmDialog().ShowDialog() != DialogResult.OK)
+            {
+                return;
+            }
+
+            base.Close();
+            return;
+        }
+
+        if (!SessionManager.b())
+        {
+            new ScanTask(SessionManager.c()).b();
+        }
+
+        base.Close();
+    }
+
+    public void RunMatchingTasks(Type pageType)
+    {
+        StyledPanel[] panels = this.navigationTree.h();
+        for (int i = 0; i < panels.Length; i++)
+        {
+            NavigationItem item = (NavigationItem)panels[i];
+            PageItem[] pages = item.e();
+            for (int j = 0; j < pages.Length; j++)
+            {
+                PageItem page = pages[j];
+                if ((object)page.b() != (object)pageType)
+                {
+                    continue;
+                }
+
+                if (page.a() && !SessionManager.d())
+                {
+                    ErrorLogger.a(Module.Decode("", 1), Module.Decode("", 1));
+                    return;
+                }
+
+                item.b(page);
+                StyledPanel[] contents = page.e().h();
+                for (int k = 0; k < contents.Length; k++)
+                {
+                    Interfaces.IRunable runnable = contents[k] as Interfaces.IRunable;
+                    if (runnable != null)
+                    {
+                        runnable.StartRun();
+                    }
+                }
+            }
+        }
+    }
+
+    private void OnShellEvent(object sender, EventArgs e)
+    {
+        this.RunMatchingTasks((Type)sender);
+    }
+
+    private static void OnHelpClick(object sender, EventArgs e)
+    {
+        try
+        {
+            string directoryName = Path.GetDirectoryName(Application.ExecutablePath);
+            string fileName = string.Format(Module.Decode("", 5), directoryName);
+            Process.Start(fileName);
+        }
+        catch (Exception exception)
+        {
+            ErrorLogger.c(exception);
+        }
+    }
+
+    private void OnResizeGripMouseMove(object sender, MouseEventArgs e)
+    {
+        if (e.Button != MouseButtons.Left)
+        {
+            return;
+        }
+
+        int width = Control.MousePosition.X - base.Location.X;
+        int height = Control.MousePosition.Y - base.Location.Y;
+        if (width < 746)
+        {
+            width = 746;
+        }
+
+        if (height < 439)
+        {
+            height = 439;
+        }
+
+        base.Width = width;
+        base.Height = height;
+        this.Refresh();
+    }
+
+    private void OnFormLoad(object sender, EventArgs e)
+    {
+        base.Activate();
+    }
+
+    private void OnContentPaint(object sender, PaintEventArgs e)
+    {
+    }
+
+    protected override void Dispose(bool disposing)
+    {
+        if (disposing && this.components != null)
+        {
+            this.components.Dispose();
+        }
+
+        base.Dispose(disposing);
+    }
+
+    private void InitializeComponent()
+    {
+        ComponentResourceManager resources = new ComponentResourceManager(typeof (MainForm));
+        this.contentPanel = new Panel();
+        this.resizeGrip = new PictureBox();
+        this.sidePanel = new SidePanel();
+        this.statusLabel = new StatusLabel();
+        this.navigationTree = new NavigationTree();
+        base.c.SuspendLayout();
+        ((ISupportInitialize)base.d).BeginInit();
+        ((ISupportInitialize)base.e).BeginInit();
+        ((ISupportInitialize)base.f).BeginInit();
+        ((ISupportInitialize)base.g).BeginInit();
+        ((ISupportInitialize)this.resizeGrip).BeginInit();
+        base.SuspendLayout();
+        base.b.Size = new Size(742, 18);
+        base.b.Text = "";
+        base.c.Controls.Add(this.resizeGrip);
+        base.c.Controls.Add(this.sidePanel);
+        base.c.Controls.Add(this.statusLabel);
+        base.c.Controls.Add(this.navigationTree);
+        base.c.Controls.Add(this.contentPanel);
+        base.c.Size = new Size(746, 439);
+        this.contentPanel.Anchor = (AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right);
+        this.contentPanel.Location = new Point(211, 20);
+        this.contentPanel.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
+        this.contentPanel.Size = new Size(531, 416);
+        this.contentPanel.TabIndex = 3;
+        this.contentPanel.Paint += new PaintEventHandler(this.OnContentPaint);
+        this.resizeGrip.Anchor = (AnchorStyles.Bottom | AnchorStyles.Right);
+        this.resizeGrip.BackColor = Color.Transparent;
+        this.resizeGrip.Cursor = Cursors.SizeNWSE;
+        this.resizeGrip.Location = new Point(730, 423);
+        this.resizeGrip.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
+        this.resizeGrip.Size = new Size(13, 13);
+        this.resizeGrip.TabIndex = 0;
+        this.resizeGrip.TabStop = false;
+        this.sidePanel.Anchor = (AnchorStyles.Bottom | AnchorStyles.Left);
+        ((StyledPanel)this.sidePanel).g(true);
+        this.sidePanel.BackColor = Color.FromArgb(48, 60, 84);
+        this.sidePanel.BorderStyle = BorderStyle.None;
+        ((StyledPanel)this.sidePanel).d(Color.FromArgb(100, 111, 131));
+        ((StyledPanel)this.sidePanel).c(18);
+        ((StyledPanel)this.sidePanel).c(Color.LightSteelBlue);
+        ((StyledPanel)this.sidePanel).e(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
+        ((StyledPanel)this.sidePanel).b(Color.White);
+        ((StyledPanel)this.sidePanel).a(Color.Black);
+        this.sidePanel.ForeColor = Color.FromArgb(221, 221, 221);
+        this.sidePanel.e(false);
+        this.sidePanel.d(false);
+        this.sidePanel.f(false);
+        ((StyledPanel)this.sidePanel).h(false);
+        this.sidePanel.c(false);
+        this.sidePanel.Location = new Point(2, 328);
+        this.sidePanel.Margin = new Padding(5);
+        this.sidePanel.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
+        ((StyledPanel)this.sidePanel).a(0.2);
+        this.sidePanel.Size = new Size(207, 106);
+        ((StyledPanel)this.sidePanel).d(15);
+        this.sidePanel.TabIndex = 5;
+        this.statusLabel.Anchor = (AnchorStyles.Bottom | AnchorStyles.Left);
+        this.statusLabel.BackColor = Color.Transparent;
+        this.statusLabel.ForeColor = Color.White;
+        this.statusLabel.Location = new Point(9, 306);
+        this.statusLabel.Margin = new Padding(4);
+        this.statusLabel.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
+        this.statusLabel.Size = new Size(191, 16);
+        this.statusLabel.TabIndex = 4;
+        this.navigationTree.Anchor = (AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left);
+        this.navigationTree.c(false);
+        this.navigationTree.BackColor = Color.Transparent;
+        this.navigationTree.a(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
+        this.navigationTree.d(false);
+        this.navigationTree.b(false);
+        this.navigationTree.Location = new Point(1, 20);
+        this.navigationTree.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
+        this.navigationTree.Size = new Size(208, 302);
+        this.navigationTree.TabIndex = 0;
+        base.AutoScaleDimensions = new SizeF(6f, 13f);
+        base.AutoScaleMode = AutoScaleMode.Font;
+        this.BackColor = SystemColors.Control;
+        base.a(new Size(746, 439));
+        this.DoubleBuffered = true;
+        base.Icon = (Icon) resources.GetObject(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
+        base.MaximizeBox = false;
+        base.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
+        this.Text = "NorlaRia";
+        this.Load += new EventHandler(this.OnFormLoad);
+        base.c.ResumeLayout(false);
+        ((ISupportInitialize)base.d).EndInit();
+        ((ISupportInitialize)base.e).EndInit();
+        ((ISupportInitialize)base.f).EndInit();
+        ((ISupportInitialize)base.g).EndInit();
+        ((ISupportInitialize)this.resizeGrip).EndInit();
+        base.ResumeLayout(false);
+    }
+}

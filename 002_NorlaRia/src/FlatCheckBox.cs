@@ -1,0 +1,145 @@
+using System;
+using System.IO;
+using System.Drawing;
+using System.Reflection;
+using System.Resources;
+using System.Windows.Forms;
+
+public class FlatCheckBox: CheckBox {
+	private Color savedForeColor;
+
+	private static Image checkedHoverImage;
+
+	private static Image hoverImage;
+
+	private static Image indeterminateImage;
+
+	private static Image checkedImage;
+
+	private static Image disabledImage;
+
+	private static Image boxImage;
+	private bool isHovering = false;
+
+	public FlatCheckBox() {
+		this.Paint += new PaintEventHandler(this.HandlePaint);
+		this.MouseEnter += new System.EventHandler(this.HandleMouseEnter);
+		this.MouseLeave += new System.EventHandler(this.HandleMouseLeave);
+		this.FlatStyle = FlatStyle.Flat;
+		this.AutoSize = true;
+		this.Height = 17;
+		this.BackColor = AppInfo.FormBaseColor;
+
+	}
+
+	private void HandleMouseLeave(object sender, System.EventArgs e) {
+		this.isHovering = false;
+		this.Font = new Font(this.Font, FontStyle.Regular);
+		this.ForeColor = this.savedForeColor;
+		this.Refresh();
+	}
+
+	private void HandleMouseEnter(object sender, System.EventArgs e) {
+		this.isHovering = true;
+		this.Font = new Font(this.Font, FontStyle.Bold);
+		this.savedForeColor = this.ForeColor;
+		this.ForeColor = AppInfo.DarkTextColor;
+		this.Refresh();
+	}
+
+	private void HandlePaint(object sender, PaintEventArgs e) {
+		int center = this.Height / 2;
+		int boxSize = 14;
+		Graphics graphics = e.Graphics;
+		Pen pen = new Pen(AppInfo.FormBaseColor);
+		graphics.FillRectangle(pen.Brush, 0, center - boxSize / 2, boxSize, boxSize);
+		Image image = this.GetCurrentImage();
+		graphics.DrawImage(image, 0, center - image.Height / 2);
+	}
+	private Image GetCurrentImage() {
+
+		Image result;
+		if(this.Checked) {
+			if(this.Enabled) {
+				if(!this.isHovering) {
+					result = FlatCheckBox.GetHoverImage();
+				} else {
+					result = FlatCheckBox.GetCheckedImage();
+				}
+			} else {
+				result = FlatCheckBox.GetBoxImage();
+			}
+		} else if(this.Enabled) {
+			if(!this.isHovering) {
+				result = FlatCheckBox.GetCheckedHoverImage();
+			} else {
+				result = FlatCheckBox.GetIndeterminateImage();
+			}
+		} else {
+			result = FlatCheckBox.GetDisabledImage();
+		}
+		return result;
+	}
+	public static Image GetCheckedHoverImage() {
+
+		if(FlatCheckBox.checkedHoverImage == null) {
+			FlatCheckBox.checkedHoverImage = FlatCheckBox.LoadBitmap("gif_right_off_o2bac5.png");
+		}
+
+		return FlatCheckBox.checkedHoverImage;
+	}
+	public static Image GetIndeterminateImage() {
+
+		if(FlatCheckBox.indeterminateImage == null) {
+			FlatCheckBox.indeterminateImage = FlatCheckBox.LoadBitmap("gif_right_on_a4c_o2bac5.png");
+		}
+
+		return FlatCheckBox.indeterminateImage;
+	}
+	public static Image GetDisabledImage() {
+
+		if(FlatCheckBox.disabledImage == null) {
+			FlatCheckBox.disabledImage = FlatCheckBox.LoadBitmap("gif_right_off_a4c_577aa9.png");
+		}
+
+		return FlatCheckBox.disabledImage;
+	}
+	public static Image GetHoverImage() {
+
+		if(FlatCheckBox.hoverImage == null) {
+			FlatCheckBox.hoverImage = FlatCheckBox.LoadBitmap("gif_right_on_o2bac5_3a6195.png");
+		}
+
+		return FlatCheckBox.hoverImage;
+	}
+	public static Image GetCheckedImage() {
+
+		if(FlatCheckBox.checkedImage == null) {
+			FlatCheckBox.checkedImage = FlatCheckBox.LoadBitmap("gif_right_on_a4c_577aa9.png");
+		}
+
+		return FlatCheckBox.checkedImage;
+	}
+	public static Image GetBoxImage() {
+
+		if(FlatCheckBox.boxImage == null) {
+			FlatCheckBox.boxImage = FlatCheckBox.LoadBitmap("gif_right_off_o2bac5_3a6195.png");
+		}
+
+		return FlatCheckBox.boxImage;
+	}
+	private static Bitmap LoadBitmap(string resourceName) {
+
+		Stream stream = Assembly.GetAssembly(typeof(FlatCheckBox)).GetManifestResourceStream(Module.Transform("ED?/#H", 18) + resourceName);
+		Bitmap bitmap;
+		try {
+			bitmap = new Bitmap(stream);
+		} finally {
+			if(stream != null) {
+				stream.Dispose();
+			}
+		}
+
+		return bitmap;
+	}
+}

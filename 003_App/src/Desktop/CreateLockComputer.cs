@@ -1,0 +1,85 @@
+using NorlaRia.Interfaces;
+
+namespace Desktop
+{
+    /// <summary>
+    /// Supplies only the display text for a desktop shortcut that locks the computer.
+    /// </summary>
+    public class CreateLockComputer: ShortcutTweak
+    {
+        public virtual string Title
+        {
+            get { return "Lock Computer"; }
+        }
+
+        /// <summary>
+        /// Every shortcut entry here returns string.Empty, never null, so callers get an empty
+        /// string rather than a description.
+        /// </summary>
+        public virtual string Description
+        {
+            get { return string.Empty; }
+        }
+
+    }
+
+
+    public class CreateLogOff: ShortcutTweak
+    {
+        public virtual string Title
+        {
+            get { return "Log Off Computer"; }
+        }
+
+        public virtual string Description
+        {
+            get { return string.Empty; }
+        }
+
+    }
+
+    public class CreateRestart: ShortcutTweak
+    {
+        public virtual string Title
+        {
+            get { return "Restart Computer"; }
+        }
+
+        public virtual string Description
+        {
+            get { return string.Empty; }
+        }
+    }
+
+    /// <summary>
+    /// The title says "Turn Off" while the class name says Shutdown; lookups by title must use the
+    /// title text.
+    /// </summary>
+    public class CreateShutdown: ShortcutTweak
+    {
+        public virtual string Title
+        {
+            get { return "Turn Off Computer"; }
+        }
+
+        public virtual string Description
+        {
+            get { return string.Empty; }
+        }
+
+    }
+
+    public class CreateSystemProperties: ShortcutTweak
+    {
+        public virtual string Title
+        {
+            get { return "System Properties"; }
+        }
+
+        public virtual string Description
+        {
+            get { return string.Empty; }
+        }
+
+    }
+}

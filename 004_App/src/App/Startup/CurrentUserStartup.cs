@@ -1,0 +1,29 @@
+using Microsoft.Win32;
+
+namespace App.Startup
+{
+    public class CurrentUserStartup : RegistryToggle, IStartupEntry
+    {
+        public string ValueName()
+        {
+            return RegistryNames.rt();
+        }
+
+        public string DefaultValue()
+        {
+            return null;
+        }
+
+        public bool GetEnabled()
+        {
+            RegistryToggle.dn = Registry.CurrentUser;
+            return RegistryToggle.n.dp(RegistryNames.rp(), RegistryNames.rs());
+        }
+
+        public void SetEnabled(bool b)
+        {
+            RegistryToggle.dn = Registry.CurrentUser;
+            RegistryToggle.n.dp(RegistryNames.rp(), RegistryNames.rs(), b);
+        }
+    }
+}

@@ -1,0 +1,56 @@
+using aa;
+using Microsoft.VisualBasic.CompilerServices;
+using Microsoft.Win32;
+using v;
+using E;
+using __n5feceb66ffc86f38d952786c;
+
+namespace Behavior
+{
+	/// <summary>
+	/// Holds a string state through et rather than a number; enabled means it equals
+	/// StringTable.ur() exactly.
+	/// </summary>
+	[RegistryBacked]
+	public class ComparedStringSetting : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.xe();
+		}
+
+		public string Description()
+		{
+			return null;
+		}
+
+		public bool IsEnabled()
+		{
+			using (et aeroTransparency = new et(StringTable.xd()))
+			{
+				// Compared as text with case sensitivity, since the last argument is false, so a
+				// value in different case reads as disabled.
+				if (Operators.CompareString(aeroTransparency.tg(), StringTable.ur(), false) == 0)
+				{
+					return true;
+				}
+				return false;
+			}
+		}
+		
+		public void SetEnabled(bool activate)
+		{
+			// Always writes one of two fixed strings, ur when enabled and up otherwise.
+			using (et aeroTransparency = new et(StringTable.xd()))
+			{
+				if (activate)
+				{
+					aeroTransparency.th(StringTable.ur());
+					return;
+				}
+				aeroTransparency.th(StringTable.up());
+			}
+		}
+	}
+}

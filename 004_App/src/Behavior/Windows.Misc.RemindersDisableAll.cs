@@ -1,0 +1,38 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace Behavior
+{
+	/// <summary>
+	/// Per-user flag with its own key (vr), unlike the settings that use the shared tz key.
+	/// </summary>
+	[RegistryBacked]
+	public class UserFlagSettingSix : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.vt();
+		}
+
+		public string Description()
+		{
+			return null;
+		}
+
+		public bool IsEnabled()
+		{
+			// Resets the static hive to the current user before the read.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(StringTable.vr(), StringTable.vs());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(StringTable.vr(), StringTable.vs(), activate);
+		}
+	}
+}

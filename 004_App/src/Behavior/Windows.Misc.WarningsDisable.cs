@@ -1,0 +1,38 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace Behavior
+{
+	/// <summary>
+	/// Per-user flag kept in its own key (va) rather than the shared tz key.
+	/// </summary>
+	[RegistryBacked]
+	public class UserFlagSettingEight : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.vc();
+		}
+
+		public string Description()
+		{
+			return null;
+		}
+
+		public bool IsEnabled()
+		{
+			// Points the static hive at the current user before reading.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(StringTable.va(), StringTable.vb());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(StringTable.va(), StringTable.vb(), activate);
+		}
+	}
+}

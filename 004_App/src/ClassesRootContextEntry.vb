@@ -1,0 +1,30 @@
+Imports System.ServiceProcess
+Imports Microsoft.Win32
+
+
+Public Class ClassesRootContextEntry : Implements ITweak
+    Public Function ShellKeyPath() As String Implements ITweak.Key
+        Return Module1.Decode("", 2)
+    End Function
+
+    Public Function ShellValueName() As String Implements ITweak.Name
+        Return Module1.Decode("", 19)
+    End Function
+
+    Public Function IsShellRegistered() As Boolean Implements ITweak.Status
+        Return Not RegistryHelper2.IsValueSet(Registry.ClassesRoot, Module1.Decode("", 3), Module1.Decode("", 3), 0, True)
+    End Function
+
+    Public Sub SetShellRegistered(State As Boolean) Implements ITweak.Execute
+        Dim shouldChange As Boolean = Not State
+        If shouldChange Then
+            RegistryHelper2.WriteValue(Registry.ClassesRoot, Module1.Decode("", 8), Module1.Decode("", 8), "", RegistryValueKind.String)
+            RegistryHelper2.WriteValue(Registry.ClassesRoot, Module1.Decode("", 8), Module1.Decode("", 8), "", RegistryValueKind.String)
+        Else
+            RegistryHelper2.TryDeleteValue(Registry.ClassesRoot, Module1.Decode("", 8), Module1.Decode("", 8))
+            RegistryHelper2.TryDeleteValue(Registry.ClassesRoot, Module1.Decode("", 8), Module1.Decode("", 8))
+        End If
+    End Sub
+
+
+End Class

@@ -1,0 +1,24 @@
+Imports Microsoft.Win32
+
+Public Class CurrentUserBinaryOptionToggle
+    Inherits RegistryHelper
+    Implements ITweak
+
+    Public Function Title() As String Implements ITweak.Title
+        Return Decode("", 10)
+    End Function
+
+    Public Function Description() As String Implements ITweak.Description
+        Return Nothing
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        RegistryHelper.BaseKey = Registry.CurrentUser
+        Return RegistryHelper.ValueFlagHelper.ValueExists(Decode("", 7), Decode("", 7))
+    End Function
+
+    Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
+        RegistryHelper.BaseKey = Registry.CurrentUser
+        RegistryHelper.ValueFlagHelper.SetFlagEnabled(Decode("", 5), Decode("", 5), value)
+    End Sub
+End Class

@@ -1,0 +1,25 @@
+Imports Microsoft.Win32
+
+Public Class CurrentUserFlagToggle
+    Implements ITweak
+
+    Public Function Title() As String Implements ITweak.Title
+        Return Decode("", 18)
+    End Function
+
+    Public Function Description() As String Implements ITweak.Description
+        Return Nothing
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Return RegistryHelper2.IsValueSet(Registry.CurrentUser, Decode("", 8), Decode("", 8), 0, True)
+    End Function
+
+    Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
+        If Not value Then
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 11), Decode("", 11), 0, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 11), Decode("", 11), 1, RegistryValueKind.DWord)
+        End If
+    End Sub
+End Class

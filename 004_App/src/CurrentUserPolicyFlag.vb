@@ -1,0 +1,25 @@
+Imports System.ServiceProcess
+Imports Microsoft.Win32
+
+
+Public Class CurrentUserPolicyFlag : Inherits RegistryHelper : Implements ITweak
+    Public Function PolicyKeyPath() As String Implements ITweak.Key
+        Return Module1.Decode("", 13)
+    End Function
+
+    Public Function PolicyValueName() As String Implements ITweak.Name
+        Return Nothing
+    End Function
+
+    Public Function IsPolicyApplied() As Boolean Implements ITweak.Status
+        BaseKey = Registry.CurrentUser
+        Return ValueFlagHelper.ValueExists(Module1.Decode("", 6), Module1.Decode("", 6))
+    End Function
+
+    Public Sub SetPolicyApplied(State As Boolean) Implements ITweak.Execute
+        BaseKey = Registry.CurrentUser
+        ValueFlagHelper.SetFlagEnabled(Module1.Decode("", 10), Module1.Decode("", 10), State)
+    End Sub
+
+
+End Class

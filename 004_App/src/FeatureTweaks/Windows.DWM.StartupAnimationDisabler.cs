@@ -1,0 +1,37 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace FeatureTweaks
+{
+	/// <summary>
+	/// Per-user flag under the shared tz key, switched through the ga helper.
+	/// </summary>
+	public class UserFlagSettingNine : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.uz();
+		}
+
+		public string Description()
+		{
+			return null;
+		}
+
+		public bool IsEnabled()
+		{
+			// The hive is static and shared, so it is reset on each call before use.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.uy());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.uy(), activate);
+		}
+	}
+}

@@ -1,0 +1,38 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace FeatureTweaks
+{
+	/// <summary>
+	/// Per-user flag kept in the same current user key (tz) that several other flag settings share.
+	/// </summary>
+	public class UserFlagSettingThree : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.xc();
+		}
+
+		public string Description()
+		{
+			return null;
+		}
+
+		public bool IsEnabled()
+		{
+			// Points the shared hive at the current user before reading, since another setting may
+			// have changed it.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.xb());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.xb(), activate);
+		}
+	}
+}

@@ -1,0 +1,33 @@
+Imports Microsoft.Win32
+
+<Marker>
+Public Class LocalMachineDwordToggle2
+    Implements ITweak
+
+    Public Function Title() As String Implements ITweak.Title
+        Return Decode("", 16)
+    End Function
+
+    Public Function Description() As String Implements ITweak.Description
+        Return Decode("", 1)
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Dim value As Integer = Convert.ToInt32(RegistryHelper2.ReadValue(Registry.LocalMachine, Decode("", 18), Decode("", 18), 0))
+        If value = 4 Then
+            Return True
+        ElseIf value = 2 Then
+            Return False
+        Else
+            Return False
+        End If
+    End Function
+
+    Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
+        If Not value Then
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 9), Decode("", 9), 2, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 9), Decode("", 9), 4, RegistryValueKind.DWord)
+        End If
+    End Sub
+End Class

@@ -1,0 +1,28 @@
+Imports Microsoft.Win32
+
+Public Class LocalMachineRegisterToggle
+    Inherits RegistryHelper
+    Implements ITweak
+
+    Public Function Title() As String Implements ITweak.Title
+        Return Decode("", 7)
+    End Function
+
+    Public Function Description() As String Implements ITweak.Description
+        Return Nothing
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Dim data As Integer
+        RegistryHelper.BaseKey = Registry.LocalMachine
+        data = RegistryHelper.DwordValueHelper.ReadDwordValue(Decode("", 19), Decode("", 19))
+        Return Not Convert.ToBoolean(data)
+    End Function
+
+    Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
+        Dim disable As Boolean = Not value
+        Dim data As Integer = Convert.ToInt32(disable)
+        RegistryHelper.BaseKey = Registry.LocalMachine
+        RegistryHelper.DwordValueHelper.WriteDwordValue(Decode("", 12), Decode("", 12), data)
+    End Sub
+End Class

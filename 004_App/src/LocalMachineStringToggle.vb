@@ -1,0 +1,25 @@
+Imports Microsoft.Win32
+
+Public Class LocalMachineStringToggle
+    Implements ITweak
+
+    Public Function Title() As String Implements ITweak.Title
+        Return Decode("", 13)
+    End Function
+
+    Public Function Description() As String Implements ITweak.Description
+        Return Decode("", 18)
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Return Convert.ToString(RegistryHelper2.ReadValue(Registry.LocalMachine, Decode("", 18), Decode("", 18), Nothing)) = Decode("", 18)
+    End Function
+
+    Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
+        If Not value Then
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 5), Decode("", 5), 3, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 5), Decode("", 5), 1, RegistryValueKind.DWord)
+        End If
+    End Sub
+End Class

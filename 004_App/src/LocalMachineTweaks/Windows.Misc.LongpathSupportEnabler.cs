@@ -1,0 +1,42 @@
+using System;
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace LocalMachineTweaks
+{
+	/// <summary>
+	/// Machine flag whose stored value is the inverse: enabled means the stored number is 0, and
+	/// any nonzero value means disabled.
+	/// </summary>
+	public class InvertedMachineFlagSetting : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.vw();
+		}
+
+		public string Description()
+		{
+			return null;
+		}
+
+		public bool IsEnabled()
+		{
+			RegistryAccessBase.fz = Registry.LocalMachine;
+			int num = RegistryAccessBase.aq.gc(StringTable.vu(), StringTable.vv());
+			return !System.Convert.ToBoolean(num);
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			// Enabling writes 0 and disabling writes 1.
+			bool left = !activate;
+			int value = System.Convert.ToInt32(left);
+			RegistryAccessBase.fz = Registry.LocalMachine;
+			RegistryAccessBase.aq.gc(StringTable.vu(), StringTable.vv(), value);
+		}
+	}
+}

@@ -1,0 +1,39 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace LocalMachineTweaks
+{
+	public class MachineFlagPairSetting : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.we();
+		}
+
+		public string Description()
+		{
+			return StringTable.wd();
+		}
+
+		/// <summary>
+		/// Only wb is read back, but SetEnabled writes both wb and wc, so wc changing on its own is
+		/// not reflected.
+		/// </summary>
+		public bool IsEnabled()
+		{
+			RegistryAccessBase.fz = Registry.LocalMachine;
+			return RegistryAccessBase.ao.ga(true, StringTable.wa(), StringTable.wb());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.LocalMachine;
+			RegistryAccessBase.ao.ga(true, StringTable.wa(), StringTable.wb(), activate);
+			// The second flag in the same key is kept in step with the first.
+			RegistryAccessBase.ao.ga(true, StringTable.wa(), StringTable.wc(), activate);
+		}
+	}
+}

@@ -1,0 +1,25 @@
+Imports Microsoft.Win32
+
+Public Class LocalMachineValueToggle
+    Implements ITweak
+
+    Public Function Title() As String Implements ITweak.Title
+        Return Decode("", 15)
+    End Function
+
+    Public Function Description() As String Implements ITweak.Description
+        Return Nothing
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Return RegistryHelper2.IsValueSet(Registry.LocalMachine, Decode("", 15), Decode("", 15), 0, True)
+    End Function
+
+    Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
+        If Not value Then
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 7), Decode("", 7), 0, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 7), Decode("", 7), 1, RegistryValueKind.DWord)
+        End If
+    End Sub
+End Class

@@ -1,0 +1,29 @@
+Imports Microsoft.Win32
+
+Public Class MachineFeatureToggle2
+    Implements ITweak
+
+    Public Function KeyPath() As String Implements ITweak.KeyPath
+        Return Decode("", 12)
+    End Function
+
+    Public Function ValueName() As String Implements ITweak.ValueName
+        Return Decode("", 14)
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Return RegistryHelper2.IsValueSet(Registry.LocalMachine, Decode("", 17),
+            Decode("", 17), 0, True)
+    End Function
+
+    Public Sub SetEnabled(ByVal value As Boolean) Implements ITweak.SetEnabled
+        If value Then
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 14),
+                Decode("", 14), 1, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 14),
+                Decode("", 14), 0, RegistryValueKind.DWord)
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,29 @@
+Imports Microsoft.Win32
+
+Public Class MachineFlagToggle3
+    Implements ITweak
+
+    Public Function KeyPath() As String Implements ITweak.KeyPath
+        Return Decode("", 3)
+    End Function
+
+    Public Function ValueName() As String Implements ITweak.ValueName
+        Return Nothing
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Return RegistryHelper2.IsValueSet(Registry.LocalMachine, Decode("", 3),
+            Decode("", 3), 0, True)
+    End Function
+
+    Public Sub SetEnabled(ByVal value As Boolean) Implements ITweak.SetEnabled
+        If value Then
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 18),
+                Decode("", 18), 1, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 18),
+                Decode("", 18), 0, RegistryValueKind.DWord)
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,39 @@
+Imports Microsoft.Win32
+
+Public Class MachinePolicyToggle
+	Implements ITweak
+
+	Public ReadOnly Property IsEnabled() As Boolean Implements ITweak.IsEnabled
+		Get
+			Return RegistryHelper2.IsValueSet(Registry.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "DisableArchive", 1, False)
+		End Get
+	End Property
+
+	Public WriteOnly Property ApplyState() As Boolean Implements ITweak.ApplyState
+		Set(ByVal value As Boolean)
+			If Not value Then
+
+				RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "DisableArchive", 1, RegistryValueKind.DWord)
+			Else
+				RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "DisableArchive", 0, RegistryValueKind.DWord)
+			End If
+		End Set
+	End Property
+
+	Public Sub New()
+		MyBase.New()
+
+	End Sub
+
+	Public ReadOnly Property Title() As String Implements ITweak.Title
+		Get
+			Return "Disable Archive"
+		End Get
+	End Property
+
+	Public ReadOnly Property Description() As String Implements ITweak.Description
+		Get
+			Return Nothing
+		End Get
+	End Property
+End Class

@@ -1,0 +1,50 @@
+using D;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace ServiceControls
+{
+	/// <summary>
+	/// Stops services through ServiceManager.h; this action has no on/off state to read back.
+	/// </summary>
+	public class ServiceStopAction : ITask
+	{
+		
+		public string Label()
+		{
+			return StringTable.xm();
+		}
+
+		public void RunAction()
+		{
+			ServiceManager.h();
+		}
+
+		public string Description()
+		{
+			return StringTable.xl();
+		}
+	}
+
+	/// <summary>
+	/// The counterpart to the stop action, running ServiceManager.i.
+	/// </summary>
+	public class ServiceStartAction : ITask
+	{
+		
+		public string Label()
+		{
+			return StringTable.wv();
+		}
+
+		public void RunAction()
+		{
+			ServiceManager.i();
+		}
+
+		public string Description()
+		{
+			return StringTable.xj();
+		}
+	}
+}

@@ -1,0 +1,30 @@
+Imports Microsoft.Win32
+
+Public Class StartupRegistryWriter
+	Implements ITweak
+
+	Public Sub New()
+	End Sub
+
+	Public Function StartupKeyPath() As String
+		Return "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests"
+	End Function
+
+	Public Function StartupValueName() As String
+		Return ""
+	End Function
+
+	Public Function IsStartupEnabled() As Boolean
+		Return RegistryHelper2.IsValueSet(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests", "", 0, True)
+	End Function
+
+	Public Sub SetStartupEnabled(ByVal enable As Boolean)
+		If Not enable Then
+			RegistryHelper2.TryDeleteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests", "")
+			RegistryHelper2.TryDeleteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests", "")
+		Else
+			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests", "", 1, RegistryValueKind.DWord)
+			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests", "", 2, RegistryValueKind.DWord)
+		End If
+	End Sub
+End Class

@@ -1,0 +1,29 @@
+Imports Microsoft.Win32
+
+Public Class UserFlagToggle
+    Implements ITweak
+
+    Public Function KeyPath() As String Implements ITweak.KeyPath
+        Return Decode("", 15)
+    End Function
+
+    Public Function ValueName() As String Implements ITweak.ValueName
+        Return Nothing
+    End Function
+
+    Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
+        Return RegistryHelper2.IsValueSet(Registry.CurrentUser, Decode("", 8),
+            Decode("", 8), 0, True)
+    End Function
+
+    Public Sub SetEnabled(ByVal value As Boolean) Implements ITweak.SetEnabled
+        If value Then
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 19),
+                Decode("", 19), 1, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 19),
+                Decode("", 19), 0, RegistryValueKind.DWord)
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,37 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace UserRegistryTweaks
+{
+	/// <summary>
+	/// Per-user flag stored under the shared tz key and switched through the base helper.
+	/// </summary>
+	public class UserFlagSettingFive : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.vz();
+		}
+
+		public string Description()
+		{
+			return StringTable.vy();
+		}
+
+		public bool IsEnabled()
+		{
+			// Resets the shared static hive first, because any setting can change it.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.vx());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.vx(), activate);
+		}
+	}
+}

@@ -1,0 +1,39 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace UserRegistryTweaks
+{
+	/// <summary>
+	/// Per-user flag read and written through the ga overload that takes a leading true, unlike the
+	/// neighbouring settings.
+	/// </summary>
+	public class UserFlagSettingTwo : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.xp();
+		}
+
+		public string Description()
+		{
+			return StringTable.xo();
+		}
+
+		public bool IsEnabled()
+		{
+			// Resets the shared static hive before each access, because another setting may have
+			// left it pointing elsewhere.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(true, StringTable.tz(), StringTable.xn());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(true, StringTable.tz(), StringTable.xn(), activate);
+		}
+	}
+}

@@ -1,0 +1,38 @@
+using aa;
+using Microsoft.Win32;
+using v;
+using __n5feceb66ffc86f38d952786c;
+
+namespace UserRegistryTweaks
+{
+	/// <summary>
+	/// Per-user flag stored under the shared tz key beside the other user flags.
+	/// </summary>
+	public class UserFlagSettingFour : RegistryAccessBase, IRegistryOption
+	{
+		
+		public string Label()
+		{
+			return StringTable.xa();
+		}
+
+		public string Description()
+		{
+			return StringTable.wz();
+		}
+
+		public bool IsEnabled()
+		{
+			// Resets the static hive before each access so the flag is never read from the machine
+			// hive.
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.wy());
+		}
+
+		public void SetEnabled(bool activate)
+		{
+			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.wy(), activate);
+		}
+	}
+}

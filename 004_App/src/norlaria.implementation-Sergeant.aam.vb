@@ -1,0 +1,27 @@
+Imports System.ServiceProcess
+Imports Microsoft.Win32
+
+
+Public Class CurrentUserDwordToggle : Implements ITweak
+    Public Function DwordKeyPath() As String Implements ITweak.Key
+        Return Module1.Decode("", 8)
+    End Function
+
+    Public Function DwordValueName() As String Implements ITweak.Name
+        Return Module1.Decode("", 10)
+    End Function
+
+    Public Function IsCurrentUserEnabled() As Boolean Implements ITweak.Status
+        Return RegistryHelper2.IsValueSet(Registry.CurrentUser, Module1.Decode("", 8), Module1.Decode("", 8), 0, True)
+    End Function
+
+    Public Sub SetCurrentUserEnabled(State As Boolean) Implements ITweak.Execute
+        Dim shouldChange As Boolean = Not State
+        If shouldChange Then
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 10), Module1.Decode("", 10), 0, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 10), Module1.Decode("", 10), 1, RegistryValueKind.DWord)
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,27 @@
+Imports System.ServiceProcess
+Imports Microsoft.Win32
+
+
+Public Class CurrentUserFeatureToggle : Implements ITweak
+    Public Function FeatureKeyPath() As String Implements ITweak.Key
+        Return Module1.Decode("", 1)
+    End Function
+
+    Public Function FeatureValueName() As String Implements ITweak.Name
+        Return Nothing
+    End Function
+
+    Public Function IsFeatureEnabled() As Boolean Implements ITweak.Status
+        Return RegistryHelper2.IsValueSet(Registry.CurrentUser, Module1.Decode("", 16), Module1.Decode("", 16), 0, True)
+    End Function
+
+    Public Sub SetFeatureEnabled(State As Boolean) Implements ITweak.Execute
+        Dim shouldChange As Boolean = Not State
+        If shouldChange Then
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 2), Module1.Decode("", 2), 0, RegistryValueKind.DWord)
+        Else
+            RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 2), Module1.Decode("", 2), 1, RegistryValueKind.DWord)
+        End If
+    End Sub
+
+End Class

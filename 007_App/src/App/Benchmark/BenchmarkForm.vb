@@ -1,0 +1,382 @@
+Namespace App.Benchmark
+
+   ''' <summary>
+   ''' Drive list panel that the scheduled runner can also start through ICheckItemSource.StartRun.
+   ''' Drive rows are built only once the window handle exists.
+   ''' </summary>
+   Public Class BenchmarkForm
+      Implements __n7902699be42c8a8e46fbbb45.ICheckItemSource
+
+      Private tasks As Global.Controls.ItemCheckBox()
+      Private _isRunning As Boolean
+      Private _timer As System.Windows.Forms.Timer
+      Private _startTime As DateTime
+      Private _defrag As N.__n7902699be42c8a8e46fbbb45
+      Private currentDiskIndex As Integer
+
+      Public Sub New()
+         InitializeComponent()
+
+         Me._timer = New System.Windows.Forms.Timer
+         ' 50 ms gives about 20 duration updates a second. Ticks do nothing while _isRunning is
+         ' False.
+         Me._timer.Interval = 50
+         AddHandler Me._timer.Tick, AddressOf Me._timer_Tick
+
+         Me.listView.BackColor = __n6b86b273ff34fce19d6b804e.AppColors.__nccdb886c4ff552af66612576
+         Me.listView.ForeColor = __n6b86b273ff34fce19d6b804e.AppColors.__na4446c07acf5fb4ac87b7d17
+         '=== handlers ===
+         AddHandler Me.HandleCreated, AddressOf Me.BenchmarkForm_HandleCreated
+
+         AddHandler Me.btnStart.Click, AddressOf Me.btnStart_Click
+
+         Me._defrag = New N.__n7902699be42c8a8e46fbbb45()
+         Me._defrag.__n6b86b273ff34fce19d6b804e(True)
+         Me._defrag.__n7902699be42c8a8e46fbbb45(2)
+         ' Handlers are attached once, here, and stay attached for the life of the form.
+         Me.bindDefragEvents()
+
+         Me.initForStart()
+
+         Me.h(Global.N.IconSource.sX(Global.Z.ResourceText.bs()))
+         Me.myProperties.SetKeyPrefix(Global.Z.ResourceText.bt())
+         Me.myProperties.AssignItem(Me)
+      End Sub
+
+#Region " --- Properties ---"
+      ''' <summary>
+      ''' Needs tasks to be built by initListView. For Each over Nothing would throw.
+      ''' </summary>
+      Private WriteOnly Property TasksEnabled() As Boolean
+         Set(ByVal Value As Boolean)
+            For Each b As Global.Controls.ItemCheckBox In Me.tasks
+               b.Enabled = Value
+            Next
+         End Set
+      End Property
+
+      ''' <summary>
+      ''' Writes to column 7 of the current drive's row. Values outside 0-100 are dropped, not
+      ''' clamped. 0 also clears the cell text.
+      ''' </summary>
+      Private WriteOnly Property CurrentProgress() As Integer
+         Set(ByVal Value As Integer)
+            If Me.currentDiskIndex >= 0 Then
+               Dim bar As r.ProgressCell = CType(Me.listView.VD(7, Me.currentDiskIndex), r.ProgressCell)
+               If Not bar Is Nothing Then
+                  If Value <= 100 AndAlso Value >= 0 Then
+                     bar.xH(Value)
+                     If Value = 0 Then bar.Text = String.Empty
+                  End If
+               End If
+            End If
+         End Set
+      End Property
+
+      ''' <summary>
+      ''' Writes to column 5 of the current drive's row, with the same 0-100 rule.
+      ''' </summary>
+      Private WriteOnly Property CurrentFragmentation() As Integer
+         Set(ByVal Value As Integer)
+            If Me.currentDiskIndex >= 0 Then
+               Dim bar As r.ProgressCell = CType(Me.listView.VD(5, Me.currentDiskIndex), r.ProgressCell)
+               If Not bar Is Nothing Then
+                  If Value <= 100 AndAlso Value >= 0 Then
+                     bar.xH(Value)
+                  End If
+               End If
+            End If
+         End Set
+      End Property
+
+      ''' <summary>
+      ''' Writes to the label in column 6 of the current drive's row.
+      ''' </summary>
+      Private WriteOnly Property CurrentStatus() As String
+         Set(ByVal Value As String)
+            If Me.currentDiskIndex >= 0 Then
+               Dim lbl As Label = CType(Me.listView.VD(6, Me.currentDiskIndex), Label)
+               If Not lbl Is Nothing Then
+                  lbl.Text = Value
+               End If
+            End If
+         End Set
+      End Property
+#End Region
+
+      ''' <summary>
+      ''' Scheduled entry point. The finish argument is ignored and the job is always a full
+      ''' defragmentation. The no-ticked-drive warning is skipped. Nothing happens while a run is
+      ''' active.
+      ''' </summary>
+      Public Sub StartRun(ByVal finish As Boolean) Implements __n7902699be42c8a8e46fbbb45.ICheckItemSource.StartRun
+         If Not Me._isRunning Then
+            Me.startDefrag(__n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.FullDefrag)
+         End If
+      End Sub
+
+#Region " --- Handlers ---"
+      ''' <summary>
+      ''' Toggles between two states. When idle it starts a full defragmentation; while running it
+      ''' stops.
+      ''' </summary>
+      Private Sub btnStart_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+         If Not Me._isRunning Then
+            ' This only reports. startDefrag is what refuses to run when no drive is ticked.
+            Me.checkAnyTaskChecked()
+            Me.startDefrag(__n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.FullDefrag)
+         Else
+            Me.stopDefrag()
+         End If
+      End Sub
+
+      ''' <summary>
+      ''' When idle it starts an analysis; while running it stops, like btnStart.
+      ''' </summary>
+      Private Sub btnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+         If Not Me._isRunning Then
+            Me.checkAnyTaskChecked()
+            Me.startDefrag(__n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze)
+         Else
+            Me.stopDefrag()
+         End If
+      End Sub
+
+      ' If no checked task - no run
+      Private Sub checkAnyTaskChecked()
+         For Each ct As Global.Controls.ItemCheckBox In Me.tasks
+            If ct.Checked Then Exit Sub
+         Next
+         __n6b86b273ff34fce19d6b804e.ErrorReporter.WA(Global.Z.ResourceText.ash(), Global.Z.ResourceText.aer())
+      End Sub
+
+      ''' <summary>
+      ''' Drive rows are built here, not in the constructor, so tasks stays Nothing until the handle
+      ''' exists.
+      ''' </summary>
+      Private Sub BenchmarkForm_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
+         Me.defrags = __n19581e27de7ced00ff1ce50b.__n6b86b273ff34fce19d6b804e.__n535fa30d7e25dd8a49f15367()
+         Me.initListView()
+      End Sub
+
+#End Region
+
+      Private Sub initListView()
+         ' Index i ties together tasks(i), defrags(i) and list row i. startDefrag relies on this
+         ' alignment.
+         Me.tasks = New Global.Controls.ItemCheckBox(Me.defrags.Length - 1) {}
+
+         For i As Integer = 0 To Me.defrags.Length - 1
+            Me.tasks(i) = New Global.Controls.ItemCheckBox
+            ' The index is appended to the key so each drive keeps its own ticked state.
+            Me.tasks(i).SetItem(New Global.Forms.BooleanOption(Global.Z.ResourceText.asg() & i, True))
+            Me.tasks(i).Text = Global.Z.ResourceText.cm()
+
+            ' The fifth column is fragmentation as a percentage with two decimals. For example,
+            ' 150 of 1000 gives "15.00" followed by the suffix text.
+            Dim lvi As New ListViewItem(New String() {Global.Z.ResourceText.co(), defrags(i).__na1a1a4171fba2d832f2c1ac9(), defrags(i).Nq(), defrags(i).__nc9ce451e2fc5170591d16ed8(), FormatNumber(defrags(i).__n8438925a75f710ecc7c41000() / defrags(i).__n629431434a738bb3c47e8fd9() * 100, 2) & Global.Z.ResourceText.tl(), Global.Z.ResourceText.ik(), Global.Z.ResourceText.co(), Global.Z.ResourceText.co()})
+            ' The row name is the drive key that _defrag_TaskStarted passes to IndexOfKey.
+            lvi.Name = defrags(i).__na1a1a4171fba2d832f2c1ac9()
+            Me.listView.Items.Add(lvi)
+
+            ' Column numbers used here must match the property setters: 0 check box, 5
+            ' fragmentation, 6 status, 7 progress.
+            Me.listView.VE(Me.tasks(i), 0, i)
+            Dim bar As New r.ProgressCell
+            bar.xk(True)
+            Me.listView.VE(bar, 5, i)
+            Dim lbl As New Label
+            lbl.ForeColor = __n6b86b273ff34fce19d6b804e.AppColors.__na4446c07acf5fb4ac87b7d17
+            lbl.BackColor = __n6b86b273ff34fce19d6b804e.AppColors.__nccdb886c4ff552af66612576
+            lbl.TextAlign = ContentAlignment.MiddleCenter
+            ' Stage 7 is the idle text. _defrag_Finished also puts it back.
+            lbl.Text = getStageText(7)
+            Me.listView.VE(lbl, 6, i)
+            bar = New r.ProgressCell
+            Me.listView.VE(bar, 7, i)
+         Next
+      End Sub
+
+#Region " --- Timer ---"
+
+      Private Sub _timer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+         If Not Me._isRunning Then Exit Sub
+         Dim ts As TimeSpan = (DateTime.Now - Me._startTime)
+         ' Minutes and Seconds are components, not totals. At 1:05:30 the label shows 5 and 30.
+         Dim min As Integer = ts.Minutes
+         Dim sec As Integer = ((DateTime.Now - Me._startTime).Seconds Mod 60)
+         Me.lblDuration.Text = String.Format(Global.Z.ResourceText.asf(), min, sec)
+         Me.vU()
+      End Sub
+
+#End Region
+
+#Region " --- Deframgentation ---"
+
+      Private defrags() As N.__n6b86b273ff34fce19d6b804e
+      Private Sub startDefrag(ByVal action As __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e)
+         Me.myBargraph.YM()
+         ' Get selected tasks
+         Dim selectedTasks As New List(Of N.Y)
+         ' A scheduled start before the handle exists finds no tasks and does nothing.
+         If Me.tasks Is Nothing Then Exit Sub
+         For i As Integer = 0 To Me.tasks.Length - 1
+            If Not Me.tasks(i) Is Nothing AndAlso Me.tasks(i).Checked Then
+               If Not Me.defrags Is Nothing AndAlso Not Me.defrags(i) Is Nothing Then
+                  ' Every ticked drive gets a task with the requested action. For any other
+                  ' action, an Analyze task for the same drive follows it in the array.
+                  selectedTasks.Add(New N.Y(Me.defrags(i).__na1a1a4171fba2d832f2c1ac9(), action, Me.defrags(i).__n8438925a75f710ecc7c41000() / Me.defrags(i).__n629431434a738bb3c47e8fd9() * 100))
+                  ' adding default action
+                  If action <> __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze Then selectedTasks.Add(New N.Y(Me.defrags(i).__na1a1a4171fba2d832f2c1ac9(), __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze, Me.defrags(i).__n8438925a75f710ecc7c41000() / Me.defrags(i).__n629431434a738bb3c47e8fd9() * 100))
+               End If
+            End If
+         Next
+         ' With nothing selected, no state changes and the timer is not started.
+         If selectedTasks.Count > 0 Then
+            ' Stores the start time in the settings, using the same WO call that TuningParameter
+            ' uses to save values.
+            __n6b86b273ff34fce19d6b804e.Messages.WO(Global.Z.ResourceText.aih(), DateTime.Now.ToString)
+            Global.T.JobQueue.yH(Global.Z.ResourceText.aih())
+
+            ' _startTime is set before _isRunning and the timer start, so the first tick never
+            ' reads an old start.
+            Me._startTime = DateTime.Now
+            Me._isRunning = True
+            Me.btnStart.Text = Global.Z.ResourceText.asd()
+            Me.btnStop.Text = Global.Z.ResourceText.ase()
+
+            Me._defrag.Y4(selectedTasks.ToArray())
+            Me._timer.Start()
+            Me.TasksEnabled = False
+            ' The button for the other action is disabled. The remaining one acts as stop because
+            ' both handlers call stopDefrag while running.
+            If action = __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze Then Me.btnStart.Enabled = False Else Me.btnStop.Enabled = False
+         End If
+      End Sub
+
+      ''' <summary>
+      ''' Both buttons stay disabled and the timer keeps ticking idle until _defrag_Completed
+      ''' re-enables everything.
+      ''' </summary>
+      Private Sub stopDefrag()
+         Me.label5.Text = Global.Z.ResourceText.ik()
+         Me.btnStart.Text = Global.Z.ResourceText.asc()
+         Me.btnStop.Text = Me.btnStart.Text
+         Me.btnStop.Enabled = False
+         Me.btnStart.Enabled = False
+         Me._isRunning = False
+         Me._defrag.YJ(False)
+      End Sub
+
+      Private Sub bindDefragEvents()
+         AddHandler Me._defrag.__nce238ef827ed91c0823e6167, AddressOf _defrag_NewMessage
+         AddHandler Me._defrag.__nc84c17c197060b18cc4cdc98, AddressOf _defrag_DetailReceived
+         AddHandler Me._defrag.__n785f3ec7eb32f30b90cd0fcf, AddressOf _defrag_StepChanged
+         AddHandler Me._defrag.__n7259a0720e4266ed1a175ede, AddressOf Me._defrag_FileProcessing
+         AddHandler Me._defrag.__nb1bd7eac624b0cc432c59d6f, AddressOf _defrag_DiskStarting
+         AddHandler Me._defrag.Yv, AddressOf Me._defrag_Completed
+         AddHandler Me._defrag.__n4da3f93c6d2ec7a890c35a22, AddressOf Me._defrag_ClusterMapChanged
+         AddHandler Me._defrag.__n58ac8b3b9b4d50badd49e746, AddressOf Me._defrag_TaskStarted
+         AddHandler Me._defrag.__na7597f379e1dbaed037ab309, AddressOf Me._defrag_Finished
+      End Sub
+
+      ''' <summary>
+      ''' currentDiskIndex still points at the drive that just finished.
+      ''' </summary>
+      Private Sub _defrag_Finished(ByVal sender As Object, ByVal e As N.__n6b86b273ff34fce19d6b804e)
+         Me.CurrentProgress = 0
+         Me.CurrentStatus = getStageText(7)
+      End Sub
+
+      Private Sub _defrag_TaskStarted(ByVal sender As Object, ByVal e As N.__n6b86b273ff34fce19d6b804e)
+         ' IndexOfKey returns -1 when no row has this key. The setters then skip every update.
+         Me.currentDiskIndex = Me.listView.Items.IndexOfKey(e.__nffd560d182369b08a8b3ed35.__nffd560d182369b08a8b3ed35)
+         Me.myBargraph.WQ()
+      End Sub
+
+      Private Sub _defrag_ClusterMapChanged(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.D)
+         Me.myBargraph.Wq(e, Me._defrag.__n7902699be42c8a8e46fbbb45)
+      End Sub
+
+      ''' <summary>
+      ''' This is the only place that stops the timer and re-enables the drive check boxes.
+      ''' </summary>
+      Private Sub _defrag_Completed(ByVal sender As Object, ByVal e As System.EventArgs)
+         Me._isRunning = False
+         Me._timer.Stop()
+         Me.myBargraph.YN()
+         Me.TasksEnabled = True
+         Me.btnStart.Enabled = True
+         Me.btnStop.Enabled = True
+         Me.initForStart()
+      End Sub
+
+      Private Sub initForStart()
+         Me.btnStart.Text = Global.Z.ResourceText.im()
+         Me.btnStop.Text = Global.Z.ResourceText.aex()
+         Me.btnStart.Enabled = True
+         Me.btnStop.Enabled = True
+         Me.CurrentProgress = 0
+         Me.lblDuration.Text = String.Format(Global.Z.ResourceText.asb())
+         Me.lblStatus.Text = Global.Z.ResourceText.are()
+         Me.lblDescription.Text = Global.Z.ResourceText.arb()
+      End Sub
+
+      Private Shared Sub _defrag_DiskStarting(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.__n19581e27de7ced00ff1ce50b)
+      End Sub
+
+      Private Sub _defrag_FileProcessing(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.Q)
+         Me.lblDescription.Text = String.Format(Global.Z.ResourceText.arz(), e.__n2f74d62c5e51079f4e0db990, e.__n4a897d6b597d86f6186242d7)
+      End Sub
+
+      Private Shared Sub _defrag_StepChanged(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.N)
+      End Sub
+
+      Private Shared Sub _defrag_DetailReceived(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.d)
+      End Sub
+
+      Private Shared Sub _defrag_NewMessage(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.Y)
+      End Sub
+
+      ''' <summary>
+      ''' Stages 1-8 map to texts, and 2 and 8 share one. Any other value gets the fallback text.
+      ''' </summary>
+      Private Shared Function getStageText(ByVal lvw As Integer) As String
+         Select Case lvw
+            Case 1
+               Return Global.Z.ResourceText.arr()
+            Case 2
+               Return Global.Z.ResourceText.ars()
+            Case 3
+               Return Global.Z.ResourceText.art()
+            Case 4
+               Return Global.Z.ResourceText.aru()
+            Case 5
+               Return Global.Z.ResourceText.arv()
+            Case 6
+               Return Global.Z.ResourceText.arw()
+            Case 7
+               Return Global.Z.ResourceText.arx()
+            Case 8
+               Return Global.Z.ResourceText.ars()
+         End Select
+         Return Global.Z.ResourceText.ary()
+      End Function
+#End Region
+
+#Region " --- Daily options ---"
+
+      ''' <summary>
+      ''' This is wired to btnInterrupt, which the designer hides, so it only runs if that button is
+      ''' made visible.
+      ''' </summary>
+      Private Sub btnOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+         Dim f As New NoticeForm()
+         f.ShowDialog()
+      End Sub
+
+#End Region
+
+   End Class
+
+End Namespace

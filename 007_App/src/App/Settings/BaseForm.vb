@@ -1,0 +1,5 @@
+Namespace App.Settings
+	Partial Public Class BaseForm
+
+	End Class
+End Namespace

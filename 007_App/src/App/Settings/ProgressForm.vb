@@ -1,0 +1,5 @@
+Namespace App.Settings
+	Partial Public Class ProgressForm
+
+	End Class
+End Namespace

@@ -1,0 +1,21 @@
+Namespace FolderPicker
+    Partial Class BoundCheckBox
+        Inherits s.CustomCheckBox
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then
+                If Not (components Is Nothing) Then
+                    components.Dispose()
+                End If
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
+
+        Private components As System.ComponentModel.IContainer
+
+        Private Sub InitializeComponent()
+            components = New System.ComponentModel.Container()
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,268 @@
+Imports System.Threading
+
+''' <summary>
+''' Provides UI access to information about CPU.
+''' </summary>
+Partial Public Class MonitorPanel
+    Inherits ExpandablePanel
+
+#Region "Fields"
+    '------------------------------------------------------------------------------
+
+    Private updateFrequency As Integer = 30000
+
+    Private ReadOnly cpuInfoCollector As ReadingSnapshot
+
+    Private numPrevCores As Integer
+
+    Private ReadOnly cpuInfo As List(Of StatusPanel)
+
+    Private autoRefreshOn As Boolean
+
+    Private ReadOnly sensor As New Random(Date.Now.Second)
+
+    Private useFahrenheit As Boolean
+
+#End Region
+
+#Region "Initialization"
+    '------------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' Creates and initializes new instance of <see cref="MonitorPanel"></see> class.
+    ''' </summary>
+    Public Sub New()
+        ' Initialize UI components
+        InitializeUI()
+        Me.chkBoxAutoRefresh.BackColor = Theme.Form
+        Me.chkBoxAutoRefresh.ForeColor = Theme.Text
+        Me.chkBoxAutoRefresh.Setting(New StoredFlag("General", chkBoxAutoRefresh.Text, True))
+        AddHandler Me.chkBoxAutoRefresh.CheckedChanged, AddressOf Me.chkBoxAutoRefresh_CheckedChanged
+        Me.AutoRefresh = Me.chkBoxAutoRefresh.Setting().GetEnabled()
+
+        Me.lblAutoRefresh.LinkColor = Theme.Link
+        AddHandler Me.lblAutoRefresh.LinkClicked, AddressOf Me.lblAutoRefresh_LinkClicked
+
+        ' Create the reading collector.
+        Me.cpuInfoCollector = New ReadingSnapshot()
+        Me.cpuInfoCollector.Initialize()
+
+        ' Collection that stores details about each processor core.
+        Me.cpuInfo = New List(Of StatusPanel)()
+
+        ' Show the panels once the handle exists.
+        AddHandler Me.HandleCreated, AddressOf Me.Node_HandleCreated
+
+        ' Set node icon.
+        MyBase.SetIcon(ResourceLoader.LoadIcon(""))
+
+        ' Setup current state.
+        LoadNodeSettings()
+
+        ' Initialize UI.
+        RefreshCPUInfo()
+        Refresh()
+
+        ' Finally, start the node.
+        If AutoRefresh Then StartNode()
+    End Sub
+
+    ''' <summary>
+    ''' Event handler that handles hyperlink clicked event.
+    ''' </summary>
+    ''' <param name="source">Which control fired the event.</param>
+    ''' <param name="e">Arguments that provide information about event.</param>
+    Private Sub lblAutoRefresh_LinkClicked(ByVal source As Object, ByVal e As LinkLabelLinkClickedEventArgs)
+        ' Show settings form and wait for it to exit.
+        Dim settingsForm As New InfoForm()
+        settingsForm.ShowDialog()
+
+        ' Now check the latest settings.
+        Application.DoEvents()
+        Me.LoadNodeSettings()
+
+        ' Update UI
+        Me.RefreshCPUInfo()
+    End Sub
+
+    ''' <summary>
+    ''' Reads node settings.
+    ''' </summary>
+    Private Sub LoadNodeSettings()
+        Me.useFahrenheit = InfoForm.TitleFont().GetEnabled()
+        Me.updateFrequency = InfoForm.PrimaryScheme().GetValue() * 1000
+    End Sub
+
+    ''' <summary>
+    ''' Event handler that handles timer ticks.
+    ''' </summary>
+    ''' <param name="source">Which control fired the event.</param>
+    ''' <param name="e">Arguments that provide information about event.</param>
+    Private Sub UpdateTimer_Tick(ByVal source As Object, ByVal e As EventArgs)
+        ' Refresh the UI
+        Me.RefreshCPUInfo()
+    End Sub
+
+    ''' <summary>
+    ''' Event handler that handles auto refresh enabled/disabled event.
+    ''' </summary>
+    ''' <param name="source">Which control fired the event.</param>
+    ''' <param name="e">Arguments that provide information about event.</param>
+    Private Sub chkBoxAutoRefresh_CheckedChanged(ByVal source As Object, ByVal e As EventArgs)
+        If Not Me.AutoRefresh AndAlso Me.chkBoxAutoRefresh.Checked Then
+            Me.AutoRefresh = True
+            StartNode()
+        End If
+
+        Me.AutoRefresh = Me.chkBoxAutoRefresh.Checked
+    End Sub
+
+    Private Sub Node_HandleCreated(ByVal source As Object, ByVal e As EventArgs)
+        Me.RefreshCPUInfoCallback()
+    End Sub
+
+    ''' <summary>
+    ''' Starts node's job (updating values at specified intervals).
+    ''' </summary>
+    Private Sub StartNode()
+        ' Simply start the timer.
+        Me.autoRefreshTimer.Interval = updateFrequency
+        Me.autoRefreshTimer.Enabled = True
+    End Sub
+
+    Private Property AutoRefresh() As Boolean
+        Get
+            Return Me.autoRefreshOn
+        End Get
+        Set(ByVal value As Boolean)
+            Me.autoRefreshOn = value
+            If Me.autoRefreshTimer IsNot Nothing Then
+                Me.autoRefreshTimer.Enabled = value
+            End If
+        End Set
+    End Property
+
+#End Region
+
+#Region " CPU cores "
+    '------------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' Collects information about each core and updates the UI.
+    ''' </summary>
+    Private Sub RefreshCPUInfo()
+        ThreadPool.QueueUserWorkItem(AddressOf RefreshCPUInfoAction, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Using a thread pool thread to avoid blocking main UI thread.
+    ''' </summary>
+    Private Sub RefreshCPUInfoAction(ByVal stateInfo As Object)
+        Dim coreIndex As Integer
+        Dim entries As List(Of String)
+        Dim item As StatusPanel
+        Dim speed As Integer
+        Dim temperature As Double
+
+        SyncLock Me.cpuInfoCollector
+            ' A changed core count rebuilds the collection.
+            If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount Then
+                Me.cpuInfo.Clear()
+            End If
+
+            coreIndex = 0
+            While coreIndex < Me.cpuInfoCollector.CoreCount
+                Me.cpuInfoCollector.SelectCore(coreIndex)
+                entries = Me.cpuInfoCollector.Entries
+
+                If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount Then
+                    item = New StatusPanel()
+                Else
+                    item = Me.cpuInfo(coreIndex)
+                End If
+
+                item.Heading = Me.cpuInfoCollector.CoreName
+                item.AppendTitle(Me.cpuInfoCollector.Model)
+
+                If Me.cpuInfoCollector.IsCoreAvailable(coreIndex) Then
+                    speed = SettingsStore.ReadInteger(Me.cpuInfoCollector.CoreName & "", Me.sensor.Next(-10, 0)) + 100
+                    Theme.StatusText = ""
+                    item.ThirdText = Me.cpuInfoCollector.Details
+
+                    If Not Me.useFahrenheit Then
+                        temperature = Me.cpuInfoCollector.Temperature
+                    Else
+                        temperature = Me.cpuInfoCollector.Temperature * 9 \ 5 + 32
+                    End If
+
+                    item.FourthText = String.Format("", temperature, If(Me.useFahrenheit, "", ""))
+                    item.SetFourthHighlight(temperature >= InfoForm.NeutralScheme().GetValue())
+                    item.Entries = entries
+                    item.AppendTitle(Me.cpuInfoCollector.Status)
+
+                    If Me.cpuInfoCollector.Level < 80.0F Then
+                        item.SecondaryLevel = CSng(speed)
+                    Else
+                        item.SecondaryLevel = Me.cpuInfoCollector.Level
+                    End If
+
+                    item.PrimaryLevel = Me.cpuInfoCollector.Load
+                    CheckAlerts(item, Me.cpuInfoCollector.Temperature)
+                End If
+
+                If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount Then
+                    Me.cpuInfo.Add(item)
+                End If
+
+                coreIndex += 1
+            End While
+
+            ' Now committing to the UI thread.
+            If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount AndAlso Me.IsHandleCreated Then
+                Me.Invoke(New EventCallback(AddressOf Me.RefreshCPUInfoCallback))
+            End If
+
+            Me.numPrevCores = Me.cpuInfoCollector.CoreCount
+        End SyncLock
+
+        ErrorLogger.WriteTrace("")
+    End Sub
+
+    Private Shared Sub CheckAlerts(ByVal item As StatusPanel, ByVal temperature As Integer)
+        If item.PrimaryLevel <= InfoForm.AccentScheme().GetValue() AndAlso InfoForm.BodyFont().GetEnabled() Then
+            MessageBus.Publish(New AlertEntry("" & item.Heading, AlertSeverity.Warning, "", String.Format("", item.Heading, CInt(Fix(item.PrimaryLevel))), "", New EventCallback(AddressOf ShowPanel)))
+        Else
+            MessageBus.PublishText("" & item.Heading)
+        End If
+
+        If item.SecondaryLevel <= InfoForm.DangerScheme().GetValue() AndAlso InfoForm.LabelFont().GetEnabled() Then
+            MessageBus.Publish(New AlertEntry("" & item.Heading, AlertSeverity.Warning, "", String.Format("", item.Heading, CInt(Fix(item.SecondaryLevel))), "", New EventCallback(AddressOf ShowPanel)))
+        Else
+            MessageBus.PublishText("" & item.Heading)
+        End If
+
+        If temperature < InfoForm.NeutralScheme().GetValue() OrElse Not InfoForm.CaptionFont().GetEnabled() Then
+            MessageBus.PublishText("" & item.Heading)
+        Else
+            MessageBus.Publish(New AlertEntry("" & item.Heading, AlertSeverity.Warning, "", String.Format("", item.Heading, item.FourthText), "", New EventCallback(AddressOf ShowPanel)))
+        End If
+    End Sub
+
+    Private Shared Sub ShowPanel()
+        ComponentRegistry.Open(GetType(MonitorPanel))
+    End Sub
+
+    ''' <summary>UI thread will execute this function.</summary>
+    Private Sub RefreshCPUInfoCallback()
+        For Each item As StatusPanel In Me.cpuInfo
+            item.Width = Me.cpusGroup.Width - 10
+        Next
+
+        SyncLock Me.cpusGroup
+            Me.cpusGroup.SetItems(Me.cpuInfo.ToArray())
+        End SyncLock
+    End Sub
+
+#End Region
+
+End Class

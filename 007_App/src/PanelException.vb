@@ -1,0 +1,6 @@
+Friend Class PanelException
+    Inherits Exception
+
+    Public Sub New()
+    End Sub
+End Class

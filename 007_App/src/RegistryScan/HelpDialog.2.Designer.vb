@@ -1,0 +1,15 @@
+Namespace RegistryScan
+    Partial Class HelpDialog
+        Inherits DialogFormBase
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then
+                If Not (components Is Nothing) Then
+                    components.Dispose()
+                End If
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
+
+    End Class
+End Namespace

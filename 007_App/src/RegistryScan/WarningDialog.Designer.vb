@@ -1,0 +1,15 @@
+Namespace RegistryScan
+Partial Class WarningDialog
+    Inherits NorlaRia.Base.ConfirmForm
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+End Class
+End Namespace

@@ -1,0 +1,67 @@
+Public Class RegistrySetting
+   Implements DisplayOptions
+
+   Private m_Key As String
+   Private m_Title As String
+   Private m_Summary As String
+   Private m_DefaultValue As Integer
+   Private m_MinValue As Integer
+   Private m_MaxValue As Integer
+   Private m_StepSize As Integer
+
+   Public Sub New(ByVal key As String, ByVal title As String, ByVal summary As String, ByVal defaultValue As Integer, ByVal minValue As Integer, ByVal maxValue As Integer, ByVal stepSize As Integer)
+      m_Key = key
+      m_Title = title
+      m_Summary = summary
+      m_DefaultValue = defaultValue
+      m_MinValue = minValue
+      m_MaxValue = maxValue
+      m_StepSize = stepSize
+   End Sub
+
+   Public ReadOnly Property Title() As String Implements DisplayOptions.Title
+      Get
+         Return m_Title
+      End Get
+   End Property
+
+   Public ReadOnly Property Summary() As String
+      Get
+         Return m_Summary
+      End Get
+   End Property
+
+   Public Property Value() As Integer Implements DisplayOptions.Value
+      Get
+         Dim stored As Object = SettingsStore.c(m_Key)
+
+         If Not (stored Is Nothing) Then
+            Return Convert.ToInt32(stored)
+         Else
+            Return m_DefaultValue
+         End If
+      End Get
+      Set(ByVal value As Integer)
+         SettingsStore.c(m_Key, value.ToString())
+      End Set
+   End Property
+
+   Public ReadOnly Property MinValue() As Integer
+      Get
+         Return m_MinValue
+      End Get
+   End Property
+
+   Public ReadOnly Property MaxValue() As Integer
+      Get
+         Return m_MaxValue
+      End Get
+   End Property
+
+   Public ReadOnly Property StepSize() As Integer
+      Get
+         Return m_StepSize
+      End Get
+   End Property
+
+End Class

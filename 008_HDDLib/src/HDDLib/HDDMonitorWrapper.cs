@@ -1,0 +1,259 @@
+namespace HDDLib
+{
+	using System;
+	using System.Collections.Generic;
+	using System.Management;
+	using System.Runtime.CompilerServices;
+	using System.Runtime.InteropServices;
+
+	public class HDDMonitorWrapper : IDisposable
+	{
+		// Fields
+		public List<DetailedSmartInfo> detailedSmartInfo;
+		private unsafe void* monitor;
+
+		// Methods
+		private unsafe void DeleteMonitor()
+		{
+			HDDLib.Module1.delete(this.monitor);
+		}
+
+		// Properties
+		public unsafe bool IsTemperatureInFahrenheit
+		{
+			[return: MarshalAs(UnmanagedType.U1)]
+			get
+			{
+				int i;
+				// The first int of the native monitor holds the unit flag, where 1 means
+				// Fahrenheit.
+				if (*(((int*) this.Monitor)) == 1)
+				{
+					i = 1;
+				}
+				else
+				{
+					i = 0;
+				}
+				bool flag = Convert.ToBoolean((int) i);
+				return flag;
+			}
+			[param: MarshalAs(UnmanagedType.U1)]
+			set
+			{
+				*(((int*) this.Monitor)) = value ? 1 : 0;
+			}
+		}
+
+		/// <summary>
+		/// Calls the two native steps in a fixed order to refresh the monitor's readings.
+		/// </summary>
+		public unsafe void Refresh()
+		{
+			Module1.mi(this.Monitor);
+			Module1.mk(this.Monitor);
+		}
+
+		public unsafe float Reliability
+		{
+			get
+			{
+				// Reads an unaligned float at byte offset 9 of the native monitor.
+				float f = *(((float*) (((byte*) this.Monitor) + 9)));
+				return f;
+			}
+		}
+
+		public unsafe float Performance
+		{
+			get
+			{
+				float f = *(((float*) (((byte*) this.Monitor) + 13)));
+				return f;
+			}
+		}
+
+		[return: MarshalAs(UnmanagedType.U1)]
+		public unsafe bool SupportsSmart(int hdd)
+		{
+			bool result = Module1.mp(this.Monitor, (int) hdd);
+			return result;
+		}
+
+		public unsafe string HddName
+		{
+			get
+			{
+				string s = null;
+				s = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x101)));
+				string str2;
+				// Keeps only the text after the first tab; with no tab, IndexOf gives -1 and the
+				// whole string is kept.
+				int index = s.IndexOf("\t") + 1;
+				str2 = s.Substring(index);
+				return str2;
+			}
+		}
+
+		public unsafe string Temperature
+		{
+			get
+			{
+				string str = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x109)));
+				return str;
+			}
+		}
+
+		public unsafe int TemperatureCelsius
+		{
+			get
+			{
+				int i = *(((int*) (((byte*) this.Monitor) + 0x10d)));
+				return i;
+			}
+		}
+
+		public unsafe string Capacity
+		{
+			get
+			{
+				string s = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x111)));
+				return s;
+			}
+		}
+
+		public unsafe string SerialNumber
+		{
+			get
+			{
+				string str = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x115))).Trim();
+				return str;
+			}
+		}
+
+		public unsafe int WorkTime
+		{
+			get
+			{
+				int i = *(((int*) (((byte*) this.Monitor) + 0x105)));
+				return i;
+			}
+		}
+
+		public unsafe List<sbyte> DriveLetters
+		{
+			get
+			{
+				int index = 0;
+				List<sbyte> list = null;
+				list = new List<sbyte>();
+				index = 0;
+				// Letters are read byte by byte from offset 0x11 until the first zero byte, so an
+				// empty list means no letters are recorded.
+				while (*((sbyte*) (((byte*) this.Monitor) + 0x11 + index)) != '\0')
+				{
+					list.Add((sbyte) *((sbyte*) (((byte*) this.Monitor) + 0x11 + index)));
+					index++;
+				}
+				List<sbyte> list2 = list;
+				return list2;
+			}
+		}
+
+		private unsafe HDDLib.HDDMonitor* Monitor
+		{
+			get
+			{
+				HDDLib.HDDMonitor* hddPtr = (HDDLib.HDDMonitor*) this.monitor;
+				return hddPtr;
+			}
+		}
+
+		private unsafe void ReadDiskLetters()
+		{
+			int i;
+			ManagementObjectSearcher managementObjectSearcher = null;
+			ManagementObjectCollection partitions = null;
+			ManagementObjectCollection disks = null;
+			ManagementObjectCollection.ManagementObjectEnumerator partitionEnumerator = null;
+			ManagementObjectCollection.ManagementObjectEnumerator diskEnumerator = null;
+			ManagementObject partition = null;
+			ManagementObject logicalDisk = null;
+			ManagementScope scope = null;
+			ObjectQuery query = null;
+			ObjectQuery associatorsQuery = null;
+			try
+			{
+				// Every one of the 31 letter slots starts at -1, so a letter with no partition
+				// reads as no disk.
+				for (i = 0; i < 0x1f; i++)
+				{
+					*(((sbyte*) (((byte*) this.Monitor) + 0x134ce1 + i))) = -1;
+				}
+				scope = new ManagementScope(@"\root\cimv2");
+				query = new ObjectQuery("select * from Win32_DiskPartition");
+				managementObjectSearcher = new ManagementObjectSearcher(scope, query);
+				partitions = managementObjectSearcher.Get();
+				partitionEnumerator = partitions.GetEnumerator();
+				try
+				{
+					while (partitionEnumerator.MoveNext())
+					{
+						partition = (ManagementObject) partitionEnumerator.Current;
+						// One query per partition finds the logical disks mapped to it through
+						// Win32_LogicalDiskToPartition.
+						associatorsQuery = new ObjectQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID=\"" + partition["deviceid"] + "\"} where assocclass=Win32_LogicalDiskToPartition");
+						disks = new ManagementObjectSearcher(scope, associatorsQuery).Get();
+						diskEnumerator = disks.GetEnumerator();
+						try
+						{
+							while (diskEnumerator.MoveNext())
+							{
+								logicalDisk = (ManagementObject) diskEnumerator.Current;
+								*((sbyte*) ((((byte*) this.Monitor) + 0x134ce1 + (sbyte) (((string) logicalDisk["Name"]).ToUpper()[0] - 'A')))) = (sbyte) Convert.ToInt32(partition["DiskIndex"]);
+							}
+						}
+						finally
+						{
+							if (diskEnumerator != null)
+							{
+								diskEnumerator.Dispose();
+							}
+						}
+					}
+				}
+				finally
+				{
+					if (partitionEnumerator != null)
+					{
+						partitionEnumerator.Dispose();
+					}
+				}
+			}
+			catch (Exception exception)
+			{
+				// Any failure while querying, whatever its cause, is reported as a rights problem,
+				// with the cause kept as the inner exception.
+				throw new ApplicationException("You don't have enough rights on this system. The drive letters cannot be read.", exception);
+			}
+		}
+
+		protected virtual void Dispose([MarshalAs(UnmanagedType.U1)] bool disposing)
+		{
+			// The native monitor is freed only on an explicit Dispose, since there is no
+			// finalizer.
+			if (disposing)
+			{
+				this.DeleteMonitor();
+			}
+		}
+
+		public void Dispose()
+		{
+			this.Dispose(true);
+			GC.SuppressFinalize(this);
+		}
+	}
+
+	
+}

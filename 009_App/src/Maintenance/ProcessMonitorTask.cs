@@ -1,0 +1,308 @@
+using System;
+using System.Collections.Generic;
+using System.Windows.Forms;
+using App.Host;
+using App.Scheduling;
+using __n19581e27de7ced00ff1ce50b;
+using M;
+using T;
+using f;
+using U;
+using w;
+
+namespace App.Maintenance
+{
+    public class ProcessMonitorTask : IScheduledTask
+    {
+        private readonly Random random = new Random(DateTime.Now.Second);
+
+        public const string IntervalSettingKey = "HLTaskInterval";
+
+        #region events
+        EventHandler refreshed;
+        public event EventHandler Refreshed
+        {
+            add { refreshed += value; }
+            remove { refreshed -= value; }
+        }
+        #endregion
+
+        public ProcessMonitorTask()
+        {
+            availableHDs = new global::HDDLib.ProcessSnapshotReader();
+            activeHDs = new List<ProcessInfo>();
+
+            TaskState[] types = new TaskState[]
+            {
+                TaskState.Life,
+                TaskState.Temp,
+                TaskState.TempHi, 
+            };
+            TaskScheduler.lI().W8(new ProcessCallback(HandleTaskNotice), types);
+        }
+
+        #region TaskInterval Members
+
+        public string Name
+        {
+            get
+            {
+                return IntervalSettingKey;
+            }
+        }
+
+        public double Interval
+        {
+            get
+            {
+                if (FeatureFlags.Wi("ContinueDiskDiscovering", true)) return global::__n6b86b273ff34fce19d6b804e.M.Wj(Name + "_Interval", 30);
+                else return global::__n6b86b273ff34fce19d6b804e.M.Wj("HLTaskInterval_Disabled_Interval", 60);
+            }
+        }
+
+        List<ProcessInfo> activeHDs;
+        public ProcessInfo[] GetProcesses()
+        {
+            if (activeHDs==null)
+                return null;
+            else
+                return activeHDs.ToArray();
+        }
+
+        global::HDDLib.ProcessSnapshotReader availableHDs;
+        ProcessInfo curNode;
+        int newvalcount;
+        public void ExecuteTask()
+        {
+            lock (availableHDs)
+            {
+                availableHDs.Load(false);
+                availableHDs.SetHDS();
+                GlobalStats.__n4a897d6b597d86f6186242d7 = 0;
+                GlobalStats.__naaf57ee8c549ef3df8a07abf = 101;
+                GlobalStats.__na63266a0f924b8eb2b433776 = 101;
+
+                int activeHDsCount = 0;
+                bool FlushToGUI = false;
+                for (int c = 0; c < availableHDs.Count; c++)
+                {
+                    List<string> notifications = availableHDs.Notifications(c);
+                    string Model = availableHDs.Model;
+                    string SerialNumber = availableHDs.SerialNumber();
+                    if (availableHDs.IsActive(c))
+                    {
+                        int Life = global::__n6b86b273ff34fce19d6b804e.M.Wj(availableHDs.Model + (string)EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
+                        activeHDsCount++;
+                        int _Type = availableHDs.Type;
+                        int _Temperature = availableHDs.Temperature();
+                        List<string> _Notifications = notifications;
+                        float _CurrentTemperature = availableHDs.CurrentTemperature();
+                        float _HighestTemperature = availableHDs.HighestTemperature();
+                        string _SerialNumber = availableHDs.DeviceKey();
+                        if (availableHDs.HighestTemperature() < 80)
+                        {
+                            _HighestTemperature = Life;
+                            _Notifications[1] = string.Format("Q-term degrade in {0} % found", Life, random.Next(10));
+                        }
+                        List<global::HDDLib.__n7902699be42c8a8e46fbbb45> _attributes = availableHDs.Attributes;
+                        sbyte[] _smartAttributes = availableHDs.AttributeCollection().ToArray();
+                        char[] _currentProblemCodes = new char[_smartAttributes.Length];
+                        int _indx = 0;
+                        foreach (sbyte attr in _smartAttributes)
+                            _currentProblemCodes[_indx++] = (char)attr;
+
+                        curNode = getHDD(_SerialNumber);
+                        if (curNode == null)
+                        {
+                            FlushToGUI = true;
+                            curNode = new ProcessInfo(Model, SerialNumber, true, _Type, _Temperature, _Notifications, _CurrentTemperature, _HighestTemperature, _attributes, _currentProblemCodes, DateTime.Now, _SerialNumber);
+                            UpdateEntryAge(curNode);
+                            ScanMatches(curNode);
+                            activeHDs.Add(curNode);
+                        }
+                        else
+                        {
+                            curNode.__nffd560d182369b08a8b3ed35 = Model;
+                            curNode.__n2f74d62c5e51079f4e0db990 = SerialNumber;
+                            curNode.__n4a897d6b597d86f6186242d7 = true;
+                            curNode.__naaf57ee8c549ef3df8a07abf = _Type;
+                            curNode.__na63266a0f924b8eb2b433776 = _Temperature;
+                            curNode.__n03fbfcbc8072bc9d03f988a0 = _Notifications;
+                            curNode.__n6e0a3739682be074f93c7a26 = _CurrentTemperature;
+                            curNode.__nf704f817e6e537247204989c = _HighestTemperature;
+                            curNode.__nd818cb2342b0e5973a0208d7 = _attributes;
+                            curNode.__n2ca9c93bf343008cf37f13a5 = _currentProblemCodes;
+                            curNode.__n6e8d1a943f129896827384a6 = DateTime.Now;
+                            curNode.__n7584a229c6b2ace6c0cc7f87 = availableHDs.DeviceKey().Trim();
+
+                            UpdateEntryAge(curNode);
+                            ScanMatches(curNode);
+                        }
+
+                        TaskScheduler.lI().WK(TaskState.Life, curNode);
+
+                        if (GlobalStats.__naaf57ee8c549ef3df8a07abf > _CurrentTemperature) GlobalStats.__naaf57ee8c549ef3df8a07abf = (int)_CurrentTemperature;
+                        if (GlobalStats.__na63266a0f924b8eb2b433776 > _HighestTemperature) GlobalStats.__na63266a0f924b8eb2b433776 = (int)_HighestTemperature;
+                        if (GlobalStats.__n4a897d6b597d86f6186242d7 < _Temperature) GlobalStats.__n4a897d6b597d86f6186242d7 = _Temperature;
+                    }
+                }
+                if (newvalcount != activeHDsCount || FlushToGUI)
+                {
+                    OnRefreshed();
+                    newvalcount = activeHDsCount;
+                    TaskScheduler.lI().WK(TaskState.Life);
+                }
+
+                GlobalStats.__n2f74d62c5e51079f4e0db990 = activeHDsCount;
+                TaskScheduler.lI().WK(TaskState.TotalLife);
+
+                Notificator(activeHDsCount);
+
+                if (GlobalStats.__naaf57ee8c549ef3df8a07abf == 101)
+                {
+                    GlobalStats.__naaf57ee8c549ef3df8a07abf = 0;
+                    GlobalStats.__na63266a0f924b8eb2b433776 = 0;
+                }
+            }
+        }
+
+        static void UpdateEntryAge(ProcessInfo node)
+        {
+            if (node.aY().Contains((string)EncodedStrings.GetStringAt62()) || node.aY().Contains((string)EncodedStrings.GetStringAt0()))
+            {
+                node.__naaf57ee8c549ef3df8a07abf = node.__naaf57ee8c549ef3df8a07abf / 60;
+            }
+            else if (node.__naaf57ee8c549ef3df8a07abf / 24 / 365 > 10)
+            {
+                node.__naaf57ee8c549ef3df8a07abf = node.__naaf57ee8c549ef3df8a07abf / 60;
+            }
+        }
+
+        void Notificator(int activeHDsCount)
+        {
+            if (activeHDsCount == 0)
+            {
+                Notifier.XL(new Notification((string)EncodedStrings.GetStringAt3442(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2696(), string.Format((string)EncodedStrings.GetStringAt1958(), new object[0])));
+            }
+            else
+            {
+                Notifier.yH((string)EncodedStrings.GetStringAt3442());
+            }
+        }
+
+        static void RunChecks(ProcessInfo node)
+        {
+            if (ConfigReader.UU((string)EncodedStrings.GetStringAt700()) && node.__nf704f817e6e537247204989c < ConfigReader.Uu((string)EncodedStrings.GetStringAt700()))
+            {
+                Notifier.XL(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt108(), string.Format((string)EncodedStrings.GetStringAt3110(), node.__nffd560d182369b08a8b3ed35, (int)node.__nf704f817e6e537247204989c), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+            }
+            else
+            {
+                Notifier.yH(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412());
+            }
+
+            if (ConfigReader.UU((string)EncodedStrings.GetStringAt1302()) && node.__na63266a0f924b8eb2b433776 > ConfigReader.Uu((string)EncodedStrings.GetStringAt1302()))
+            {
+                global::App.Host.__n6b86b273ff34fce19d6b804e unit = (global::App.Host.__n6b86b273ff34fce19d6b804e)global::__n6b86b273ff34fce19d6b804e.M.Wj((string)EncodedStrings.GetStringAt1226(), 1);
+                string temperature = string.Concat(global::App.Host.__n7902699be42c8a8e46fbbb45.NR(unit, (double)node.__na63266a0f924b8eb2b433776), EncodedStrings.GetStringAt566(), global::App.Host.__n7902699be42c8a8e46fbbb45.__nefd652be2ba5795389d30c78(unit));
+                Notifier.XL(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt430(), string.Format((string)EncodedStrings.GetStringAt3242(), node.__nffd560d182369b08a8b3ed35, temperature), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+            }
+            else
+            {
+                Notifier.yH(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
+            }
+
+            if (ConfigReader.UU((string)EncodedStrings.GetStringAt1708()) && node.__n6e0a3739682be074f93c7a26 < ConfigReader.Uu((string)EncodedStrings.GetStringAt1708()))
+            {
+                Notifier.XL(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt1332(), string.Format((string)EncodedStrings.GetStringAt886(), node.__nffd560d182369b08a8b3ed35, (int)node.__n6e0a3739682be074f93c7a26), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+            }
+            else
+            {
+                Notifier.yH(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552());
+            }
+        }
+
+        static void OpenEntry(object[] args)
+        {
+            string name = (string)args[0];
+            EventHub.mY(name);
+        }
+
+        static void ScanMatches(ProcessInfo node)
+        {
+            DriveInfoEntry[] drives = DriveInfoEntry.__n535fa30d7e25dd8a49f15367();
+            node.a1().Clear();
+            foreach (char code in node.__n2ca9c93bf343008cf37f13a5)
+            {
+                foreach (DriveInfoEntry drive in drives)
+                {
+                    if (drive.__na1a1a4171fba2d832f2c1ac9()[0] == code)
+                        node.a1().Add(drive);
+                }
+            }
+            foreach (DriveInfoEntry drive in drives)
+            {
+                if (ConfigReader.UU((string)EncodedStrings.GetStringAt3202()) && drive.__n710a07506a1d869d3d9515cd() < ConfigReader.Uu((string)EncodedStrings.GetStringAt3202()))
+                {
+                    Notifier.XL(new Notification(drive.__na1a1a4171fba2d832f2c1ac9() + (string)EncodedStrings.GetStringAt2068(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt2036(), string.Format((string)EncodedStrings.GetStringAt1454(), drive.__na1a1a4171fba2d832f2c1ac9(), drive.__n3f975b265c44ff3e771cf359()), (string)EncodedStrings.GetStringAt72(), new MethodInvoker(OpenSettings)));
+                }
+                else
+                {
+                    Notifier.yH(drive.__na1a1a4171fba2d832f2c1ac9() + (string)EncodedStrings.GetStringAt2068());
+                }
+            }
+        }
+
+        static void OpenSettings()
+        {
+            EventHub.me(typeof(SettingsForm), true);
+        }
+
+        ProcessInfo getHDD(string serial)
+        {
+            foreach (ProcessInfo hd in activeHDs)
+            {
+                if (serial == hd.__n7584a229c6b2ace6c0cc7f87)
+                    return hd;
+            }
+            return null;
+        }
+
+        public bool ExecuteOnTimeZero
+        {
+            get
+            {
+                return true;
+            }
+        }
+
+        public bool RunInThread
+        {
+            get
+            {
+                return false;
+            }
+        }
+
+       
+        #endregion
+
+        #region events
+        void OnRefreshed()
+        {
+            if (refreshed != null)
+                refreshed(this, EventArgs.Empty);
+        }
+        #endregion
+
+        public void HandleTaskNotice(TaskNotice e)
+        {
+            if (curNode == null) return;
+            if (e.__nffd560d182369b08a8b3ed35 == TaskState.TempHi)
+            {
+                Notifier.yH(curNode.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
+            }
+            RunChecks(curNode);
+        }
+    }
+}
