@@ -226,23 +226,23 @@ public class BorderlessForm : Form
         this.BackColor = AppInfo.FormBaseColor;
         this.ForeColor = AppInfo.BorderColor;
         // gestion des images
-        TitleLabel.BackgroundImage = ButtonImages.r();
+        TitleLabel.BackgroundImage = NorlaRia.Base.Bitmaps.BitmapManager.FormCaptionImage;
 
         TitleLabel.Text = this.Text;
 
-        CloseButton.SetEnterOverlay(ButtonImages.q());
-        CloseButton.SetLeaveOverlay(ButtonImages.p());
+        CloseButton.SetEnterOverlay(NorlaRia.Base.Bitmaps.BitmapManager.Close2);
+        CloseButton.SetLeaveOverlay(NorlaRia.Base.Bitmaps.BitmapManager.Close1);
         CloseButton.Click += new System.EventHandler(this.CloseWindow);
 
-        MinimizeButton.SetEnterOverlay(ButtonImages.o());
-        MinimizeButton.SetLeaveOverlay(ButtonImages.n());
+        MinimizeButton.SetEnterOverlay(NorlaRia.Base.Bitmaps.BitmapManager.Minimize2);
+        MinimizeButton.SetLeaveOverlay(NorlaRia.Base.Bitmaps.BitmapManager.Minimize1);
         MinimizeButton.Click += new System.EventHandler(this.minimizeButton_Click);
 
-        MaximizeButton.SetEnterOverlay(ButtonImages.k());
-        MaximizeButton.SetLeaveOverlay(ButtonImages.j());
+        MaximizeButton.SetEnterOverlay(NorlaRia.Base.Bitmaps.BitmapManager.ToTray2);
+        MaximizeButton.SetLeaveOverlay(NorlaRia.Base.Bitmaps.BitmapManager.ToTray1);
 
-        OptionsButton.SetEnterOverlay(ButtonImages.m());
-        OptionsButton.SetLeaveOverlay(ButtonImages.l());
+        OptionsButton.SetEnterOverlay(NorlaRia.Base.Bitmaps.BitmapManager.Help2);
+        OptionsButton.SetLeaveOverlay(NorlaRia.Base.Bitmaps.BitmapManager.Help1);
         OptionsButton.Click += new System.EventHandler(this.optionsButton_Click);
 
         Bitmap titleShadow = new Bitmap(18, 18);
@@ -276,9 +276,9 @@ public class BorderlessForm : Form
             LeftBorder.BackgroundImageLayout =
             BottomBorder.BackgroundImageLayout = ImageLayout.Stretch;
 
-        BottomBorder.BackgroundImage = ButtonImages.t();
-        LeftBorder.BackgroundImage = ButtonImages.i();
-        RightBorder.BackgroundImage = ButtonImages.h();
+        BottomBorder.BackgroundImage = NorlaRia.Base.Bitmaps.BitmapManager.CaptionImage;
+        LeftBorder.BackgroundImage = NorlaRia.Base.Bitmaps.BitmapManager.BaraVertical1;
+        RightBorder.BackgroundImage = NorlaRia.Base.Bitmaps.BitmapManager.BaraVertical2;
         RightBorder.Visible = LeftBorder.Visible = BottomBorder.Visible = false;
 
         ToolTip toolTip1 = new ToolTip();

@@ -36,7 +36,7 @@ public class ProgressBanner : UserControl
 		this.RunThread = new Thread(new ThreadStart(this.RunOperation));
 		this.RunThread.Priority = ThreadPriority.Highest;
 		this.RunThread.IsBackground = true;
-		this.ImageBackGround = ButtonImages.a(Module.Transform("", 8));
+		this.ImageBackGround = NorlaRia.Base.Bitmaps.BitmapManager.GetImage(Module.Transform("", 8));
 		this.ExpandWidth = this.ImageBackGround.Width;
 	}
 

@@ -4,7 +4,6 @@ using System.Security.Cryptography;
 using System.Timers;
 using System.Windows.Forms;
 
-namespace NorlaRia.Base;
 
 public class AppInfo
 {
