@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITweak
 Imports Microsoft.Win32
 
 Public Class BinaryRegistryWriter
@@ -28,4 +29,15 @@ Public Class BinaryRegistryWriter
 			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "", markedData, RegistryValueKind.Binary)
 		End If
 	End Sub
+
+	Private ReadOnly Property TweakName As String = BinaryKeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = BinaryValueName() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return IsBinaryEnabled()
+		End Get
+		Set(ByVal value As Boolean)
+			SetBinaryEnabled(value)
+		End Set
+	End Property
 End Class

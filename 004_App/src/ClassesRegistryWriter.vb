@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITweak
 Imports Microsoft.Win32
 
 Public Class ClassesRegistryWriter
@@ -40,4 +41,15 @@ Public Class ClassesRegistryWriter
 			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection", "SW", "", RegistryValueKind.String)
 		End If
 	End Sub
+
+	Private ReadOnly Property TweakName As String = ClassesKeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = ClassesValueName() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return IsClassesRegistered()
+		End Get
+		Set(ByVal value As Boolean)
+			SetClassesRegistered(value)
+		End Set
+	End Property
 End Class

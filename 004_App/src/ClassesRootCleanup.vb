@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.INamedStatusTweak
 Public Class ClassesRootCleanup
     Implements ITweak
 
@@ -22,4 +23,15 @@ Public Class ClassesRootCleanup
             RegistryHelper2.MoveSubKey(Microsoft.Win32.Registry.ClassesRoot, Decode("", 6), Decode("", 6))
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).GetName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).GetComment() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).GetStatus()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetStatus(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IPropertyTweak
 Imports Microsoft.Win32
 
 Public Class ClassesRootRegistrySetting
@@ -31,4 +32,13 @@ Public Class ClassesRootRegistrySetting
         End Set
     End Property
 
+
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).IsEnabled = value
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.INamedStatusTweak
 <Marker>
 Public Class ClassesRootToggle
     Implements ITweak
@@ -24,4 +25,15 @@ Public Class ClassesRootToggle
             RegistryHelper2.WriteValue(Microsoft.Win32.Registry.ClassesRoot, ResX("PowerToys_DisableAutoPlay_DisableAutoRunCDDVD_KeyPathb"), "", ResX("PowerToys_DisableAutoPlay_DisableAutoRunCDDVD_DriveTypeAll"), Microsoft.Win32.RegistryValueKind.String)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).GetName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).GetComment() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).GetStatus()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetStatus(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITitledTweak
 Imports Microsoft.Win32
 
 Public Class CurrentUserBinaryToggle
@@ -21,4 +22,15 @@ Public Class CurrentUserBinaryToggle
         RegistryHelper.BaseKey = Registry.CurrentUser
         RegistryHelper.ValueFlagHelper.SetFlagEnabled(Decode("", 6), Decode("", 6), value)
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Description() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IPropertyTweak
 Imports Microsoft.Win32
 
 Public Class CurrentUserDwordSetting
@@ -25,6 +26,15 @@ Public Class CurrentUserDwordSetting
             Else
                 RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\windows\CurrentVersion\Explorer\Advanced", "ShowDriveLettersFirst", 1, RegistryValueKind.DWord)
             End If
+        End Set
+    End Property
+
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).IsEnabled = value
         End Set
     End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITitledTweak
 Imports Microsoft.Win32
 
 Public Class CurrentUserDwordToggle2
@@ -22,4 +23,15 @@ Public Class CurrentUserDwordToggle2
             RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 15), Decode("", 15), 1, RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Description() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class

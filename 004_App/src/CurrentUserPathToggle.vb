@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.INamedStatusTweak
 Public Class CurrentUserPathToggle
     Inherits RegistryHelper
     Implements ITweak
@@ -19,4 +20,15 @@ Public Class CurrentUserPathToggle
         RegistryHelper.BaseKey = Microsoft.Win32.Registry.CurrentUser
         RegistryHelper.ValueFlagHelper.SetFlagEnabled(Decode("", 15), Decode("", 15), value)
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).GetName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).GetComment() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).GetStatus()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetStatus(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports IConfigSource = Tweaks.IStoredConfigSource
 Imports Microsoft.Win32
 
 Public Class CurrentUserSettings : Inherits RegistryHelper : Implements IConfigSource
@@ -43,4 +44,17 @@ Public Class CurrentUserSettings : Inherits RegistryHelper : Implements IConfigS
         End Get
     End Property
 
+    Private ReadOnly Property IntervalName As String = DirectCast(Me, IConfigSource).RegistryPath Implements NorlaRia.Interfaces.IIntervalSelecter.Name
+    Private ReadOnly Property IntervalDescription As String = DirectCast(Me, IConfigSource).DefaultValue Implements NorlaRia.Interfaces.IIntervalSelecter.Description
+    Private ReadOnly Property IntervalMax As Integer = DirectCast(Me, IConfigSource).MaxItemCount Implements NorlaRia.Interfaces.IIntervalSelecter.MaxVal
+    Private ReadOnly Property IntervalMin As Integer = DirectCast(Me, IConfigSource).MinItemCount Implements NorlaRia.Interfaces.IIntervalSelecter.MinVal
+    Private ReadOnly Property IntervalStep As Integer = DirectCast(Me, IConfigSource).DefaultItemCount Implements NorlaRia.Interfaces.IIntervalSelecter.Step
+    Private Property IntervalValue As Integer Implements NorlaRia.Interfaces.IIntervalSelecter.Value
+        Get
+            Return DirectCast(Me, IConfigSource).StoredValue
+        End Get
+        Set(ByVal value As Integer)
+            DirectCast(Me, IConfigSource).StoredValue = value
+        End Set
+    End Property
 End Class

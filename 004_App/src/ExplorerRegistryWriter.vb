@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITweak
 Imports Microsoft.Win32
 
 Public Class ExplorerRegistryWriter
@@ -24,4 +25,15 @@ Public Class ExplorerRegistryWriter
 		BaseKey = Registry.CurrentUser
 		ValueFlagHelper.SetFlagEnabled("Software\Microsoft\Windows\CurrentVersion\BackgroundAccessApplications", "", enable)
 	End Sub
+
+	Private ReadOnly Property TweakName As String = ExplorerKeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = ExplorerReserved() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return IsExplorerEnabled()
+		End Get
+		Set(ByVal value As Boolean)
+			SetExplorerEnabled(value)
+		End Set
+	End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.INamedStatusTweak
 Public Class CurrentUserToggle
     Inherits RegistryHelper
     Implements ITweak
@@ -19,6 +20,17 @@ Public Class CurrentUserToggle
         RegistryHelper.BaseKey = Microsoft.Win32.Registry.CurrentUser
         RegistryHelper.ValueFlagHelper.SetFlagEnabled(ResX("Explorer_DisableMyComputerVisitedHistory_Path"), Decode("", 1), value)
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).GetName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).GetComment() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).GetStatus()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetStatus(value)
+        End Set
+    End Property
 End Class
 
 Public Class DwordToggle
@@ -46,4 +58,15 @@ Public Class DwordToggle
                                        Decode("", 13), 1, Microsoft.Win32.RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).GetName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).GetComment() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).GetStatus()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetStatus(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.INamedStatusTweak
 Public Class FeatureFlagSetting
     Inherits RegistryHelper
     Implements ITweak
@@ -26,4 +27,15 @@ Public Class FeatureFlagSetting
         RegistryHelper.BaseKey = Microsoft.Win32.Registry.CurrentUser
         RegistryHelper.StringValueHelper.SetStringValue(Decode("", 14), Decode("", 14), Convert.ToInt32(value).ToString())
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).GetName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).GetComment() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).GetStatus()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetStatus(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IKeyedTweak
 Imports System.ServiceProcess
 Imports Microsoft.Win32
 
@@ -25,4 +26,15 @@ Public Class LocalMachineDwordToggle : Implements ITweak
     End Sub
 
 
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Key() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Name() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).Status()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).Execute(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IPropertyTweak
 Imports Microsoft.Win32
 
 Public Class LocalMachineFeatureSwitch
@@ -27,4 +28,13 @@ Public Class LocalMachineFeatureSwitch
         End Get
     End Property
 
+
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).IsEnabled = value
+        End Set
+    End Property
 End Class

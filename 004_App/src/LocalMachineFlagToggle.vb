@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITitledTweak
 Public Class LocalMachineFlagToggle
     Implements ITweak
 
@@ -20,4 +21,15 @@ Public Class LocalMachineFlagToggle
             RegistryHelper2.RunHiddenCommand(Decode("", 6))
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Description() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IValuePairTweak
 Imports Microsoft.Win32
 
 Public Class LocalMachineToggle
@@ -23,4 +24,15 @@ Public Class LocalMachineToggle
         ValueFlagHelper.SetFlagByPolicy(True, enc.regkey_controlpower, enc.regvalue_hiberfileenabled, value)
     End Sub
 
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).ValueName() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).AltValueName() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITweak
 Imports Microsoft.Win32
 
 Public Class MachineRegistryWriter
@@ -27,4 +28,15 @@ Public Class MachineRegistryWriter
 			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Multimedia\AllProtectedContent", "", 1, RegistryValueKind.DWord)
 		End If
 	End Sub
+
+	Private ReadOnly Property TweakName As String = MachineKeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = MachineReserved() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return IsMachineEnabled()
+		End Get
+		Set(ByVal value As Boolean)
+			SetMachineEnabled(value)
+		End Set
+	End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IKeyPathTweak
 Imports Microsoft.Win32
 
 Public Class MachineSettingToggle
@@ -25,4 +26,15 @@ Public Class MachineSettingToggle
         DwordValueHelper.WriteDwordValue(Decode("", 7), Decode("", 7), setting)
     End Sub
 
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).KeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).ValueName() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class

@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 
 <ComImport(), Guid("F8383852-FCD3-11D1-A6B9-006097DF5BD4"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)>
 Public Class NativeComClass
-    Implements NativeComBase, IComAutomation
+    Implements IComInvoke
 
     <MethodImpl(MethodImplOptions.PreserveSig Or MethodImplOptions.InternalCall)>
     Public Overridable Function GetCount() As Integer Implements IComInvoke.GetCount

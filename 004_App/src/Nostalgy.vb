@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IAppliedTweak
 Imports Microsoft.Win32
 
 Public Class LocalMachineFlagTweak
@@ -23,6 +24,17 @@ Public Class LocalMachineFlagTweak
             RegistryHelper2.WriteValue(Registry.LocalMachine, "", "ClassicShell", 1, RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Details Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsApplied()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class
 
 Public Class CurrentUserFlagTweak
@@ -48,6 +60,17 @@ Public Class CurrentUserFlagTweak
             RegistryHelper2.WriteValue(Registry.CurrentUser, "", "Start_PowerButtonAction", 1, RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Details Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsApplied()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class
 
 Public Class CurrentUserPolicyTweak
@@ -73,6 +96,17 @@ Public Class CurrentUserPolicyTweak
             RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Policies\Microsoft\Windows\Network Connections", "NC_NoNetSetup", 1, RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Details Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsApplied()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class
 
 Public Class CurrentUserDwordTweak
@@ -98,6 +132,17 @@ Public Class CurrentUserDwordTweak
             RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Policies\Microsoft\Windows NT\Printers", "PrintersAsFolder", 1, RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Details Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsApplied()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class
 
 Public Class DualHiveFlagTweak
@@ -131,4 +176,15 @@ Public Class DualHiveFlagTweak
             RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Policies\Microsoft\Windows\Control Panel\don't load", "Set Program Access and Defaults", 1, RegistryValueKind.DWord)
         End If
     End Sub
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Details Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).IsApplied()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).SetEnabled(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITweak
 Imports Microsoft.Win32
 
 Public Class ProfileRegistryWriter
@@ -21,4 +22,15 @@ Public Class ProfileRegistryWriter
 		BaseKey = Registry.CurrentUser
 		ValueStringHelper.WriteStringValue("", "", "", enable)
 	End Sub
+
+	Private ReadOnly Property TweakName As String = ProfileKeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = ProfileReserved() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return IsProfileEnabled()
+		End Get
+		Set(ByVal value As Boolean)
+			SetProfileEnabled(value)
+		End Set
+	End Property
 End Class

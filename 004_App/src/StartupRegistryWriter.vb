@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.ITweak
 Imports Microsoft.Win32
 
 Public Class StartupRegistryWriter
@@ -27,4 +28,15 @@ Public Class StartupRegistryWriter
 			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\PolicyManager\default\NewsAndInterests\AllowNewsAndInterests", "", 2, RegistryValueKind.DWord)
 		End If
 	End Sub
+
+	Private ReadOnly Property TweakName As String = StartupKeyPath() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = StartupValueName() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return IsStartupEnabled()
+		End Get
+		Set(ByVal value As Boolean)
+			SetStartupEnabled(value)
+		End Set
+	End Property
 End Class

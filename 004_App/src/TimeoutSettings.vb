@@ -1,3 +1,4 @@
+Imports IConfigSource = Tweaks.ILimitConfigSource
 Public Class TimeoutSettings
     Inherits RegistryHelper
     Implements IConfigSource
@@ -38,4 +39,17 @@ Public Class TimeoutSettings
     Public Function GetDefaultLimit() As Integer Implements IConfigSource.GetDefault
         Return 2000
     End Function
+    Private ReadOnly Property IntervalName As String = DirectCast(Me, IConfigSource).GetName() Implements NorlaRia.Interfaces.IIntervalSelecter.Name
+    Private ReadOnly Property IntervalDescription As String = DirectCast(Me, IConfigSource).GetComment() Implements NorlaRia.Interfaces.IIntervalSelecter.Description
+    Private ReadOnly Property IntervalMax As Integer = DirectCast(Me, IConfigSource).GetMaximum() Implements NorlaRia.Interfaces.IIntervalSelecter.MaxVal
+    Private ReadOnly Property IntervalMin As Integer = DirectCast(Me, IConfigSource).GetMinimum() Implements NorlaRia.Interfaces.IIntervalSelecter.MinVal
+    Private ReadOnly Property IntervalStep As Integer = DirectCast(Me, IConfigSource).GetDefault() Implements NorlaRia.Interfaces.IIntervalSelecter.Step
+    Private Property IntervalValue As Integer Implements NorlaRia.Interfaces.IIntervalSelecter.Value
+        Get
+            Return DirectCast(Me, IConfigSource).GetValue()
+        End Get
+        Set(ByVal value As Integer)
+            DirectCast(Me, IConfigSource).SetValue(value)
+        End Set
+    End Property
 End Class

@@ -28,7 +28,7 @@ Public Class ToolEntry
     ''' Returns the Product Name of the Utility
     ''' </summary>
     ''' <returns>String</returns>
-    Public ReadOnly Property Name As String
+    Public ReadOnly Property Name As String Implements ComparableItem.Name
         Get
             Return _name
         End Get
@@ -38,7 +38,7 @@ Public Class ToolEntry
     ''' Gets the Description of the utility item
     ''' </summary>
     ''' <returns>String</returns>
-    Public ReadOnly Property Description As String
+    Public ReadOnly Property Description As String Implements ComparableItem.Description
         Get
             Return _description
         End Get
@@ -48,7 +48,7 @@ Public Class ToolEntry
     ''' Gets the icon from the Utility
     ''' </summary>
     ''' <returns>Icon</returns>
-    Public ReadOnly Property Icon As System.Drawing.Icon
+    Public ReadOnly Property Icon As System.Drawing.Icon Implements ComparableItem.Icon
         Get
             Return _icon
         End Get
@@ -63,7 +63,7 @@ Public Class ToolEntry
     ''' <summary>
     ''' Starts the utility
     ''' </summary>
-    Public Sub Launch()
+    Public Sub Launch() Implements ComparableItem.Launch
         Try
             If _isConsole Then
                 Process.Start("", _params)

@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IStateTweak
 Imports Microsoft.Win32
 
 Public Class UserPolicyToggleC
@@ -35,5 +36,16 @@ Public Class UserPolicyToggleC
 		Get
 			Return Nothing
 		End Get
+	End Property
+
+	Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Title Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+	Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Description Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+	Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+		Get
+			Return DirectCast(Me, ITweak).IsEnabled
+		End Get
+		Set(ByVal value As Boolean)
+			DirectCast(Me, ITweak).ApplyState = value
+		End Set
 	End Property
 End Class

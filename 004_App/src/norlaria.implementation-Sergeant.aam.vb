@@ -1,3 +1,4 @@
+Imports ITweak = Tweaks.IKeyedTweak
 Imports System.ServiceProcess
 Imports Microsoft.Win32
 
@@ -24,4 +25,15 @@ Public Class CurrentUserDwordToggle : Implements ITweak
         End If
     End Sub
 
+
+    Private ReadOnly Property TweakName As String = DirectCast(Me, ITweak).Key() Implements NorlaRia.Interfaces.IBooleanTweaker.Name
+    Private ReadOnly Property TweakDescription As String = DirectCast(Me, ITweak).Name() Implements NorlaRia.Interfaces.IBooleanTweaker.Description
+    Private Property TweakValue As Boolean Implements NorlaRia.Interfaces.IBooleanTweaker.Value
+        Get
+            Return DirectCast(Me, ITweak).Status()
+        End Get
+        Set(ByVal value As Boolean)
+            DirectCast(Me, ITweak).Execute(value)
+        End Set
+    End Property
 End Class

@@ -1,3 +1,4 @@
+Imports IConfigSource = Tweaks.IKeyedConfigSource
 Imports System.ServiceProcess
 Imports Microsoft.Win32
 
@@ -31,4 +32,17 @@ Public Class RegistryTimeoutSettings : Implements IConfigSource
         Return 2000
     End Function
 
+    Private ReadOnly Property IntervalName As String = DirectCast(Me, IConfigSource).Key() Implements NorlaRia.Interfaces.IIntervalSelecter.Name
+    Private ReadOnly Property IntervalDescription As String = DirectCast(Me, IConfigSource).Name() Implements NorlaRia.Interfaces.IIntervalSelecter.Description
+    Private ReadOnly Property IntervalMax As Integer = DirectCast(Me, IConfigSource).GetMax() Implements NorlaRia.Interfaces.IIntervalSelecter.MaxVal
+    Private ReadOnly Property IntervalMin As Integer = DirectCast(Me, IConfigSource).GetSmallChange() Implements NorlaRia.Interfaces.IIntervalSelecter.MinVal
+    Private ReadOnly Property IntervalStep As Integer = DirectCast(Me, IConfigSource).GetMediumChange() Implements NorlaRia.Interfaces.IIntervalSelecter.Step
+    Private Property IntervalValue As Integer Implements NorlaRia.Interfaces.IIntervalSelecter.Value
+        Get
+            Return DirectCast(Me, IConfigSource).Status()
+        End Get
+        Set(ByVal value As Integer)
+            DirectCast(Me, IConfigSource).Execute(value)
+        End Set
+    End Property
 End Class
