@@ -7,7 +7,7 @@ namespace Desktop
     /// </summary>
     public class CreateLockComputer: ShortcutTweak
     {
-        public virtual string Title
+        public override string Title
         {
             get { return "Lock Computer"; }
         }
@@ -16,7 +16,7 @@ namespace Desktop
         /// Every shortcut entry here returns string.Empty, never null, so callers get an empty
         /// string rather than a description.
         /// </summary>
-        public virtual string Description
+        public override string Description
         {
             get { return string.Empty; }
         }
@@ -26,12 +26,12 @@ namespace Desktop
 
     public class CreateLogOff: ShortcutTweak
     {
-        public virtual string Title
+        public override string Title
         {
             get { return "Log Off Computer"; }
         }
 
-        public virtual string Description
+        public override string Description
         {
             get { return string.Empty; }
         }
@@ -40,12 +40,12 @@ namespace Desktop
 
     public class CreateRestart: ShortcutTweak
     {
-        public virtual string Title
+        public override string Title
         {
             get { return "Restart Computer"; }
         }
 
-        public virtual string Description
+        public override string Description
         {
             get { return string.Empty; }
         }
@@ -57,12 +57,12 @@ namespace Desktop
     /// </summary>
     public class CreateShutdown: ShortcutTweak
     {
-        public virtual string Title
+        public override string Title
         {
             get { return "Turn Off Computer"; }
         }
 
-        public virtual string Description
+        public override string Description
         {
             get { return string.Empty; }
         }
@@ -71,12 +71,12 @@ namespace Desktop
 
     public class CreateSystemProperties: ShortcutTweak
     {
-        public virtual string Title
+        public override string Title
         {
             get { return "System Properties"; }
         }
 
-        public virtual string Description
+        public override string Description
         {
             get { return string.Empty; }
         }

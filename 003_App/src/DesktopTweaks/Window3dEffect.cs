@@ -9,13 +9,13 @@ namespace DesktopTweaks
     /// </summary>
     public class Window3dEffect : DesktopTweak
     {
-        public virtual string Title
+        public override string Title
         {
             get { return "Inverse windows 3D effect"; }
         }
 
 
-        public virtual string Description
+        public override string Description
         {
             get { return string.Empty; }
         }
