@@ -12,6 +12,15 @@ namespace HDDLib
 		public List<DetailedSmartInfo> detailedSmartInfo;
 		private unsafe void* monitor;
 
+		/// <summary>
+		/// Allocates and constructs the native monitor, as the DriveInventory twin does.
+		/// </summary>
+		public unsafe HDDMonitorWrapper()
+		{
+			this.detailedSmartInfo = new List<DetailedSmartInfo>();
+			this.monitor = Module1.hc((HDDLib.HDDMonitor*) Module1.ka(0x39E5C9));
+		}
+
 		// Methods
 		private unsafe void DeleteMonitor()
 		{
@@ -71,6 +80,22 @@ namespace HDDLib
 				float f = *(((float*) (((byte*) this.Monitor) + 13)));
 				return f;
 			}
+		}
+
+		/// <summary>
+		/// Number of drives the native monitor found at the last Refresh.
+		/// </summary>
+		public unsafe int HddCount
+		{
+			get { return Module1.HddCount(this.Monitor); }
+		}
+
+		/// <summary>
+		/// Makes drive <paramref name="hdd"/> the one that the reading properties describe.
+		/// </summary>
+		public unsafe void SelectHdd(int hdd)
+		{
+			Module1.SelectHdd(this.Monitor, hdd);
 		}
 
 		[return: MarshalAs(UnmanagedType.U1)]
