@@ -4,6 +4,7 @@ using Microsoft.Win32;
 using v;
 using E;
 using __n5feceb66ffc86f38d952786c;
+using NorlaRia.Interfaces;
 
 namespace Behavior
 {
@@ -14,6 +15,9 @@ namespace Behavior
 	[RegistryBacked]
 	public class ComparedStringSetting : RegistryAccessBase, IRegistryOption
 	{
+		string IBooleanTweaker.Name => Label();
+		string IBooleanTweaker.Description => Description();
+		bool IBooleanTweaker.Value { get => IsEnabled(); set => SetEnabled(value); }
 		
 		public string Label()
 		{

@@ -2,11 +2,15 @@ using aa;
 using Microsoft.Win32;
 using v;
 using __n5feceb66ffc86f38d952786c;
+using NorlaRia.Interfaces;
 
 namespace LocalMachineTweaks
 {
 	public class MachineFlagPairSetting : RegistryAccessBase, IRegistryOption
 	{
+		string IBooleanTweaker.Name => Label();
+		string IBooleanTweaker.Description => Description();
+		bool IBooleanTweaker.Value { get => IsEnabled(); set => SetEnabled(value); }
 		
 		public string Label()
 		{

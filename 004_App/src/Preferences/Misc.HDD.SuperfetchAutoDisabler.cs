@@ -2,6 +2,7 @@ using System;
 using Microsoft.Win32;
 using v;
 using __n5feceb66ffc86f38d952786c;
+using NorlaRia.Interfaces;
 
 namespace Preferences
 {
@@ -44,6 +45,9 @@ namespace Preferences
 		
 		private class DwordOneSetting : IRegistryOption
 		{
+			string IBooleanTweaker.Name => Label();
+			string IBooleanTweaker.Description => Description();
+			bool IBooleanTweaker.Value { get => IsEnabled(); set => SetEnabled(value); }
 			
 			public string Label()
 			{
@@ -86,6 +90,9 @@ namespace Preferences
 		
 		private class DwordTwoSetting : IRegistryOption
 		{
+			string IBooleanTweaker.Name => Label();
+			string IBooleanTweaker.Description => Description();
+			bool IBooleanTweaker.Value { get => IsEnabled(); set => SetEnabled(value); }
 			
 			public string Label()
 			{
@@ -122,6 +129,9 @@ namespace Preferences
 		
 		private class DwordZeroSetting : IRegistryOption
 		{
+			string IBooleanTweaker.Name => Label();
+			string IBooleanTweaker.Description => Description();
+			bool IBooleanTweaker.Value { get => IsEnabled(); set => SetEnabled(value); }
 			
 			public string Label()
 			{

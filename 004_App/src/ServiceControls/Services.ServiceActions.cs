@@ -1,6 +1,7 @@
 using D;
 using v;
 using __n5feceb66ffc86f38d952786c;
+using NorlaRia.Interfaces;
 
 namespace ServiceControls
 {
@@ -9,6 +10,9 @@ namespace ServiceControls
 	/// </summary>
 	public class ServiceStopAction : ITask
 	{
+		string IProgramsLauncher.Name => Label();
+		string IProgramsLauncher.Description => Description();
+		void IProgramsLauncher.Launch() => RunAction();
 		
 		public string Label()
 		{
@@ -31,6 +35,9 @@ namespace ServiceControls
 	/// </summary>
 	public class ServiceStartAction : ITask
 	{
+		string IProgramsLauncher.Name => Label();
+		string IProgramsLauncher.Description => Description();
+		void IProgramsLauncher.Launch() => RunAction();
 		
 		public string Label()
 		{

@@ -3,11 +3,18 @@ using aa;
 using Microsoft.Win32;
 using v;
 using __n5feceb66ffc86f38d952786c;
+using NorlaRia.Interfaces;
 
 namespace ThrottleTweaks
 {
 	public class ThrottleLimitSetting : RegistryAccessBase, IIntervalSetting
 	{
+		string IIntervalSelecter.Name => Label();
+		string IIntervalSelecter.Description => Description();
+		int IIntervalSelecter.Value { get => ThrottleValue(); set => SetThrottleValue(value); }
+		int IIntervalSelecter.MaxVal => HighValue();
+		int IIntervalSelecter.MinVal => LowValue();
+		int IIntervalSelecter.Step => MediumValue();
 		
 		public string Label()
 		{

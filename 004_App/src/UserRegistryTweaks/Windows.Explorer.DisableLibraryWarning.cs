@@ -2,6 +2,7 @@ using aa;
 using Microsoft.Win32;
 using v;
 using __n5feceb66ffc86f38d952786c;
+using NorlaRia.Interfaces;
 
 namespace UserRegistryTweaks
 {
@@ -11,6 +12,9 @@ namespace UserRegistryTweaks
 	/// </summary>
 	public class UserFlagSettingTwo : RegistryAccessBase, IRegistryOption
 	{
+		string IBooleanTweaker.Name => Label();
+		string IBooleanTweaker.Description => Description();
+		bool IBooleanTweaker.Value { get => IsEnabled(); set => SetEnabled(value); }
 		
 		public string Label()
 		{

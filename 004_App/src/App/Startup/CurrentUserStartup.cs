@@ -1,9 +1,13 @@
 using Microsoft.Win32;
+using NorlaRia.Interfaces;
 
 namespace App.Startup
 {
     public class CurrentUserStartup : RegistryToggle, IStartupEntry
     {
+        string IBooleanTweaker.Name => ValueName();
+        string IBooleanTweaker.Description => DefaultValue();
+        bool IBooleanTweaker.Value { get => GetEnabled(); set => SetEnabled(value); }
         public string ValueName()
         {
             return RegistryNames.rt();

@@ -1,9 +1,13 @@
 using Microsoft.Win32;
+using NorlaRia.Interfaces;
 
 namespace App.Startup
 {
     public class SecondaryStartup : RegistryToggle, IStartupEntry
     {
+        string IBooleanTweaker.Name => AltValueName();
+        string IBooleanTweaker.Description => AltDefaultValue();
+        bool IBooleanTweaker.Value { get => GetAltEnabled(); set => SetAltEnabled(value); }
         public string AltValueName()
         {
             return RegistryNames.rr();
