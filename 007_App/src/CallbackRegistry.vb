@@ -2,17 +2,17 @@
 Public Module CallbackRegistry
 
     ' Fields
-    Private _handlers As New List(Of Handler)
-    Private _commands As New List(Of Command)
+    Private _handlers As New List(Of IRestorable)
+    Private _commands As New List(Of ISaveable)
 
     ' Methods
-    Public Sub Register(ByVal handler As Handler)
+    Public Sub Register(ByVal handler As IRestorable)
 
         _handlers.Add(handler)
 
     End Sub
 
-    Public Sub Register(ByVal command As Command)
+    Public Sub Register(ByVal command As ISaveable)
 
         _commands.Add(command)
 
@@ -22,8 +22,8 @@ Public Module CallbackRegistry
 
         For Each op In _handlers
             Try
-                If op.IsPending Then
-                    op.Complete()
+                If op.IsModified() Then
+                    op.Restore()
                 End If
             Catch e As Exception
                 ErrorLogger.Log(e)
@@ -35,7 +35,7 @@ Public Module CallbackRegistry
     Public Sub InvokeCommands()
 
         For Each op In _commands
-            op.Execute()
+            op.Save()
         Next
 
     End Sub
@@ -44,7 +44,7 @@ Public Module CallbackRegistry
 
         For Each op In _handlers
             Try
-                If op.IsPending Then
+                If op.IsModified() Then
                     Return True
                 End If
             Catch e As Exception

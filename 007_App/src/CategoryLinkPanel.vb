@@ -1,5 +1,5 @@
 Public Class CategoryLinkPanel : Inherits UserControl
-    Implements Handler
+    Implements IRestorable
 
     Private ToolTip1 As New ToolTip
 
@@ -13,12 +13,12 @@ Public Class CategoryLinkPanel : Inherits UserControl
         CallbackRegistry.Register(Me)
     End Sub
 
-    Private mGroup As IPathProvider
+    Private mGroup As ISelectTweaker
     Private currentLabels As List(Of LinkLabel)
-    Private CheckedSubTweak As ButtonStyle
+    Private CheckedSubTweak As IBooleanTweaker
     Private wasClicked As Boolean
 
-    Public Sub SetGroup(ByVal value As IPathProvider)
+    Public Sub SetGroup(ByVal value As ISelectTweaker)
         Try
             SingleChoiceLabel.Text = Nothing
             mGroup = value
@@ -28,22 +28,22 @@ Public Class CategoryLinkPanel : Inherits UserControl
                 Exit Sub
             End If
 
-            Me.Enabled = Not ItemValidator.a(mGroup)
+            Me.Enabled = Not VistaOnlyAttribute.IsDisabled(mGroup)
 
-            SingleChoiceLabel.Text = mGroup.a()
+            SingleChoiceLabel.Text = mGroup.Name
 
-            For Each subTweak As ButtonStyle In mGroup.b()
+            For Each subTweak As IBooleanTweaker In mGroup.Values
                 Dim newlabel As New LinkLabel
                 newlabel.AutoSize = True
                 newlabel.LinkColor = Theme.t
                 newlabel.Tag = subTweak
-                ToolTip1.SetToolTip(newlabel, subTweak.r())
+                ToolTip1.SetToolTip(newlabel, subTweak.Description)
                 AddHandler newlabel.LinkClicked, AddressOf activateLabel
                 currentLabels.Add(newlabel)
             Next
 
-            AdditionalLabel.Visible = mGroup.b().Length = 0
-            FlowLayoutPanel1.Visible = mGroup.b().Length > 0
+            AdditionalLabel.Visible = mGroup.Values.Length = 0
+            FlowLayoutPanel1.Visible = mGroup.Values.Length > 0
             CheckedSubTweak = LinkLabelConnectivity()
 
             FlowLayoutPanel1.Controls.Clear()
@@ -53,13 +53,13 @@ Public Class CategoryLinkPanel : Inherits UserControl
         End Try
     End Sub
 
-    Public Function GetGroup() As IPathProvider
+    Public Function GetGroup() As ISelectTweaker
         Return mGroup
     End Function
 
-    Public Function FindFirstActiveEntry() As ButtonStyle
-        For Each entry As ButtonStyle In GetGroup().b()
-            If entry.o() Then Return entry
+    Public Function FindFirstActiveEntry() As IBooleanTweaker
+        For Each entry As IBooleanTweaker In GetGroup().Values
+            If entry.Value Then Return entry
         Next
 
         Return Nothing
@@ -69,27 +69,27 @@ Public Class CategoryLinkPanel : Inherits UserControl
         Try
             wasClicked = True
             Dim link As LinkLabel = sender
-            Dim currentTweak As ButtonStyle = link.Tag
-            currentTweak.p(True)
+            Dim currentTweak As IBooleanTweaker = link.Tag
+            currentTweak.Value = True
             LinkLabelConnectivity()
         Catch ex As Exception
             ErrorLogger.b(ex)
         End Try
     End Sub
 
-    Private Function LinkLabelConnectivity() As ButtonStyle
-        Dim appliedTweak As ButtonStyle = Nothing
+    Private Function LinkLabelConnectivity() As IBooleanTweaker
+        Dim appliedTweak As IBooleanTweaker = Nothing
 
         Dim uncheckedLink As LinkLabel
         For Each uncheckedLink In currentLabels
-            Dim currentTweak As ButtonStyle = uncheckedLink.Tag
+            Dim currentTweak As IBooleanTweaker = uncheckedLink.Tag
             Dim oldstate As Boolean = False
             Try
-                oldstate = currentTweak.o()
+                oldstate = currentTweak.Value
             Catch ex As Exception
                 ErrorLogger.a(ex)
             End Try
-            uncheckedLink.Text = currentTweak.q()
+            uncheckedLink.Text = currentTweak.Name
             If Not oldstate Then
                 uncheckedLink.Font = New Font(uncheckedLink.Font, FontStyle.Regular)
                 uncheckedLink.LinkColor = Theme.t
@@ -105,15 +105,15 @@ Public Class CategoryLinkPanel : Inherits UserControl
         Return appliedTweak
     End Function
 
-    Public Function GetLinkClicked() As Boolean Implements Handler.a
+    Public Function GetLinkClicked() As Boolean Implements IRestorable.IsModified
         Return wasClicked
     End Function
 
-    Public Sub ClearSelection() Implements Handler.b
-        CheckedSubTweak.p(True)
+    Public Sub ClearSelection() Implements IRestorable.Restore
+        CheckedSubTweak.Value = True
     End Sub
 
-    Public Sub UpdateLinks()
+    Public Sub UpdateLinks() Implements IRestorable.RefreshValue
         LinkLabelConnectivity()
     End Sub
 End Class

@@ -1,5 +1,5 @@
 Public Class FolderPathControl
-    Implements Handler
+    Implements IRestorable
 
 
     Public Sub New()
@@ -46,7 +46,7 @@ Public Class FolderPathControl
             If dlgFind.ShowDialog() <> DialogResult.OK Then Return
 
             Me._bReadBack = True
-            If Not (Me._sensor Is Nothing) Then Me._sensor.SetPath(dlgFind.SelectedPath)
+            If Not (Me._sensor Is Nothing) Then Me._sensor.Value = dlgFind.SelectedPath
 
             SelectedPath = dlgFind.SelectedPath
 
@@ -55,18 +55,18 @@ Public Class FolderPathControl
             ErrorLogger.HandleException(ex)
         End Try
     End Sub
-    Private _sensor As FormSource
-    Public WriteOnly Property Model() As FormSource
-        Set(ByVal value As FormSource)
+    Private _sensor As IFolderTweaker
+    Public WriteOnly Property Model() As IFolderTweaker
+        Set(ByVal value As IFolderTweaker)
             Me._sensor = value
             If value Is Nothing Then Return
-            Me.Enabled = Not ItemValidator.IsNull(Me._sensor)
+            Me.Enabled = Not VistaOnlyAttribute.IsDisabled(Me._sensor)
             Try
-                Me.LabelText = Me._sensor.GetDescriptor
-                Dim spath As String = Me._sensor.GetPath
+                Me.LabelText = Me._sensor.Name
+                Dim spath As String = Me._sensor.Value
                 Me.SelectedPath = spath
                 Me._nReadBack = spath
-                Me._ToolTips.SetToolTip(Me, Me._sensor.GetDescription)
+                Me._ToolTips.SetToolTip(Me, Me._sensor.Description)
             Catch ex As System.Exception
                 ErrorLogger.HandleException(ex)
             End Try
@@ -79,18 +79,18 @@ Public Class FolderPathControl
         Return Me._bReadBack
     End Function
 
-    Private Function Applyable() As Boolean Implements Handler.Applyable
+    Private Function Applyable() As Boolean Implements IRestorable.IsModified
         Return Me.IsDirty
     End Function
 
-    Public Sub SavePath()
-        Me._sensor.SetPath(Me._nReadBack)
+    Public Sub SavePath() Implements IRestorable.Restore
+        Me._sensor.Value = Me._nReadBack
     End Sub
 
-    Public Sub LoadPath()
+    Public Sub LoadPath() Implements IRestorable.RefreshValue
         If Me._sensor Is Nothing Then Return
 
-        SelectedPath = Me._sensor.GetPath
+        SelectedPath = Me._sensor.Value
     End Sub
 
 End Class

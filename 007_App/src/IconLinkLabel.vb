@@ -1,6 +1,6 @@
 Partial Public Class IconLinkLabel
 
-   Private m_LinkAction As ElementSource
+   Private m_LinkAction As IProgramsLauncher
 
    Private m_ToolTip As ToolTip
 
@@ -29,7 +29,7 @@ Partial Public Class IconLinkLabel
 
    End Sub
 
-   Public ReadOnly Property LinkAction() As ElementSource
+   Public ReadOnly Property LinkAction() As IProgramsLauncher
       Get
          Return m_LinkAction
       End Get
@@ -69,8 +69,26 @@ Partial Public Class IconLinkLabel
       End If
    End Sub
 
+   Public WriteOnly Property Source() As IProgramsLauncher
+      Set(ByVal value As IProgramsLauncher)
+         m_LinkAction = value
+         Me.Text = value.Name
+         m_ToolTip.SetToolTip(Me, value.Description)
+         If TypeOf value Is IProgramsLauncherIcon Then Me.Icon = CType(value, IProgramsLauncherIcon).Icon
+      End Set
+   End Property
+
+   Private Sub IconLinkLabel_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
+      RaiseEvent Clicked(Me, EventArgs.Empty)
+      Try
+         RunLinkAction()
+      Catch ex As Exception
+         ErrorLogger.HandleException(ex)
+      End Try
+   End Sub
+
    Private Sub RunLinkAction()
-      m_LinkAction.m()
+      m_LinkAction.Launch()
    End Sub
 
 End Class

@@ -1,6 +1,6 @@
 Partial Public Class LinkListPanel2
     Inherits System.Windows.Forms.UserControl
-    Implements Handler
+    Implements IRestorable
 
 
 #Region "Поля"
@@ -8,7 +8,7 @@ Partial Public Class LinkListPanel2
     ''' <summary>
     '''     Объект настройки
     ''' </summary>
-    Private _source As DisplayOptions
+    Private _source As IIntervalSelecter
 
     ''' <summary>
     '''     Список лэйблов
@@ -47,8 +47,8 @@ Partial Public Class LinkListPanel2
     ''' <summary>
     '''     Объект настройки
     ''' </summary>
-    Public WriteOnly Property Source() As DisplayOptions
-        Set(ByVal value As DisplayOptions)
+    Public WriteOnly Property Source() As IIntervalSelecter
+        Set(ByVal value As IIntervalSelecter)
 
             Try
                 Me.Title.Text = Nothing
@@ -57,14 +57,14 @@ Partial Public Class LinkListPanel2
 
                 Dim li_ToolTip As New ToolTip()
                 If Not _source Is Nothing Then
-                    Me.Enabled = Not ItemValidator.IsLocked(_source)
+                    Me.Enabled = Not VistaOnlyAttribute.IsDisabled(_source)
                     Me.UpdateCurrentState(_source)
-                    Me.Title.Text = _source.GetTitle()
+                    Me.Title.Text = _source.Name
 
 
-                    m = _source.StartOption
+                    m = _source.MinVal
 
-                    While m <= _source.NumOptions
+                    While m <= _source.MaxVal
                         Dim LinkLabel As New System.Windows.Forms.LinkLabel()
                         LinkLabel.LinkColor = Theme.LinkColor
                         LinkLabel.AutoSize = True
@@ -73,10 +73,10 @@ Partial Public Class LinkListPanel2
 
                         LinkLabel.Text = m.ToString()
                         AddHandler LinkLabel.LinkClicked, AddressOf Me.LinkLabel_LinkClicked
-                        li_ToolTip.SetToolTip(LinkLabel, _source.Comment)
+                        li_ToolTip.SetToolTip(LinkLabel, _source.Description)
                         Me._linkLabels.Add(LinkLabel)
                         Me.ViewLine.Controls.Add(LinkLabel)
-                        m = m + _source.Speed
+                        m = m + _source.Step
 
                     End While
 
@@ -93,9 +93,9 @@ Partial Public Class LinkListPanel2
 
     End Property
 
-    Private Sub UpdateCurrentState(ByVal options As DisplayOptions)
+    Private Sub UpdateCurrentState(ByVal options As IIntervalSelecter)
         Try
-            _initialOption = options.NumOption
+            _initialOption = options.Value
 
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -109,7 +109,7 @@ Partial Public Class LinkListPanel2
     Private Sub LinkLabel_LinkClicked(ByVal objj_Sender As Object, ByVal k_LinkClickedEventArgs As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
             Me._changed = True
-            Me._source.NumOption = CInt(CType(objj_Sender, System.Windows.Forms.LinkLabel).Tag)
+            Me._source.Value = CInt(CType(objj_Sender, System.Windows.Forms.LinkLabel).Tag)
             ' выделяем текущую ссылку
             Me.ChooseOption()
         Catch ex As Exception
@@ -127,13 +127,13 @@ Partial Public Class LinkListPanel2
 
 
         Try
-            li_Current = Me._source.NumOption
+            li_Current = Me._source.Value
 
             For Each li_LinkLabel In Me._linkLabels
 
                 li_LinkLabel.Text = li_LinkLabel.Tag.ToString()
 
-                If Math.Abs(li_Current - Convert.ToInt32(li_LinkLabel.Tag)) < Me._source.Speed \ 2 OrElse li_Current - Convert.ToInt32(li_LinkLabel.Tag) = Me._source.Speed \ 2 Then
+                If Math.Abs(li_Current - Convert.ToInt32(li_LinkLabel.Tag)) < Me._source.Step \ 2 OrElse li_Current - Convert.ToInt32(li_LinkLabel.Tag) = Me._source.Step \ 2 Then
                     With li_LinkLabel
                         .Font = New System.Drawing.Font(.Font, System.Drawing.FontStyle.Bold)
                         .LinkColor = System.Drawing.Color.Red
@@ -160,20 +160,20 @@ Partial Public Class LinkListPanel2
 
 #Region "Методы"
 
-    Public Function IsChanged() As Boolean Implements Handler.Missed
+    Public Function IsChanged() As Boolean Implements IRestorable.IsModified
         Return Me._changed
 
     End Function
 
-    Public Sub CommitSelection() Implements Handler.Default
-        Me._source.NumOption = Me._initialOption
+    Public Sub CommitSelection() Implements IRestorable.Restore
+        Me._source.Value = Me._initialOption
 
     End Sub
 
     ''' <summary>
     '''     Обновить состояние
     ''' </summary>
-    Public Sub RefreshLinks()
+    Public Sub RefreshLinks() Implements IRestorable.RefreshValue
         Me.ChooseOption()
     End Sub
 

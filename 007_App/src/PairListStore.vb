@@ -18,7 +18,7 @@ Public Module PairListStore
             If (markedList Is Nothing) Then
                 Using sr As IO.StreamReader = New IO.StreamReader(Environment.GetEnvironmentVariable("appdata") & [Module].Decode("", 3) & "\"c & "norlaria.mark")
                     Dim s As String = sr.ReadToEnd()
-                    markedList = CType(JsonSerializer.a(s), List(Of String))
+                    markedList = CType(Base64Serializer.Deserialize(s), List(Of String))
                 End Using
             End If
         Catch ex As Exception
@@ -31,7 +31,7 @@ Public Module PairListStore
         Try
             If markedList IsNot Nothing AndAlso modified Then
                 Using sw As IO.StreamWriter = New IO.StreamWriter(Environment.GetEnvironmentVariable("appdata") & [Module].Decode("", 11) & "\"c & "norlaria.mark")
-                    sw.Write(JsonSerializer.a(markedList))
+                    sw.Write(Base64Serializer.Serialize(markedList))
                 End Using
                 markedList = Nothing
             End If

@@ -487,7 +487,7 @@ Public Class ProgramScanner
         GetSubFiles(StartMenuPath, True, Decode("", 4))
         CommonStartMenuPath = Environment.ExpandEnvironmentVariables(Decode("", 4)) & Decode("", 4)
         GetSubFiles(CommonStartMenuPath, False, Decode("", 4))
-        Return BadFileSystemList
+        Return If(BadFileSystemList, New String() {})
     End Function
 
     Public Sub New()

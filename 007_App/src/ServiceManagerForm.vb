@@ -63,6 +63,12 @@ Partial Public Class ServiceManagerForm
 
     End Sub
 
+    ' Adds the columns that the output and details boxes show: the service type and the services it depends on.
+    Private Sub UpdateCurrentItem()
+        _currentItem.SubItems.Add(_currentService.ServiceType.ToString())
+        _currentItem.SubItems.Add(String.Join(", ", _currentService.ServicesDependedOn.Select(Function(s) s.DisplayName)))
+    End Sub
+
     <DebuggerStepThrough()> _
     Private Sub StartClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ResumeButton.Click
         LaunchServiceConsole()

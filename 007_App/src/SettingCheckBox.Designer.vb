@@ -1,5 +1,5 @@
 Partial Class SettingCheckBox
-    Inherits CheckBaseControl
+    Inherits FlatCheckBox
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then

@@ -1,7 +1,7 @@
 Imports System.Threading
 
 Public Class SettingCheckBox
-    Implements Handler
+    Implements IRestorable
 
 
     Sub New()
@@ -25,7 +25,7 @@ Public Class SettingCheckBox
         If Not (Me._sensor Is Nothing) Then
             Me._bIgnoreStartUp = True
             Try
-                Me._sensor.IsSelected = MyClass.Checked
+                Me._sensor.Value = MyClass.Checked
             Catch ex As System.Exception
                 ErrorLogger.HandleException(ex)
             End Try
@@ -33,16 +33,16 @@ Public Class SettingCheckBox
         Me._bIgnoreCheckedChangedEvent = False
     End Sub
 
-    Private _sensor As ButtonStyle
-    Public Property Setting() As ButtonStyle
+    Private _sensor As IBooleanTweaker
+    Public Property Setting() As IBooleanTweaker
         Get
             Return Me._sensor
         End Get
-        Set(ByVal value As ButtonStyle)
+        Set(ByVal value As IBooleanTweaker)
             Me._sensor = value
             If Me._sensor Is Nothing Then Return
 
-            Me.Enabled = Not ItemValidator.IsNull(Me._sensor)
+            Me.Enabled = Not VistaOnlyAttribute.IsDisabled(Me._sensor)
 
             If Not Me._release Then
                 RefreshValueFromSensor(Nothing)
@@ -55,7 +55,7 @@ Public Class SettingCheckBox
 
     Public Sub LoadFromSetting()
         Me._bIgnoreCheckedChangedEvent = True
-        MyClass.Checked = Me._sensor.IsSelected
+        MyClass.Checked = Me._sensor.Value
         Me._bIgnoreCheckedChangedEvent = False
     End Sub
 
@@ -63,20 +63,20 @@ Public Class SettingCheckBox
     Private Sub RefreshValueFromSensor(ByVal pObj As Object)
         Me._bIgnoreCheckedChangedEvent = True
         Try
-            If Not (Me._sensor.DisplayKey Is Nothing) Then Me.Text = Me._sensor.DisplayKey
+            If Not (Me._sensor.Name Is Nothing) Then Me.Text = Me._sensor.Name
 
-            bValue = Me._sensor.IsSelected
+            bValue = Me._sensor.Value
             MyClass.Checked = bValue
 
-            If String.IsNullOrEmpty(Me._sensor.Text) Then
-                SettingCheckBox.oTooltip.SetToolTip(Me, Me._sensor.DisplayKey)
+            If String.IsNullOrEmpty(Me._sensor.Description) Then
+                SettingCheckBox.oTooltip.SetToolTip(Me, Me._sensor.Name)
             Else
-                SettingCheckBox.oTooltip.SetToolTip(Me, Me._sensor.Text)
+                SettingCheckBox.oTooltip.SetToolTip(Me, Me._sensor.Description)
             End If
 
             AddHandler Me.CheckedChanged, AddressOf OnCheckedChanged
         Catch ex As System.Exception
-            ErrorLogger.DebugMessage(String.Format("The specified value from '{0}' cannot be dumped for the following reason: [{1}]", Me._sensor.DisplayKey, ex))
+            ErrorLogger.DebugMessage(String.Format("The specified value from '{0}' cannot be dumped for the following reason: [{1}]", Me._sensor.Name, ex))
 
             Me.Enabled = False
 
@@ -98,22 +98,22 @@ Public Class SettingCheckBox
     Public Function HasChanges() As Boolean
         If Not Me._bIgnoreStartUp Then Return False
 
-        HasChanges = Not (Me.bValue = Me._sensor.IsSelected)
+        HasChanges = Not (Me.bValue = Me._sensor.Value)
     End Function
 
-    Private Function Applyable() As Boolean Implements Handler.Applyable
+    Private Function Applyable() As Boolean Implements IRestorable.IsModified
         Return Me.HasChanges
     End Function
 
-    Public Sub SaveToSetting()
-        Me._sensor.IsSelected = bValue
+    Public Sub SaveToSetting() Implements IRestorable.Restore
+        Me._sensor.Value = bValue
     End Sub
 
-    Public Sub LoadPath()
+    Public Sub LoadPath() Implements IRestorable.RefreshValue
         If Me._sensor Is Nothing Then Return
 
         Me._bIgnoreCheckedChangedEvent = True
-        MyClass.Checked = Me._sensor.IsSelected
+        MyClass.Checked = Me._sensor.Value
         Me._bIgnoreCheckedChangedEvent = False
     End Sub
 

@@ -296,7 +296,7 @@ Friend Module SystemInfoHelper
             Try
 
                 If values(5) IsNot Nothing Then
-                    icon = IconExtractor.GetIcon(values(5), IconFlags.IconSmallDefault, "")
+                    icon = IconHelper.GetIcon(values(5), IconHelper.IconSize.Small, "")
                     If icon IsNot Nothing Then
                         images.Images.Add(icon)
                     End If
@@ -361,7 +361,7 @@ Friend Module SystemInfoHelper
     Public Sub ShowImage(ByVal pictureBox As PictureBox, ByVal filePath As String)
 
         Try
-            pictureBox.Image = IconExtractor.GetIcon(filePath, IconFlags.IconLargeDefault, "").ToBitmap
+            pictureBox.Image = IconHelper.GetIcon(filePath, IconHelper.IconSize.Large, "").ToBitmap
         Catch
             pictureBox.Image = Nothing
         End Try

@@ -1,4 +1,4 @@
-Namespace TimeBomb
+Namespace TimeBombStore
 
     <Serializable()> _
     Public Class TreeNode
