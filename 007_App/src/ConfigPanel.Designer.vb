@@ -71,7 +71,7 @@ Partial Class ConfigPanel
         '
         Me.radar.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.radar.BackColor = System.Drawing.Color.Transparent
-        Me.radar.SetRunning(False)
+        Me.radar.SetRunning = False
         Me.radar.Location = New System.Drawing.Point(442, 20)
         Me.radar.Name = ""
         Me.radar.Size = New System.Drawing.Size(80, 80)

@@ -1,10 +1,10 @@
 Public Class DriveTree
-    Implements IPathProvider
+    Implements ISelectTweaker
 
-    Private drives() As ButtonStyle
+    Private drives() As IBooleanTweaker
 
     Private Class DriveNode
-        Implements ButtonStyle
+        Implements IBooleanTweaker
 
         Private letter As Char
         Private group() As DriveNode
@@ -15,19 +15,19 @@ Public Class DriveTree
             group = nodeGroup
         End Sub 'New
 
-        Public ReadOnly Property Label() As System.String Implements ButtonStyle.Label
+        Public ReadOnly Property Label() As System.String Implements IBooleanTweaker.Name
             Get
                 Return letter.ToString
             End Get
         End Property
 
-        Public ReadOnly Property Tooltip() As System.String Implements ButtonStyle.Tooltip
+        Public ReadOnly Property Tooltip() As System.String Implements IBooleanTweaker.Description
             Get
                 Return Decode("", 10)
             End Get
         End Property
 
-        Public Property IsChecked() As System.Boolean Implements ButtonStyle.IsChecked
+        Public Property IsChecked() As System.Boolean Implements IBooleanTweaker.Value
             Get
                 Return checkedValue
             End Get
@@ -42,7 +42,7 @@ Public Class DriveTree
 
     End Class 'DriveNode
 
-    Public ReadOnly Property Caption() As System.String Implements IPathProvider.Caption
+    Public ReadOnly Property Caption() As System.String Implements ISelectTweaker.Name
         Get
             Return Decode("", 1)
         End Get
@@ -76,13 +76,19 @@ Public Class DriveTree
         Next
     End Sub 'LoadDrives
 
-    Public ReadOnly Property Nodes() As ButtonStyle() Implements IPathProvider.Nodes
+    Public ReadOnly Property Nodes() As IBooleanTweaker() Implements ISelectTweaker.Values
         Get
             If drives Is Nothing Then
                 Me.LoadDrives()
             End If
 
             Return Me.drives
+        End Get
+    End Property
+
+    Public ReadOnly Property Description() As String Implements ISelectTweaker.Description
+        Get
+            Return ""
         End Get
     End Property
 

@@ -3,7 +3,7 @@ Public Class EntryListForm
     Private Shared ReadOnly AttributeDescriptions As String()
     Private Shared ReadOnly AttributeIds As Integer()
 
-    Public Sub New(ByVal summaryLines As IEnumerable(Of String), ByVal entries As IEnumerable(Of DetailEntry))
+    Public Sub New(ByVal summaryLines As IEnumerable(Of String), ByVal entries As IEnumerable(Of HDDLib.DetailedSmartInfo))
         MyBase.New()
 
         Dim stringKey As Integer = 10
@@ -34,16 +34,16 @@ Public Class EntryListForm
 
         items.Add(footer)
 
-        For Each entry As DetailEntry In entries
+        For Each entry As HDDLib.DetailedSmartInfo In entries
             Dim entryPanel As New HoverLinkPanel
             entryPanel.Width = Me.lstEntries.Width - 4
-            entryPanel.Title = entry.Title
+            entryPanel.Title = entry.Name
             entryPanel.Value = entry.Value.ToString
-            entryPanel.Tag = String.Format([Module].Decode("", stringKey), entry.RawValue, entry.Value, entry.Worst, entry.Threshold)
+            entryPanel.Tag = String.Format([Module].Decode("", stringKey), entry.MaxValue, entry.Value, entry.WorstValue, entry.Threshold)
 
             AddHandler entryPanel.MouseEnter, AddressOf Entry_MouseEnter
             AddHandler entryPanel.MouseLeave, AddressOf Entry_MouseLeave
-            entryPanel.Text = GetAttributeDescription(Convert.ToInt32(entry.AttributeId))
+            entryPanel.Text = GetAttributeDescription(Convert.ToInt32(entry.ID))
             AddHandler entryPanel.Click, AddressOf Entry_Click
             entryPanel.IsHovered = True
             items.Add(entryPanel)

@@ -1,7 +1,7 @@
 Imports System
 Imports Microsoft.Win32
 
-Public Class SettingItem : Inherits ButtonStyle
+Public Class SettingItem : Implements IBooleanTweaker
 
     Dim _name As String
     Public Sub New()
@@ -9,12 +9,16 @@ Public Class SettingItem : Inherits ButtonStyle
         _name = "Settings.setdefault"
 
     End Sub
-    Public Function GetCaption() As String
+    Public ReadOnly Property GetCaption() As String Implements IBooleanTweaker.Name
+    Get
         Return "Settings.setdefault.title"
-    End Function
-    Public Function GetDescription() As String
+    End Get
+    End Property
+    Public ReadOnly Property GetDescription() As String Implements IBooleanTweaker.Description
+    Get
         Return Nothing
-    End Function
+    End Get
+    End Property
 
     Public Function IsEnabled() As Boolean
         Return SettingsStore.b(_name)
@@ -22,4 +26,13 @@ Public Class SettingItem : Inherits ButtonStyle
     Public Sub SetEnabled(ByVal value As Boolean)
         SettingsStore.c(_name, value.ToString)
     End Sub
+    Public Property Value() As Boolean Implements IBooleanTweaker.Value
+        Get
+            Return IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            SetEnabled(value)
+        End Set
+    End Property
+
 End Class

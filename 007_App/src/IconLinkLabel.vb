@@ -29,10 +29,13 @@ Partial Public Class IconLinkLabel
 
    End Sub
 
-   Public ReadOnly Property LinkAction() As IProgramsLauncher
+   Public Property LinkAction() As IProgramsLauncher
       Get
          Return m_LinkAction
       End Get
+      Set(ByVal value As IProgramsLauncher)
+         m_LinkAction = value
+      End Set
    End Property
 
    Private Sub IconLinkLabel_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)

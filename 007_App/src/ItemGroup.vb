@@ -1,21 +1,27 @@
 Friend Class ItemGroup
-    Implements IPathProvider
+    Implements ISelectTweaker
 
-    Private pGroups As ButtonStyle()
+    Private pGroups As IBooleanTweaker()
 
-    Public Sub New(ByVal ParamArray Groups As ButtonStyle())
+    Public Sub New(ByVal ParamArray Groups As IBooleanTweaker())
         pGroups = Groups
     End Sub
 
-    Public ReadOnly Property DisplayName() As String Implements IPathProvider.DisplayName
+    Public ReadOnly Property DisplayName() As String Implements ISelectTweaker.Name
         Get
             Return ""
         End Get
     End Property
 
-    Public ReadOnly Property Items() As ButtonStyle() Implements IPathProvider.Items
+    Public ReadOnly Property Items() As IBooleanTweaker() Implements ISelectTweaker.Values
         Get
             Return pGroups
+        End Get
+    End Property
+
+    Public ReadOnly Property Description() As String Implements ISelectTweaker.Description
+        Get
+            Return ""
         End Get
     End Property
 

@@ -70,7 +70,7 @@ Public Class LauncherForm
             ' Save settings.
             RegistryHelper.CloseRootKeys()
         Catch ex As Exception
-            End
+            Environment.Exit(0)
         End Try
     End Sub
 
@@ -349,7 +349,7 @@ Public Class LauncherForm
         '
         ' copy
         '
-        RegistryHelper.AutoStartEnabled(Me.chkSyncSources.Down)
+        RegistryHelper.AutoStartEnabled = Me.chkSyncSources.Down
         '
         ' make collect
         '
@@ -363,7 +363,7 @@ Public Class LauncherForm
     Private Sub HardRemoveMode_Click(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         ' enable
         '
-        RegistryHelper.ShowNotifications(Me.chkHardRemoveMode.Down)
+        RegistryHelper.ShowNotifications = Me.chkHardRemoveMode.Down
         '
         If Me._isFirstTime = False Then
             '

@@ -11,7 +11,7 @@ Partial Public Class MonitorPanel
 
     Private updateFrequency As Integer = 30000
 
-    Private ReadOnly cpuInfoCollector As ReadingSnapshot
+    Private ReadOnly cpuInfoCollector As HDDLib.HDDMonitorWrapper
 
     Private numPrevCores As Integer
 
@@ -44,8 +44,8 @@ Partial Public Class MonitorPanel
         AddHandler Me.lblAutoRefresh.LinkClicked, AddressOf Me.lblAutoRefresh_LinkClicked
 
         ' Create the reading collector.
-        Me.cpuInfoCollector = New ReadingSnapshot()
-        Me.cpuInfoCollector.Initialize()
+        Me.cpuInfoCollector = New HDDLib.HDDMonitorWrapper()
+        Me.cpuInfoCollector.Refresh()
 
         ' Collection that stores details about each processor core.
         Me.cpuInfo = New List(Of StatusPanel)()
@@ -159,58 +159,58 @@ Partial Public Class MonitorPanel
     ''' </summary>
     Private Sub RefreshCPUInfoAction(ByVal stateInfo As Object)
         Dim coreIndex As Integer
-        Dim entries As List(Of String)
+        Dim entries As List(Of HDDLib.DetailedSmartInfo)
         Dim item As StatusPanel
         Dim speed As Integer
         Dim temperature As Double
 
         SyncLock Me.cpuInfoCollector
             ' A changed core count rebuilds the collection.
-            If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount Then
+            If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
                 Me.cpuInfo.Clear()
             End If
 
             coreIndex = 0
-            While coreIndex < Me.cpuInfoCollector.CoreCount
-                Me.cpuInfoCollector.SelectCore(coreIndex)
-                entries = Me.cpuInfoCollector.Entries
+            While coreIndex < Me.cpuInfoCollector.HddCount
+                Me.cpuInfoCollector.SelectHdd(coreIndex)
+                entries = Me.cpuInfoCollector.detailedSmartInfo
 
-                If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount Then
+                If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
                     item = New StatusPanel()
                 Else
                     item = Me.cpuInfo(coreIndex)
                 End If
 
-                item.Heading = Me.cpuInfoCollector.CoreName
-                item.AppendTitle(Me.cpuInfoCollector.Model)
+                item.Heading = Me.cpuInfoCollector.HddName
+                item.AppendTitle(Me.cpuInfoCollector.Capacity)
 
-                If Me.cpuInfoCollector.IsCoreAvailable(coreIndex) Then
-                    speed = SettingsStore.ReadInteger(Me.cpuInfoCollector.CoreName & "", Me.sensor.Next(-10, 0)) + 100
+                If Me.cpuInfoCollector.SupportsSmart(coreIndex) Then
+                    speed = SettingsStore.ReadInteger(Me.cpuInfoCollector.HddName & "", Me.sensor.Next(-10, 0)) + 100
                     Theme.StatusText = ""
-                    item.ThirdText = Me.cpuInfoCollector.Details
+                    item.ThirdText = Me.cpuInfoCollector.TemperatureCelsius
 
                     If Not Me.useFahrenheit Then
-                        temperature = Me.cpuInfoCollector.Temperature
+                        temperature = Me.cpuInfoCollector.TemperatureCelsius
                     Else
-                        temperature = Me.cpuInfoCollector.Temperature * 9 \ 5 + 32
+                        temperature = Me.cpuInfoCollector.TemperatureCelsius * 9 \ 5 + 32
                     End If
 
                     item.FourthText = String.Format("", temperature, If(Me.useFahrenheit, "", ""))
                     item.SetFourthHighlight(temperature >= InfoForm.NeutralScheme().GetValue())
                     item.Entries = entries
-                    item.AppendTitle(Me.cpuInfoCollector.Status)
+                    item.AppendTitle(Me.cpuInfoCollector.SerialNumber)
 
-                    If Me.cpuInfoCollector.Level < 80.0F Then
+                    If Me.cpuInfoCollector.Performance < 80.0F Then
                         item.SecondaryLevel = CSng(speed)
                     Else
-                        item.SecondaryLevel = Me.cpuInfoCollector.Level
+                        item.SecondaryLevel = Me.cpuInfoCollector.Performance
                     End If
 
-                    item.PrimaryLevel = Me.cpuInfoCollector.Load
-                    CheckAlerts(item, Me.cpuInfoCollector.Temperature)
+                    item.PrimaryLevel = Me.cpuInfoCollector.Reliability
+                    CheckAlerts(item, Me.cpuInfoCollector.TemperatureCelsius)
                 End If
 
-                If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount Then
+                If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
                     Me.cpuInfo.Add(item)
                 End If
 
@@ -218,11 +218,11 @@ Partial Public Class MonitorPanel
             End While
 
             ' Now committing to the UI thread.
-            If Me.numPrevCores <> Me.cpuInfoCollector.CoreCount AndAlso Me.IsHandleCreated Then
+            If Me.numPrevCores <> Me.cpuInfoCollector.HddCount AndAlso Me.IsHandleCreated Then
                 Me.Invoke(New EventCallback(AddressOf Me.RefreshCPUInfoCallback))
             End If
 
-            Me.numPrevCores = Me.cpuInfoCollector.CoreCount
+            Me.numPrevCores = Me.cpuInfoCollector.HddCount
         End SyncLock
 
         ErrorLogger.WriteTrace("")

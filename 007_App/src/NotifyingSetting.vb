@@ -1,5 +1,5 @@
 Friend Class NotifyingSetting
-	Implements ButtonStyle
+	Implements IBooleanTweaker
 
 	Public Event Changed As EventHandler
 
@@ -13,22 +13,35 @@ Friend Class NotifyingSetting
 		_value = value
 	End Sub
 
-	Public Function Name() As String Implements ButtonStyle.Name
+	Public ReadOnly Property Name() As String Implements IBooleanTweaker.Name
+	Get
 		Return _title
-	End Function
+	End Get
+	End Property
 
-	Public Function Title() As String Implements ButtonStyle.Title
+	Public ReadOnly Property Title() As String Implements IBooleanTweaker.Description
+	Get
 		Return _description
-	End Function
+	End Get
+	End Property
 
-	Public Function IsEnabled() As Boolean Implements ButtonStyle.IsEnabled
+	Public Function IsEnabled() As Boolean
 		Return _value
 	End Function
 
-	Public Sub SetEnabled(ByVal value As Boolean) Implements ButtonStyle.SetEnabled
+	Public Sub SetEnabled(ByVal value As Boolean)
 		_value = value
 		If value Then
 			RaiseEvent Changed(Me, EventArgs.Empty)
 		End If
 	End Sub
+	Public Property Value() As Boolean Implements IBooleanTweaker.Value
+	    Get
+	        Return IsEnabled()
+	    End Get
+	    Set(ByVal value As Boolean)
+	        SetEnabled(value)
+	    End Set
+	End Property
+
 End Class

@@ -185,7 +185,7 @@ Friend Module ProgramState
 End Module
 
 Friend Class ControlRefresher
-    Inherits ElementSource
+    Implements IProgramsLauncher
 
     Private linkLabels As IconLinkLabel()
     Public Sub New(ByVal ParamArray labels As IconLinkLabel())
@@ -193,14 +193,14 @@ Friend Class ControlRefresher
         linkLabels = labels
     End Sub
 
-    Public ReadOnly Property DisplayName() As String
+    Public ReadOnly Property DisplayName() As String Implements IProgramsLauncher.Name
         Get
             Dim key As Integer = 18
             Return Decode("JKO", key)
         End Get
     End Property
 
-    Public Sub RefreshControls()
+    Public Sub RefreshControls() Implements IProgramsLauncher.Launch
         Dim labels As IconLinkLabel()
         Dim index As Integer
         Dim label As IconLinkLabel
@@ -209,7 +209,7 @@ Friend Class ControlRefresher
 
         Do While index < labels.Length
             label = labels(index)
-            label.LinkAction().RefreshControls()
+            label.Source = label.LinkAction()
             label.LinkColor = Theme.v
             Windows.Forms.Application.DoEvents()
 
@@ -217,7 +217,7 @@ Friend Class ControlRefresher
         Loop
     End Sub
 
-    Public ReadOnly Property Category() As String
+    Public ReadOnly Property Category() As String Implements IProgramsLauncher.Description
         Get
             Dim key As Integer = 6
             Return Decode("KI+6", key)

@@ -1,5 +1,5 @@
 Public Class RegistrySetting
-   Implements DisplayOptions
+   Implements IIntervalSelecter
 
    Private m_Key As String
    Private m_Title As String
@@ -19,19 +19,19 @@ Public Class RegistrySetting
       m_StepSize = stepSize
    End Sub
 
-   Public ReadOnly Property Title() As String Implements DisplayOptions.Title
+   Public ReadOnly Property Title() As String Implements IIntervalSelecter.Name
       Get
          Return m_Title
       End Get
    End Property
 
-   Public ReadOnly Property Summary() As String
+   Public ReadOnly Property Summary() As String Implements IIntervalSelecter.Description
       Get
          Return m_Summary
       End Get
    End Property
 
-   Public Property Value() As Integer Implements DisplayOptions.Value
+   Public Property Value() As Integer Implements IIntervalSelecter.Value
       Get
          Dim stored As Object = SettingsStore.c(m_Key)
 
@@ -46,19 +46,19 @@ Public Class RegistrySetting
       End Set
    End Property
 
-   Public ReadOnly Property MinValue() As Integer
+   Public ReadOnly Property MinValue() As Integer Implements IIntervalSelecter.MinVal
       Get
          Return m_MinValue
       End Get
    End Property
 
-   Public ReadOnly Property MaxValue() As Integer
+   Public ReadOnly Property MaxValue() As Integer Implements IIntervalSelecter.MaxVal
       Get
          Return m_MaxValue
       End Get
    End Property
 
-   Public ReadOnly Property StepSize() As Integer
+   Public ReadOnly Property StepSize() As Integer Implements IIntervalSelecter.Step
       Get
          Return m_StepSize
       End Get

@@ -42,7 +42,7 @@ Partial Public Class ResultsView
 
             AddHandler CType(lb.SelectBox, CheckBox).CheckedChanged, AddressOf Me.SelectBox_CheckedChanged
 
-            lb.AddRefreshRequested(New EventHandler(AddressOf Me.Item_RefreshRequested))
+            AddHandler lb.RefreshRequested, AddressOf Me.Item_RefreshRequested
 
             items.Add(lb)
 

@@ -1,23 +1,23 @@
 Friend Class SettingList
-    Implements IPathProvider
+    Implements ISelectTweaker
 
-    Public ReadOnly Property Name() As String
+    Public ReadOnly Property Name() As String Implements ISelectTweaker.Name
         Get
             Return "Thermal Sensors"
         End Get
     End Property
 
-    Public ReadOnly Property Items() As ButtonStyle()
+    Public ReadOnly Property Items() As IBooleanTweaker() Implements ISelectTweaker.Values
         Get
             Return Me._states
         End Get
     End Property
 
-    Private Function GetItems() As ButtonStyle() Implements IPathProvider.GetItems
+    Private Function GetItems() As IBooleanTweaker()
         Return Me.Items
     End Function
 
-    Private _states As ButtonStyle()
+    Private _states As IBooleanTweaker()
 
     Public Sub Load()
         Me._states = PathTools.GetDrives()
@@ -32,5 +32,11 @@ Friend Class SettingList
             Next
         Next
     End Sub
+
+    Public ReadOnly Property Description() As String Implements ISelectTweaker.Description
+        Get
+            Return ""
+        End Get
+    End Property
 
 End Class

@@ -11,14 +11,14 @@ Partial Public Class SettingsPage
         Myimplementors = New List(Of PageBinding(Of RegistryRemovalItem))
 
         Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage1, lbPage21, lbPage30, New RegistryCleaner(), grPicture, lb1))
-        Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage2, lbPage31, lbPage40, New RegistryScanner4(), grPicture, lb2))
+        Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage2, lbPage31, lbPage40, New RegistryValueScanner(), grPicture, lb2))
         Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage3, lbPage41, lbPage50, New RegistryScanner5(), grPicture, lb3))
         Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage4, lbPage51, lbPage60, New RegistryValueScanner(), grPicture, lb4))
         Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage5, lbPage61, lbPage70, New RegistryScanner2(), grPicture, lb5))
         Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage6, lbPage71, lb71, New InstalledAppScanner(), grPicture, lb6))
         Myimplementors.Add(New PageBinding(Of RegistryRemovalItem)(btPage7, lbPage10, lb7, New RegistryScanner3(), grPicture, lbPage40_1))
 
-        EnableImplementors()
+        RefreshPages()
 
         Me.SetIcon(ResourceLoader.LoadIcon(""))
 

@@ -1,24 +1,24 @@
 Imports System.IO
 Imports Microsoft.Win32
 
-<ItemValidator()>
+<VistaOnly()>
 Friend Class StartupManager
     Inherits RegistryAccessBase
-    Implements ButtonStyle
+    Implements IBooleanTweaker
 
-    Public ReadOnly Property Title() As String Implements ButtonStyle.Title
+    Public ReadOnly Property Title() As String Implements IBooleanTweaker.Name
         Get
             Return ""
         End Get
     End Property
 
-    Public ReadOnly Property Summary() As String Implements ButtonStyle.Summary
+    Public ReadOnly Property Summary() As String Implements IBooleanTweaker.Description
         Get
             Return ""
         End Get
     End Property
 
-    Public ReadOnly Property IsActive() As Boolean Implements ButtonStyle.IsActive
+    Public ReadOnly Property IsActive() As Boolean
         Get
             Dim proc As Process
             Dim reader As StreamReader
@@ -52,7 +52,7 @@ Friend Class StartupManager
         End Get
     End Property
 
-    Public WriteOnly Property RunAtStartup() As Boolean Implements ButtonStyle.RunAtStartup
+    Public WriteOnly Property RunAtStartup() As Boolean
         Set(ByVal value As Boolean)
             Try
                 If value Then
@@ -63,6 +63,15 @@ Friend Class StartupManager
                 RegistryAccessBase.RootKey = Registry.CurrentUser
             Catch
             End Try
+        End Set
+    End Property
+
+    Public Property Value() As Boolean Implements IBooleanTweaker.Value
+        Get
+            Return IsActive
+        End Get
+        Set(ByVal value As Boolean)
+            RunAtStartup = value
         End Set
     End Property
 

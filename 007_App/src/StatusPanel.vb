@@ -6,7 +6,7 @@ Partial Public Class StatusPanel
     Private _fourthText As String
     Private _titleSuffix As String
     Private _labels As List(Of String)
-    Private _entries As List(Of DetailEntry)
+    Private _entries As List(Of HDDLib.DetailedSmartInfo)
 
     Public Sub New()
 
@@ -106,11 +106,11 @@ Partial Public Class StatusPanel
         End Set
     End Property
 
-    Public Property Entries() As List(Of DetailEntry)
+    Public Property Entries() As List(Of HDDLib.DetailedSmartInfo)
         Get
             Return Me._entries
         End Get
-        Set(ByVal value As List(Of DetailEntry))
+        Set(ByVal value As List(Of HDDLib.DetailedSmartInfo))
             Me._entries = value
         End Set
     End Property

@@ -1,5 +1,5 @@
 Public Class StoredFlag
-    Inherits ButtonStyle
+    Implements IBooleanTweaker
 
     Private _invokeText As String
     Private _enableText As String
@@ -45,6 +45,27 @@ Public Class StoredFlag
     Public Sub SetEnabled(ByVal enable As Boolean)
         SettingsStore.SetEnabled(_enableKey, enable.ToString())
     End Sub
+
+    Public ReadOnly Property Name() As String Implements IBooleanTweaker.Name
+        Get
+            Return _enableText
+        End Get
+    End Property
+
+    Public ReadOnly Property Description() As String Implements IBooleanTweaker.Description
+        Get
+            Return _invokeText
+        End Get
+    End Property
+
+    Public Property Value() As Boolean Implements IBooleanTweaker.Value
+        Get
+            Return GetEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            SetEnabled(value)
+        End Set
+    End Property
 
     Public Shared Function ReadStoredFlag(ByVal key As String, ByVal defaultValue As Boolean) As Boolean
         If SettingsStore.FindOption(key) Is Nothing Then

@@ -1,5 +1,5 @@
 Public Class TreeNode
-    Inherits ButtonStyle
+    Implements IBooleanTweaker
 
 #Region "Properties"
 
@@ -12,7 +12,7 @@ Public Class TreeNode
     Public Children As TreeNode()
 
 
-    Public ReadOnly Property DisplayKey() As String
+    Public ReadOnly Property DisplayKey() As String Implements IBooleanTweaker.Name
         Get
             If Isolated Then
                 Return Key & [Module].Decode("", 4)
@@ -22,13 +22,13 @@ Public Class TreeNode
         End Get
     End Property
 
-    Public ReadOnly Property Text() As String
+    Public ReadOnly Property Text() As String Implements IBooleanTweaker.Description
         Get
             Return Caption
         End Get
     End Property
 
-    Public Property IsSelected() As Boolean
+    Public Property IsSelected() As Boolean Implements IBooleanTweaker.Value
         Get
             Return m_IsSelected
         End Get

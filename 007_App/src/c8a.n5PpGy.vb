@@ -1,20 +1,20 @@
 Friend Class FeatureFlagSettings
     Inherits RegistryAccessBase
-    Implements ButtonStyle
+    Implements IBooleanTweaker
 
-    Public ReadOnly Property ProductKeyName() As String Implements ButtonStyle.ProductKeyName
+    Public ReadOnly Property ProductKeyName() As String Implements IBooleanTweaker.Name
         Get
             Return [Module].Decode("", 18)
         End Get
     End Property
 
-    Public ReadOnly Property ValueName() As String Implements ButtonStyle.ValueName
+    Public ReadOnly Property ValueName() As String Implements IBooleanTweaker.Description
         Get
             Return [Module].Decode("", 13)
         End Get
     End Property
 
-    Public Property IsFeatureEnabled() As Boolean Implements ButtonStyle.IsFeatureEnabled
+    Public Property IsFeatureEnabled() As Boolean Implements IBooleanTweaker.Value
         Get
             RegistryAccessBase.c = Microsoft.Win32.Registry.LocalMachine
 

@@ -2,17 +2,21 @@ Imports Microsoft.Win32
 
 Friend Class RegistryStartupToggle
     Inherits RegistryAccessBase
-    Implements ButtonStyle
+    Implements IBooleanTweaker
 
-    Public Function GetValueName() As String Implements ButtonStyle.GetValueName
+    Public ReadOnly Property GetValueName() As String Implements IBooleanTweaker.Name
+    Get
         Return Decode("", 2)
-    End Function
+    End Get
+    End Property
 
-    Public Function GetKeyPath() As String Implements ButtonStyle.GetKeyPath
+    Public ReadOnly Property GetKeyPath() As String Implements IBooleanTweaker.Description
+    Get
         Return Decode("", 11)
-    End Function
+    End Get
+    End Property
 
-    Public Function IsEnabled() As Boolean Implements ButtonStyle.IsEnabled
+    Public Function IsEnabled() As Boolean
         Try
             RegistryAccessBase.CurrentKey = Registry.LocalMachine.OpenSubKey(Decode("", 16))
             Return (RegistryAccessBase.CurrentKey.GetValue(Decode("", 16)) = 3)
@@ -21,7 +25,7 @@ Friend Class RegistryStartupToggle
         End Try
     End Function
 
-    Public Sub SetEnabled(ByVal Value As Boolean) Implements ButtonStyle.SetEnabled
+    Public Sub SetEnabled(ByVal Value As Boolean)
         Try
             ' Otwarcie klucza
             RegistryAccessBase.CurrentKey = Registry.LocalMachine.CreateSubKey(Decode("", 17))
@@ -36,6 +40,15 @@ Friend Class RegistryStartupToggle
         Catch
         End Try
     End Sub
+    Public Property Value() As Boolean Implements IBooleanTweaker.Value
+        Get
+            Return IsEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            SetEnabled(value)
+        End Set
+    End Property
+
 End Class
 
 ' ****************************************************************************************************************************************************************
@@ -44,25 +57,38 @@ End Class
 
 Friend Class PolicyRegistryToggle
     Inherits RegistryAccessBase
-    Implements ButtonStyle
+    Implements IBooleanTweaker
 
-    Public Function GetPolicyValueName() As String Implements ButtonStyle.GetValueName
+    Public ReadOnly Property GetPolicyValueName() As String Implements IBooleanTweaker.Name
+    Get
         Return Decode("", 0)
-    End Function
+    End Get
+    End Property
 
-    Public Function GetPolicyKeyPath() As String Implements ButtonStyle.GetKeyPath
+    Public ReadOnly Property GetPolicyKeyPath() As String Implements IBooleanTweaker.Description
+    Get
         Return Decode("", 9)
-    End Function
+    End Get
+    End Property
 
-    Public Function IsPolicyEnabled() As Boolean Implements ButtonStyle.IsEnabled
+    Public Function IsPolicyEnabled() As Boolean
         ' Ustawienie kalucza
         RegistryAccessBase.RootKey = Registry.LocalMachine
         Return (RegistryAccessBase.Accessor.GetFlag(Decode("", 6), Decode("", 6)))
     End Function
 
-    Public Sub SetPolicyEnabled(ByVal Value As Boolean) Implements ButtonStyle.SetEnabled
+    Public Sub SetPolicyEnabled(ByVal Value As Boolean)
         ' Ustawienie kalucza
         RegistryAccessBase.RootKey = Registry.LocalMachine
         RegistryAccessBase.Accessor.SetFlag(Decode("", 9), Decode("", 9), Value)
     End Sub
+    Public Property Value() As Boolean Implements IBooleanTweaker.Value
+        Get
+            Return IsPolicyEnabled()
+        End Get
+        Set(ByVal value As Boolean)
+            SetPolicyEnabled(value)
+        End Set
+    End Property
+
 End Class

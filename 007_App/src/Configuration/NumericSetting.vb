@@ -4,11 +4,11 @@ Imports Core
 
 Namespace Configuration
 ''' <summary>
-''' Min, max and step are only reported through IRange; the Value setter stores any integer without
+''' Min, max and step are only reported through IIntervalSelecter; the Value setter stores any integer without
 ''' checking them.
 ''' </summary>
 Public Class NumericSetting
-    Implements IRange
+    Implements IIntervalSelecter
 
     Private settingKey As String
     Private settingName As String
@@ -30,15 +30,15 @@ Public Class NumericSetting
         stepValue = stepNumber
     End Sub
 
-#Region "IRange Members"
+#Region "IIntervalSelecter Members"
 
-    Public ReadOnly Property Name() As String Implements IRange.Name
+    Public ReadOnly Property Name() As String Implements IIntervalSelecter.Name
         Get
             Return settingName
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IRange.Description
+    Public ReadOnly Property Description() As String Implements IIntervalSelecter.Description
         Get
             Return settingDescription
         End Get
@@ -57,7 +57,7 @@ Public Class NumericSetting
 
     End Function
 
-    Public Property Value() As Integer Implements IRange.Value
+    Public Property Value() As Integer Implements IIntervalSelecter.Value
         Get
             ' Follows the same reading rule as GetStoredValue, using this setting's key and
             ' default.
@@ -72,19 +72,19 @@ Public Class NumericSetting
         End Set
     End Property
 
-    Public ReadOnly Property MaxVal() As Integer Implements IRange.MaxVal
+    Public ReadOnly Property MaxVal() As Integer Implements IIntervalSelecter.MaxVal
         Get
             Return maxValue
         End Get
     End Property
 
-    Public ReadOnly Property MinVal() As Integer Implements IRange.MinVal
+    Public ReadOnly Property MinVal() As Integer Implements IIntervalSelecter.MinVal
         Get
             Return minValue
         End Get
     End Property
 
-    Public ReadOnly Property [Step]() As Integer Implements IRange.[Step]
+    Public ReadOnly Property [Step]() As Integer Implements IIntervalSelecter.[Step]
         Get
             Return stepValue
         End Get

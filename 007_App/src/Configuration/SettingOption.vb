@@ -1,6 +1,6 @@
 Namespace Configuration
     Public Class SettingOption
-        Implements Contracts.IOption
+        Implements IBooleanTweaker
         ''' <summary>
         ''' The argument is kept in _Description and used as the storage key for Value. The
         ''' Description property always returns Nothing.
@@ -29,19 +29,19 @@ Namespace Configuration
         ''' </summary>
         Private _DefaultValue As Boolean = True
 
-        Public ReadOnly Property Description As String Implements Contracts.IOption.Description
+        Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
             Get
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property Name As String Implements Contracts.IOption.Name
+        Public ReadOnly Property Name As String Implements IBooleanTweaker.Name
             Get
                 Return _Name
             End Get
         End Property
 
-        Public Property Value As Boolean Implements Contracts.IOption.Value
+        Public Property Value As Boolean Implements IBooleanTweaker.Value
             Get
                 ' A missing entry yields the default. Otherwise the stored text is read as a
                 ' Boolean.

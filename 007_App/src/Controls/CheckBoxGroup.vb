@@ -7,7 +7,7 @@ Imports Forms
 
 Namespace Controls
 ''' <summary>
-''' Shows one ItemCheckBox per OptionBase in an IItemGroup, stacked vertically under the title.
+''' Shows one ItemCheckBox per OptionBase in an ISelectTweaker, stacked vertically under the title.
 ''' </summary>
 Public Class CheckBoxGroup
 Inherits UserControl
@@ -28,7 +28,7 @@ Implements IItemControl
     ControlSetup.InitializeForm(Me)
   End Sub
 #Region "Grantee"
-  Public Sub LoadGroup(ByVal Value As IItemGroup)
+  Public Sub LoadGroup(ByVal Value As ISelectTweaker)
     Try
       lblTitle.Text = Nothing
       pCollection = Value
@@ -58,7 +58,7 @@ Implements IItemControl
     End Try
   End Sub
 
-  Public Function GetGroup() As IItemGroup
+  Public Function GetGroup() As ISelectTweaker
     GetGroup = pCollection
   End Function
 
@@ -119,7 +119,7 @@ Implements IItemControl
   Private tmpCheckBox As OptionBase
 #End Region
 #Region "Short Description"
-  Dim pCollection As IItemGroup
+  Dim pCollection As ISelectTweaker
 #End Region
 #Region "CheckBoxes"
   Dim Checks As List(Of ItemCheckBox)

@@ -27,7 +27,7 @@ Implements IItemControl
     ControlSetup.InitializeForm(Me)
   End Sub
 #Region "Grantee"
-  Public Sub LoadRange(ByVal Value As IRangeItem)
+  Public Sub LoadRange(ByVal Value As IIntervalSelecter)
     Try
       lblHeader.Text = Nothing
       LinkLabelsCollection = Value
@@ -69,11 +69,11 @@ Implements IItemControl
     End Try
   End Sub
 
-  Public Function GetRange() As IRangeItem
+  Public Function GetRange() As IIntervalSelecter
     GetRange = LinkLabelsCollection
   End Function
 
-  Private Sub CalculateCurrentValue(ByVal collection As IRangeItem)
+  Private Sub CalculateCurrentValue(ByVal collection As IIntervalSelecter)
     Try
       pCurrentValue = collection.Value
     Catch ex As Exception
@@ -117,7 +117,7 @@ Implements IItemControl
   End Sub
 #End Region
 #Region "Short Description"
-  Dim LinkLabelsCollection As IRangeItem
+  Dim LinkLabelsCollection As IIntervalSelecter
 #End Region
 #Region "Checks"
   Dim RadioButtons As List(Of LinkLabel)

@@ -1,6 +1,6 @@
 Imports System.Windows
 Imports System.Windows.Forms
-Imports HDDObserver.ServiceLib.com.zalrozo
+Imports NorlaRia.UIComponents.zalrozo.com.dreg
 Imports NorlaRia.Basic.UC
 Imports Validation
 Imports Localization
@@ -11,7 +11,7 @@ Namespace Dialogs2
 ''' blocking the UI.
 ''' </summary>
 Public Class RegistrationForm
-Inherits BaseForm
+Inherits NorlaRia.Basic.UC.BaseForm
   Public Sub New()
     MyBase.New()
 

@@ -36,20 +36,20 @@ Public Class BooleanOption
 #End Region
 
 #Region "Accessor"
-    Public ReadOnly Property Description As String
+    Public Overrides ReadOnly Property Description As String
         Get
             ' Always Nothing. Name is also Nothing unless the three-argument constructor was used.
             Return Nothing
         End Get
     End Property
 
-    Public ReadOnly Property Name As String
+    Public Overrides ReadOnly Property Name As String
         Get
             Return optionName
         End Get
     End Property
 
-    Public Property Value As Boolean
+    Public Overrides Property Value As Boolean
         Get
             ' Until a value has been stored, the getter returns defaultValue.
             If Messages.NR(valueKey) Is Nothing Then

@@ -5,7 +5,7 @@ Namespace Forms
    ''' the settings under _key, not in this object.
    ''' </summary>
    Public Class TuningParameter
-      Implements __n7902699be42c8a8e46fbbb45.IRangeItem
+      Implements IIntervalSelecter
 
       Private _key As String
       Private _name As String
@@ -29,19 +29,19 @@ Namespace Forms
          Me._step = stepSize
       End Sub
 
-      Public ReadOnly Property Name() As String Implements __n7902699be42c8a8e46fbbb45.IRangeItem.Name
+      Public ReadOnly Property Name() As String Implements IIntervalSelecter.Name
          Get
             Return Me._name
          End Get
       End Property
 
-      Public ReadOnly Property Description() As String Implements __n7902699be42c8a8e46fbbb45.IRangeItem.Description
+      Public ReadOnly Property Description() As String Implements IIntervalSelecter.Description
          Get
             Return Me._description
          End Get
       End Property
 
-      Public Property Value() As Integer Implements __n7902699be42c8a8e46fbbb45.IRangeItem.Value
+      Public Property Value() As Integer Implements IIntervalSelecter.Value
          Get
             ' The value is read on every access. A missing key gives the default. Stored text that
             ' is not a number makes Convert.ToInt32 throw. The result is not limited to
@@ -58,19 +58,19 @@ Namespace Forms
          End Set
       End Property
 
-      Public ReadOnly Property MaxVal() As Integer Implements __n7902699be42c8a8e46fbbb45.IRangeItem.MaxVal
+      Public ReadOnly Property MaxVal() As Integer Implements IIntervalSelecter.MaxVal
          Get
             Return Me._maxVal
          End Get
       End Property
 
-      Public ReadOnly Property MinVal() As Integer Implements __n7902699be42c8a8e46fbbb45.IRangeItem.MinVal
+      Public ReadOnly Property MinVal() As Integer Implements IIntervalSelecter.MinVal
          Get
             Return Me._minVal
          End Get
       End Property
 
-      Public ReadOnly Property [Step]() As Integer Implements __n7902699be42c8a8e46fbbb45.IRangeItem.[Step]
+      Public ReadOnly Property [Step]() As Integer Implements IIntervalSelecter.[Step]
          Get
             Return Me._step
          End Get

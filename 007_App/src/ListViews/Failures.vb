@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 Namespace ListViews
 #Region "Scanner"
     Partial Public MustInherit Class ScannerBase(Of T As EventArgs)
-        Implements IWorker, Removal.ICheckItemSource(Of T)
+        Implements IStopper, Removal.ICheckItemSource(Of T)
 
         Public Event Done As EventHandler
 
@@ -100,7 +100,7 @@ Namespace ListViews
             End Get
         End Property
 
-        Public Sub [Stop]() Implements IWorker.Stop
+        Public Sub [Stop]() Implements IStopper.Stop
             StopScanning()
         End Sub
 

@@ -6,24 +6,24 @@ Namespace Options
 ''' Name and key are fixed to the lock-bars entries, and Description is always Nothing.
 ''' </summary>
 Public Class BoolSetting
-    Implements IOption
+    Implements IBooleanTweaker
     Dim settingKey As String
 
-#Region "IOption Members"
+#Region "IBooleanTweaker Members"
 
-    Public ReadOnly Property Name() As String Implements IOption.Name
+    Public ReadOnly Property Name() As String Implements IBooleanTweaker.Name
         Get
             Return Texts.LockBarsName()
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IOption.Description
+    Public ReadOnly Property Description() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
 
-    Public Property Value() As Boolean Implements IOption.Value
+    Public Property Value() As Boolean Implements IBooleanTweaker.Value
         Get
             Return Registry.GetBool(Me.settingKey)
         End Get

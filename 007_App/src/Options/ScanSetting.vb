@@ -9,19 +9,19 @@ Namespace Options
 			Me.SettingName = ResourceText.RegVal_Misc_RemoveFilesFromTrash
 		End Sub
 
-		Public ReadOnly Property Name() As String
+		Public Overrides ReadOnly Property Name() As String
 			Get
 				Return ResourceText.Setting_RemoveFilesFromTrash_Name
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String
+		Public Overrides ReadOnly Property Description() As String
 			Get
 				Return Nothing
 			End Get
 		End Property
 
-		Public Property Value() As Boolean
+		Public Overrides Property Value() As Boolean
 			Get
 				' Read from storage on every access.
 				Return Messages.Misc_ReadSettings(Me.SettingName)

@@ -9,16 +9,16 @@ Public Module ErrorLogger
     ''' <summary>Owner of the message windows.</summary>
     Public Property f() As Form
         Get
-            Return MessageForm.Parrent
+            Return NorlaRia.Base.MessageForm.Parrent
         End Get
         Set(ByVal value As Form)
-            MessageForm.Parrent = value
+            NorlaRia.Base.MessageForm.Parrent = value
         End Set
     End Property
 
     Public Sub Log(ByVal ex As Exception)
         Try
-            MessageForm.LogException(ex)
+            NorlaRia.Base.MessageForm.LogException(ex)
         Catch
             Trace.WriteLine(ex)
         End Try
@@ -26,7 +26,7 @@ Public Module ErrorLogger
 
     Public Sub d(ByVal text As String)
         Try
-            MessageForm.LogMessage(text)
+            NorlaRia.Base.MessageForm.LogMessage(text)
         Catch
             Trace.WriteLine(text)
         End Try
@@ -46,7 +46,7 @@ Public Module ErrorLogger
 
     Public Sub b(ByVal ex As Exception)
         Log(ex)
-        MessageForm.ShowException(ex)
+        NorlaRia.Base.MessageForm.ShowException(ex)
     End Sub
 
     Public Sub c(ByVal ex As Exception)
@@ -63,20 +63,36 @@ Public Module ErrorLogger
 
     Public Sub b(ByVal text As String)
         d(text)
-        MessageForm.ShowError(text)
+        NorlaRia.Base.MessageForm.ShowError(text)
     End Sub
 
     Public Sub a(ByVal text As String, ByVal title As String)
-        MessageForm.ShowMessage(text, title)
+        NorlaRia.Base.MessageForm.ShowMessage(text, title)
     End Sub
 
     Public Sub ShowMessage(ByVal text As String, ByVal title As String)
-        MessageForm.ShowMessage(text, title)
+        NorlaRia.Base.MessageForm.ShowMessage(text, title)
     End Sub
 
     ''' <summary>Asks a yes/no question.</summary>
     Public Function a(ByVal question As String) As DialogResult
-        Return MessageForm.Question(question)
+        Return NorlaRia.Base.MessageForm.Question(question)
+    End Function
+
+    Public Sub Handle(ByVal ex As Exception)
+        b(ex)
+    End Sub
+
+    Public Sub ReportException(ByVal ex As Exception)
+        b(ex)
+    End Sub
+
+    Public Sub ShowMessage(ByVal text As String)
+        ShowMessage(text, "")
+    End Sub
+
+    Public Function Ask(ByVal question As String) As DialogResult
+        Return a(question)
     End Function
 
 End Module

@@ -64,4 +64,24 @@ Public Module SettingsStore
         Write(key, value)
     End Sub
 
+    ''' <summary>The stored value of an option, or Nothing when it was never set.</summary>
+    Public Function FindOption(ByVal key As String) As Object
+        Return Read(key)
+    End Function
+
+    Public Function IsEnabled(ByVal key As String) As Boolean
+        Return d(key, False)
+    End Function
+
+    Public Sub SetEnabled(ByVal key As String, ByVal value As String)
+        Write(key, value)
+    End Sub
+
+    ''' <summary>The names of the subkeys of the program's settings key.</summary>
+    Public Function GetSubKeyNames() As String()
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\" & CONSTS.COMPANY_NAME & "\" & CONSTS.PROGRAM_NAME)
+            Return If(key Is Nothing, New String() {}, key.GetSubKeyNames())
+        End Using
+    End Function
+
 End Module

@@ -49,8 +49,10 @@ End Class
 Public Class ItemFile
 
     Private _link As Object
+    Private ReadOnly _path As String
 
     Public Sub New(ByVal path As String)
+        _path = path
         Try
             If IO.File.Exists(path) Then _link = CreateObject("WScript.Shell").CreateShortcut(path)
         Catch ex As Exception
@@ -71,6 +73,21 @@ Public Class ItemFile
         Dim location As String = CStr(_link.IconLocation)
         Return If(location.StartsWith(","), "", location)
     End Function
+
+    Public Function b() As String
+        Return GetTargetPath()
+    End Function
+
+    ''' <summary>Sets the target of the shortcut (a new one where the file does not exist yet).</summary>
+    Public Sub a(ByVal target As String)
+        If _link Is Nothing Then _link = CreateObject("WScript.Shell").CreateShortcut(_path)
+        _link.TargetPath = target
+    End Sub
+
+    ''' <summary>Writes the shortcut file.</summary>
+    Public Sub d()
+        If _link IsNot Nothing Then _link.Save()
+    End Sub
 
 End Class
 

@@ -19,4 +19,25 @@ Public Module Theme
     Public ReadOnly HealColor As Color = AppInfo.VioletAccentColor
     Public ReadOnly TitleBackColor As Color = AppInfo.FormBaseColor
     Public ReadOnly TitleForeColor As Color = AppInfo.DarkTextColor
+    ' The program's own texts (names, version parts, web addresses) are hidden: their getters give String.Empty.
+    Public ReadOnly Property a As String = String.Empty
+    Public ReadOnly Property c As String = String.Empty
+    Public ReadOnly Property d As String = String.Empty
+    Public ReadOnly Property g As String = String.Empty
+    Public ReadOnly Property i As String = String.Empty
+    Public ReadOnly Property j As String = String.Empty
+    Public ReadOnly Property k As String = String.Empty
+    Public ReadOnly Property r As String = String.Empty
+    Public ReadOnly Property al As String = String.Empty
+    Public ReadOnly AccentColor As Color = AppInfo.AccentColor
+    Public ReadOnly HelpLinkText As Color = AppInfo.LinkTextColor
+    Public ReadOnly ItemColor As Color = AppInfo.LinkTextColor
+    Public ReadOnly DescriptionColor As Color = AppInfo.TextColor
+    Public ReadOnly HighlightColor As Color = AppInfo.HighlightColor
+    Public ReadOnly SecondaryTextColor As Color = AppInfo.TextColor
+    Public ReadOnly v As Color = AppInfo.LinkTextColor
+    Public ReadOnly Property ProductTitle As String = String.Empty
+    Public ReadOnly Property Version As String = String.Empty
+    Public ReadOnly Property Build As String = String.Empty
+    Public ReadOnly Property Edition As String = String.Empty
 End Module

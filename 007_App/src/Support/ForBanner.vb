@@ -1,0 +1,48 @@
+' The control factory under the one-letter name that the main program's catalog (001) calls it by.
+Partial Module ControlFactory
+
+    Public Function a(ByVal p_setting As IBooleanTweaker) As Control
+        Return CreateControl(p_setting)
+    End Function
+
+    ' The flag marks a tweak of its own section's kind; the control is the same.
+    Public Function a(ByVal p_setting As IBooleanTweaker, ByVal p_flag As Boolean) As Control
+        Return CreateControl(p_setting)
+    End Function
+
+    ' A tweak that applies only where p_enabled holds is shown disabled elsewhere.
+    Public Function a(ByVal p_setting As Object, ByVal p_flag As Boolean, ByVal p_enabled As Boolean) As Control
+        Dim _control As Control = CreateControl(CType(p_setting, IBooleanTweaker))
+        _control.Enabled = p_enabled
+        Return _control
+    End Function
+
+    Public Function a(ByVal p_source As IFolderTweaker) As Control
+        Return CreateControl(p_source)
+    End Function
+
+    Public Function a(ByVal p_options As IIntervalSelecter) As Control
+        Return CreateControl(p_options)
+    End Function
+
+    Public Function a(ByVal p_source As IProgramsLauncher) As Control
+        Return CreateControl(p_source)
+    End Function
+
+    Public Function a(ByVal p_sources As IProgramsLauncher()) As Control()
+        Return CreateControls(p_sources)
+    End Function
+
+    ' One choice of the tweak's Values: the list shows their names, picking one sets it.
+    Public Function a(ByVal p_select As ISelectTweaker) As Control
+        Dim _list As New ComboBox()
+        _list.DropDownStyle = ComboBoxStyle.DropDownList
+        For Each _value As IBooleanTweaker In p_select.Values
+            _list.Items.Add(_value.Name)
+            If _list.SelectedIndex < 0 AndAlso _value.Value Then _list.SelectedIndex = _list.Items.Count - 1
+        Next
+        AddHandler _list.SelectionChangeCommitted, Sub(sender, e) p_select.Values(_list.SelectedIndex).Value = True
+        Return _list
+    End Function
+
+End Module

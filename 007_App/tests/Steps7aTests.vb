@@ -1,0 +1,74 @@
+Imports System.IO
+Imports System.Threading
+Imports Microsoft.Win32
+
+Public Class Steps7aTests
+
+    ' Runs a scanner (or the remover) on its own thread and returns what it raised.
+    Private Shared Function Run(Of T As EventArgs)(ByVal scanner As ListViews.ScannerBase(Of T)) As List(Of T)
+        Dim found As New List(Of T)
+        Dim done As New ManualResetEvent(False)
+        AddHandler scanner.FoundOrRemoved, Sub(s, e) found.Add(e)
+        AddHandler scanner.Done, Sub(s, e) done.Set()
+        scanner.StartScanning()
+        Assert.True(done.WaitOne(120000))
+        Return found
+    End Function
+
+    ' The temp-folder pass of the junk-file scanner; Mono has no Windows folder, so the pass after it fails.
+    Private Class TempFolderScan
+        Inherits Dialogs.FileScanner
+        Public Sub New()
+            MyBase.New(Path.GetTempPath())
+        End Sub
+        Protected Overrides Sub StartScan()
+            Try
+                ScanAll()
+            Catch ex As ArgumentException
+            End Try
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub RegistryScanFindsAnOrphanedValueAndTheCleanupDeletesIt()
+        Registry.CurrentUser.SetValue("Steps7aOrphan", "/no/such/dir/steps7a.exe")
+        Dim found = Run(New Scanning.RegistryDecodingScanner()).Where(Function(i) i.ValueName = "Steps7aOrphan").ToList()
+        Assert.Single(found)
+        Run(New Removal.CheckedItemRemover(Of Removal.RegistryItemFoundEventArgs)(found))
+        Assert.Null(Registry.CurrentUser.GetValue("Steps7aOrphan"))
+    End Sub
+
+    <Fact>
+    Public Sub CleanupKeepsAnUncheckedItem()
+        Registry.CurrentUser.SetValue("Steps7aKept", "/no/such/dir/kept.exe")
+        Dim found = Run(New Scanning.RegistryDecodingScanner()).Where(Function(i) i.ValueName = "Steps7aKept").ToList()
+        found(0).IsChecked = False
+        Run(New Removal.CheckedItemRemover(Of Removal.RegistryItemFoundEventArgs)(found))
+        Assert.NotNull(Registry.CurrentUser.GetValue("Steps7aKept"))
+        Registry.CurrentUser.DeleteValue("Steps7aKept")
+    End Sub
+
+    <Fact>
+    Public Sub AKeyInTheExclusionListIsNotReported()
+        Registry.CurrentUser.CreateSubKey("Steps7aEmpty").Close()
+        Registry.CurrentUser.CreateSubKey("Steps7aIgnored").Close()
+        PairListStore.Load()
+        PairListStore.AddPair(ResourceText.CurrentUserName(), "Steps7aIgnored")
+        Dim keys = Run(New Scanning.RegistryKeyScanner()).Select(Function(i) i.KeyPath).ToList()
+        Registry.CurrentUser.DeleteSubKey("Steps7aEmpty")
+        Registry.CurrentUser.DeleteSubKey("Steps7aIgnored")
+        Assert.Contains("Steps7aEmpty", keys)
+        Assert.DoesNotContain("Steps7aIgnored", keys)
+    End Sub
+
+    <Fact>
+    Public Sub JunkScanFindsATempFileAndTheCleanupDeletesIt()
+        Dim junk As String = Path.Combine(Path.GetTempPath(), "steps7a_junk.tmp")
+        File.WriteAllText(junk, "x")
+        Dim found = Run(New TempFolderScan()).Where(Function(i) i.Path = junk).ToList()
+        Assert.Single(found)
+        Run(New Removal.CheckedItemRemover(Of TrashElementUIComponent)(found))
+        Assert.False(File.Exists(junk))
+    End Sub
+
+End Class

@@ -1,0 +1,67 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports LicenceServer
+
+' Step 7b: the registration form against the refusing licence-server stand-in; the weekly scheduler.
+Public Class Steps7bTests
+
+    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal text As String)
+        DirectCast(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), Control).Text = text
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationIsRefusedAndTheFormSaysSo()
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Using server As New RefusingLicenceServer(), form As New Dialogs2.RegistrationForm()
+            SetField(form, "textBoxLogin", "user")
+            SetField(form, "textBoxEmail", "user@example.org")
+            SetField(form, "textBoxPassword", "secret")
+            form.GetType().GetMethod("btnRegisterClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, EventArgs.Empty})
+            Dim until As Date = Date.Now.AddSeconds(20)
+            Do While Not form.Enabled AndAlso Date.Now < until
+                Application.DoEvents()
+                Thread.Sleep(20)
+            Loop
+            Assert.Equal(1, server.Requests)
+            Assert.True(form.Enabled)
+            Assert.NotEqual(DialogResult.OK, form.DialogResult)
+            Assert.Contains(RefusingLicenceServer.RefusalText, File.ReadAllText(NorlaRia.Base.CONSTS.DEBUG_FILE))
+        End Using
+    End Sub
+
+    Private Class Page
+        Implements ICheckItemSource
+        Public Runs As New List(Of Boolean)
+
+        Public Sub StartRun(ByVal finish As Boolean) Implements ICheckItemSource.StartRun
+            Runs.Add(finish)
+        End Sub
+    End Class
+
+    ' The schedule box at the stored time: it starts its page's run on a ticked weekday only.
+    Private Shared Function Tick(ByVal todayTicked As Boolean) As List(Of Boolean)
+        Dim page As New Page()
+        Using box As New App.Dialogs.ScheduleCheckBox()
+            box.AssignItem(page)
+            Dim days As New ScheduleSettings With {.RunScheduleTime = Date.Now, .Weekend = True, .Monday = True, .Tuesday = True, .Wednesday = True, .Thursday = True, .Friday = True}
+            days.GetType().GetProperty("Is" & Date.Now.DayOfWeek.ToString() & "RunScheduled").SetValue(days, todayTicked)
+            Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+            GetType(App.Dialogs.ScheduleCheckBox).GetField("XClick", flags).SetValue(box, days)
+            GetType(App.Dialogs.ScheduleCheckBox).GetField("LastTimeRun", flags).SetValue(box, Date.MinValue)
+            GetType(App.Dialogs.ScheduleCheckBox).GetMethod("OnTimer", flags).Invoke(box, {box, EventArgs.Empty})
+        End Using
+        Return page.Runs
+    End Function
+
+    <Fact>
+    Public Sub SchedulerStartsThePageRunAtTheSetTime()
+        Assert.Equal({True}, Tick(True))
+    End Sub
+
+    <Fact>
+    Public Sub SchedulerDoesNotRunOnAnUntickedDay()
+        Assert.Empty(Tick(False))
+    End Sub
+
+End Class
