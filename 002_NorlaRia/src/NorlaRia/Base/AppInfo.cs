@@ -88,6 +88,39 @@ public class AppInfo
 		return LogFolderPath + Module.Transform("", 17);
 	}
 
+	/// <summary>Folder of the tray monitor's settings, log and cache (009).</summary>
+	public static string DataFolder
+	{
+		get { return System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), ContactAddress); }
+	}
+
+	public static string CacheFolder
+	{
+		get { return System.IO.Path.Combine(DataFolder, "Cache"); }
+	}
+
+	/// <summary>Tray tooltip and message-box caption (009).</summary>
+	public static string StatusText
+	{
+		get { return ApplicationTitle; }
+	}
+
+	// The members the main program (001) reads; a, c, d and the launcher arguments u, w are hidden values.
+	public static string Suffix { get { return ApplicationTitle; } }
+	public static Color AccentColor { get { return FormBaseColor; } }
+	public static Color ak { get { return TextColor; } }
+	public static int m { get { return MajorVersion; } }
+	public static int n { get { return MinorVersion; } }
+	public static int o { get { return BuildVersion; } }
+	public static string t { get { return DataFolder; } }
+	public static string u = String.Empty;
+	public static string w = String.Empty;
+	public static Control y { get { return HostControl; } }
+	public static bool a;
+	public static bool c;
+	public static bool d;
+	public static string b() { return LogFilePath(); }
+
 	public static string DataFolderPath()
 	{
 		return LogFolderPath + Module.Transform("", 9);
