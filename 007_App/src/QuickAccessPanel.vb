@@ -15,12 +15,12 @@ Friend Module ProgramState
         Options.ExpandFolders = StoredFlag.ReadStoredFlag(Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50tpTAtqU4cr1OsnaH6", key))
         Options.ShowProgress = StoredFlag.ReadStoredFlag(Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50tpTAtqU4cr1OsnaH6", key))
         Options.PreferCache = StoredFlag.ReadStoredFlag(Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50tpTAtqU4cr1OsnaH6", key))
-        Options.SplitEntries = New ArrayList
+        Options.FileMasks = New ArrayList
         Dim skipEntries As Boolean = Not StoredFlag.ReadStoredFlag(Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50tpTAtqU4cr1OsnaH6", key))
         If Not skipEntries Then
             LoadSplitEntries()
         End If
-        Options.SearchPaths = New ArrayList
+        Options.ExcludedFolders = New ArrayList
         AddSearchPaths()
         Options.Initialized = True
     End Sub
@@ -28,8 +28,8 @@ Friend Module ProgramState
     Private Sub AddSearchPaths()
         Dim key As Integer = 17
 
-        Options.SearchPaths.Add(Environment.SystemDirectory)
-        Options.SearchPaths.Add(Environment.GetEnvironmentVariable(Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50sgq4ssKVV_W16PqZQD", key)))
+        Options.ExcludedFolders.Add(Environment.SystemDirectory)
+        Options.ExcludedFolders.Add(Environment.GetEnvironmentVariable(Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50sgq4ssKVV_W16PqZQD", key)))
     End Sub
 
     Private Sub LoadSplitEntries()
@@ -40,7 +40,7 @@ Friend Module ProgramState
         Dim text As String = Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50sfvgp", key)
         separators = New String() {Decode("OapaaQNouW55fTliXrFYOaHvoTKcn50xpL4=", key)}
         entries = text.Split(separators, StringSplitOptions.RemoveEmptyEntries)
-        Options.SplitEntries.AddRange(entries)
+        Options.FileMasks.AddRange(entries)
     End Sub
 
     Public Function FormatGigabytes(ByVal bytes As Long) As String
@@ -162,8 +162,8 @@ Friend Module ProgramState
 
     Public Structure RuntimeOptions
         Public ExcludedNames As ArrayList
-        Public SplitEntries As ArrayList
-        Public SearchPaths As ArrayList
+        Public FileMasks As ArrayList
+        Public ExcludedFolders As ArrayList
 
         Public SkipWarnings As Boolean
         Public ShowProgress As Boolean
@@ -181,6 +181,10 @@ Friend Module ProgramState
 
         Public Title As String
         Public PreferCache As Boolean
+
+        ' Read by FileScanner; nothing sets them (their settings are not in the program).
+        Public SkipDiskScan, SkipHiddenFiles, SkipSystemFiles, CleanTempFolders, FindBrokenLinks, FindEmptyFiles As Boolean
+        Public FindSystemFolders, FindEmptyFolders, FindExtraItems, FindOtherItems As Boolean
     End Structure
 End Module
 

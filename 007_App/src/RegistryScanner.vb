@@ -63,7 +63,7 @@ Public MustInherit Class RegistryScanner
     Protected Sub AddEntry(ByVal group As String, ByVal location As String, ByVal name As String, ByVal command As String, ByVal description As String)
         Dim item As New RegistryRemovalItem(group, location, name, command, description)
         If Not PairListStore.ContainsPair(group, location) Then
-            If AddEnabled Then
+            If Not AddEnabled Then
                 item.IsProtected = True
             End If
             OnProgress(item)
@@ -73,7 +73,7 @@ Public MustInherit Class RegistryScanner
     Protected Sub AddEntry(ByVal group As String, ByVal location As String, ByVal name As String, ByVal command As String, ByVal description As String, ByVal extra As String)
         Dim item As New RegistryRemovalItem(group, location, name, command, description, extra)
         If Not PairListStore.ContainsPair(group, location) Then
-            If AddEnabled Then
+            If Not AddEnabled Then
                 item.IsProtected = True
             End If
             OnProgress(item)

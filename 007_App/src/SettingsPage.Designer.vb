@@ -187,7 +187,7 @@ Partial Class SettingsPage
         Me.lbPage11.TabIndex = 16
         Me.lbPage11.TabStop = True
         Me.lbPage11.Text = ""
-        Me.lbPage11.Source = Nothing
+        Me.lbPage11.LinkAction = Nothing
         '
         'lbPage21
         '
@@ -200,7 +200,7 @@ Partial Class SettingsPage
         Me.lbPage21.TabIndex = 17
         Me.lbPage21.TabStop = True
         Me.lbPage21.Text = ""
-        Me.lbPage21.Source = Nothing
+        Me.lbPage21.LinkAction = Nothing
         '
         'lbPage31
         '
@@ -213,7 +213,7 @@ Partial Class SettingsPage
         Me.lbPage31.TabIndex = 18
         Me.lbPage31.TabStop = True
         Me.lbPage31.Text = ""
-        Me.lbPage31.Source = Nothing
+        Me.lbPage31.LinkAction = Nothing
         '
         'lbPage41
         '
@@ -226,7 +226,7 @@ Partial Class SettingsPage
         Me.lbPage41.TabIndex = 20
         Me.lbPage41.TabStop = True
         Me.lbPage41.Text = ""
-        Me.lbPage41.Source = Nothing
+        Me.lbPage41.LinkAction = Nothing
         '
         'lbPage51
         '
@@ -239,7 +239,7 @@ Partial Class SettingsPage
         Me.lbPage51.TabIndex = 21
         Me.lbPage51.TabStop = True
         Me.lbPage51.Text = ""
-        Me.lbPage51.Source = Nothing
+        Me.lbPage51.LinkAction = Nothing
         '
         'lbPage61
         '
@@ -252,7 +252,7 @@ Partial Class SettingsPage
         Me.lbPage61.TabIndex = 22
         Me.lbPage61.TabStop = True
         Me.lbPage61.Text = ""
-        Me.lbPage61.Source = Nothing
+        Me.lbPage61.LinkAction = Nothing
         '
         'lbPage71
         '
@@ -265,7 +265,7 @@ Partial Class SettingsPage
         Me.lbPage71.TabIndex = 23
         Me.lbPage71.TabStop = True
         Me.lbPage71.Text = ""
-        Me.lbPage71.Source = Nothing
+        Me.lbPage71.LinkAction = Nothing
         '
         'lbPage10
         '
@@ -278,7 +278,7 @@ Partial Class SettingsPage
         Me.lbPage10.TabIndex = 24
         Me.lbPage10.TabStop = True
         Me.lbPage10.Text = ""
-        Me.lbPage10.Source = Nothing
+        Me.lbPage10.LinkAction = Nothing
         '
         'lbPage20
         '
@@ -291,7 +291,7 @@ Partial Class SettingsPage
         Me.lbPage20.TabIndex = 25
         Me.lbPage20.TabStop = True
         Me.lbPage20.Text = ""
-        Me.lbPage20.Source = Nothing
+        Me.lbPage20.LinkAction = Nothing
         '
         'lbPage30
         '
@@ -382,7 +382,7 @@ Partial Class SettingsPage
         Me.lb6.TabIndex = 39
         Me.lb6.TabStop = True
         Me.lb6.Text = ""
-        Me.lb6.Source = Nothing
+        Me.lb6.LinkAction = Nothing
         '
         'lb5
         '
@@ -395,7 +395,7 @@ Partial Class SettingsPage
         Me.lb5.TabIndex = 38
         Me.lb5.TabStop = True
         Me.lb5.Text = ""
-        Me.lb5.Source = Nothing
+        Me.lb5.LinkAction = Nothing
         '
         'lb4
         '
@@ -408,7 +408,7 @@ Partial Class SettingsPage
         Me.lb4.TabIndex = 37
         Me.lb4.TabStop = True
         Me.lb4.Text = ""
-        Me.lb4.Source = Nothing
+        Me.lb4.LinkAction = Nothing
         '
         'lb3
         '
@@ -421,7 +421,7 @@ Partial Class SettingsPage
         Me.lb3.TabIndex = 36
         Me.lb3.TabStop = True
         Me.lb3.Text = ""
-        Me.lb3.Source = Nothing
+        Me.lb3.LinkAction = Nothing
         '
         'lb2
         '
@@ -434,7 +434,7 @@ Partial Class SettingsPage
         Me.lb2.TabIndex = 35
         Me.lb2.TabStop = True
         Me.lb2.Text = ""
-        Me.lb2.Source = Nothing
+        Me.lb2.LinkAction = Nothing
         '
         'lb1
         '
@@ -447,7 +447,7 @@ Partial Class SettingsPage
         Me.lb1.TabIndex = 34
         Me.lb1.TabStop = True
         Me.lb1.Text = ""
-        Me.lb1.Source = Nothing
+        Me.lb1.LinkAction = Nothing
         '
         'lbPage40_1
         '
@@ -460,7 +460,7 @@ Partial Class SettingsPage
         Me.lbPage40_1.TabIndex = 40
         Me.lbPage40_1.TabStop = True
         Me.lbPage40_1.Text = ""
-        Me.lbPage40_1.Source = Nothing
+        Me.lbPage40_1.LinkAction = Nothing
         '
         'btAnalyze
         '

@@ -48,17 +48,18 @@ Public Class Steps7aTests
         Registry.CurrentUser.DeleteValue("Steps7aKept")
     End Sub
 
+    ' Mono's registry keeps key names in lower case.
     <Fact>
     Public Sub AKeyInTheExclusionListIsNotReported()
-        Registry.CurrentUser.CreateSubKey("Steps7aEmpty").Close()
-        Registry.CurrentUser.CreateSubKey("Steps7aIgnored").Close()
+        Registry.CurrentUser.CreateSubKey("steps7aempty").Close()
+        Registry.CurrentUser.CreateSubKey("steps7aignored").Close()
         PairListStore.Load()
-        PairListStore.AddPair(ResourceText.CurrentUserName(), "Steps7aIgnored")
+        PairListStore.AddPair(ResourceText.CurrentUserName(), "steps7aignored")
         Dim keys = Run(New Scanning.RegistryKeyScanner()).Select(Function(i) i.KeyPath).ToList()
-        Registry.CurrentUser.DeleteSubKey("Steps7aEmpty")
-        Registry.CurrentUser.DeleteSubKey("Steps7aIgnored")
-        Assert.Contains("Steps7aEmpty", keys)
-        Assert.DoesNotContain("Steps7aIgnored", keys)
+        Registry.CurrentUser.DeleteSubKey("steps7aempty")
+        Registry.CurrentUser.DeleteSubKey("steps7aignored")
+        Assert.Contains("steps7aempty", keys)
+        Assert.DoesNotContain("steps7aignored", keys)
     End Sub
 
     <Fact>

@@ -2,8 +2,10 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Threading
 Imports LicenceServer
+Imports Microsoft.Win32
 
-' Step 7b: the registration form against the refusing licence-server stand-in; the weekly scheduler.
+' Step 7b: the registration form against the refusing licence-server stand-in; the weekly scheduler; the batch page;
+' the list of unselected items.
 Public Class Steps7bTests
 
     Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal text As String)
@@ -62,6 +64,41 @@ Public Class Steps7bTests
     <Fact>
     Public Sub SchedulerDoesNotRunOnAnUntickedDay()
         Assert.Empty(Tick(False))
+    End Sub
+
+    ' The batch page writes the values of a checked group file and then enables Exit.
+    <Fact>
+    Public Sub BatchPageAppliesACheckedGroup()
+        GroupEnvironment.Initialize()
+        Dim groupFile As String = Path.Combine(GroupEnvironment.Folder, "step7b.reg")
+        File.WriteAllLines(groupFile, {"[HKEY_CURRENT_USER\Software\Step7bTest]", """Mode""=dword:00000003"})
+        Messages.WO(String.Format(Z.ResourceText.FileSpecific(), 0), "True")
+        Try
+            Using page As New BatchRunner.BatchRunControl()
+                Dim exitButton = DirectCast(page.GetType().GetField("btnExit", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(page), Control)
+                page.StartRun(False)
+                Dim until As Date = Date.Now.AddSeconds(20)
+                Do While Not exitButton.Enabled AndAlso Date.Now < until
+                    Thread.Sleep(50)
+                Loop
+                Assert.True(exitButton.Enabled)
+            End Using
+            Assert.Equal(3, Registry.GetValue("HKEY_CURRENT_USER\Software\Step7bTest", "Mode", Nothing))
+        Finally
+            File.Delete(groupFile)
+            Registry.CurrentUser.DeleteSubKeyTree("Software\Step7bTest", False)
+        End Try
+    End Sub
+
+    ' The unselected items are saved to their file and read back, keyed by type.
+    <Fact>
+    Public Sub UnselectedItemsAreReadBackFromTheirFile()
+        Directory.CreateDirectory(Theme.o)
+        Dim items = NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.Instance
+        items.SetItemSelected(GetType(Steps7bTests), "a", True)
+        NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.SaveToFile()
+        GetType(NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems).GetField("_instance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
+        Assert.True(NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.Instance.IsItemSelected(GetType(Steps7bTests), "a"))
     End Sub
 
 End Class

@@ -23,6 +23,12 @@ namespace HDDLib
 	{
 	}
 
+	/// <summary>This machine's drives answer no S.M.A.R.T. query; a test may simulate drives that do.</summary>
+	public static class DeviceSimulation
+	{
+		public static bool ReportsSmart;
+	}
+
 	internal static unsafe class Module1
 	{
 		static readonly List<IntPtr> texts = new List<IntPtr>();
@@ -59,7 +65,7 @@ namespace HDDLib
 		/// <summary>No drive gives S.M.A.R.T. readings here.</summary>
 		internal static bool mp(HDDMonitor* monitor, int hdd)
 		{
-			return false;
+			return DeviceSimulation.ReportsSmart;
 		}
 
 		internal static int HddCount(HDDMonitor* monitor)

@@ -1,6 +1,6 @@
 Namespace Dialogs
 Partial Class ItemScanView
-    Inherits Global.ListViews.ScanPanel(Of y)
+    Inherits Global.ListViews.ScanPanel(Of Global.TrashElementUIComponent)
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso Not components Is Nothing Then

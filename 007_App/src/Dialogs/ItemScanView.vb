@@ -1,10 +1,10 @@
 Namespace Dialogs
 Partial Public Class ItemScanView
-    Inherits Global.ListViews.ScanPanel(Of y)
+    Inherits Global.ListViews.ScanPanel(Of Global.TrashElementUIComponent)
 
     Private sourceItems As Object()
     Private scanItems As z()
-    Private checkBoxes As List(Of Global.ListViews.CheckItem(Of y))
+    Private checkBoxes As List(Of Global.ListViews.CheckItem(Of Global.TrashElementUIComponent))
 
     Public Sub New()
         MyBase.New()
@@ -24,12 +24,12 @@ Partial Public Class ItemScanView
     Private Sub ItemScanView_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
         sourceItems = __n19581e27de7ced00ff1ce50b.__n6b86b273ff34fce19d6b804e.__n535fa30d7e25dd8a49f15367()
         LoadItems()
-        checkBoxes = New List(Of Global.ListViews.CheckItem(Of y))
+        checkBoxes = New List(Of Global.ListViews.CheckItem(Of Global.TrashElementUIComponent))
         For Each item As z In scanItems
             ' Items whose y0x is Nothing get no checkbox, so checkBoxes can hold fewer entries
             ' than scanItems.
             If Not item.y0x Is Nothing Then
-                checkBoxes.Add(New Global.ListViews.CheckItem(Of y)(item.y0z, item.y0Y, item.y0y, New FileScanner(item.y0x.__na1a1a4171fba2d832f2c1ac9() & Global.Z.ResourceText.eh()), radar, item.y0X))
+                checkBoxes.Add(New Global.ListViews.CheckItem(Of Global.TrashElementUIComponent)(item.y0z, item.y0Y, item.y0y, New FileScanner(item.y0x.__na1a1a4171fba2d832f2c1ac9() & Global.Z.ResourceText.eh()), radar, item.y0X))
             End If
         Next
         WireUpControls()
@@ -47,7 +47,7 @@ Partial Public Class ItemScanView
     ''' Returns the list itself, not a copy, so the base class sees the same entries built in
     ''' ItemScanView_HandleCreated.
     ''' </summary>
-    Protected Overrides Function GetCheckBoxes() As List(Of Global.ListViews.CheckItem(Of y))
+    Protected Overrides Function GetCheckBoxes() As List(Of Global.ListViews.CheckItem(Of Global.TrashElementUIComponent))
         Return checkBoxes
     End Function
     Protected Overrides Function GetOperationName() As String
@@ -68,7 +68,7 @@ Partial Public Class ItemScanView
     End Function
 
     Protected Overrides Sub StartScan()
-        Global.T.JobQueue.yH(Global.Z.ResourceText.ee())
+        Global.T.JobQueue.Begin(Global.Z.ResourceText.ee())
         MyBase.StartScan()
     End Sub
 

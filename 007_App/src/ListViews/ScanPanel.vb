@@ -23,7 +23,7 @@ Namespace ListViews
             For Each _SourceItem As CheckItem(Of T) In Me.SourcesList
                 _SourceItem.AddCleanStartHandler(ar)
                 _SourceItem.AddCleanFinishedHandler(AddressOf SourceItemFinished)
-                _SourceItem.GetData().SetOption(New BooleanOption(String.Format(ResourceText.RunControlFormat, Me.GetOperationName(), idx)))
+                _SourceItem.GetData().SetItem(New BooleanOption(String.Format(ResourceText.RunControlFormat, Me.GetOperationName(), idx)))
                 idx += 1
             Next
             AddHandler Me.BtnRunCleaning.Click, AddressOf BtnRunCleaning_Click

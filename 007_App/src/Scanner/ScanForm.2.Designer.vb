@@ -1,8 +1,8 @@
 Imports Ns = Z.ResourceText
 
 Namespace Scanner
-Partial Class ScanForm
-    Inherits Global.ListViews.ScanPanel(Of Global.Removal.X)
+Partial Class RegistryScanPage
+    Inherits Global.ListViews.ScanPanel(Of Global.Removal.RegistryItemFoundEventArgs)
 
     Private radar As Global.Forms.ProgressRadar
     Private itemCheckBox1 As Global.Controls.ItemCheckBox

@@ -5,19 +5,19 @@ Imports Scanning
 Imports Ns = Z.ResourceText
 
 Namespace Scanner
-Partial Public Class ScanForm
-    Inherits ScanPanel(Of Removal.X)
+Partial Public Class RegistryScanPage
+    Inherits ScanPanel(Of Removal.RegistryItemFoundEventArgs)
 
     ''' <summary>
     ''' Stays Nothing until the constructor fills it, so GetCheckBoxes returns Nothing if it is
     ''' called before then.
     ''' </summary>
-    Private checkItems As List(Of CheckItem(Of Removal.X))
+    Private checkItems As List(Of CheckItem(Of Removal.RegistryItemFoundEventArgs))
 
     ''' <summary>
     ''' Задает список чекбоксов страницы
     ''' </summary>
-    Protected Overrides Function GetCheckBoxes() As List(Of CheckItem(Of Removal.X))
+    Protected Overrides Function GetCheckBoxes() As List(Of CheckItem(Of Removal.RegistryItemFoundEventArgs))
         Return checkItems
     End Function
 
@@ -56,16 +56,16 @@ Partial Public Class ScanForm
     Public Sub New()
         InitializeComponent()
 
-        checkItems = New List(Of CheckItem(Of Removal.X))
+        checkItems = New List(Of CheckItem(Of Removal.RegistryItemFoundEventArgs))
         ' One entry per row, top to bottom. Each ties that row's checkbox, links and status label
         ' to its own scanner, and all rows share the one radar.
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox1, infoLink1, statusLabel1, New RegistryScanner2, radar, actionLink1))
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox2, infoLink2, statusLabel2, New RegistryKeyScanner, radar, actionLink2))
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox3, infoLink3, statusLabel3, New RegistryScanner3, radar, actionLink3))
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox4, infoLink4, statusLabel4, New RegistryScanner4, radar, actionLink4))
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox5, infoLink5, statusLabel5, New RegistryDecodingScanner, radar, actionLink5))
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox6, infoLink6, statusLabel6, New RegistryScanner, radar, actionLink6))
-        checkItems.Add(New CheckItem(Of Removal.X)(itemCheckBox7, infoLink7, statusLabel7, New MachineStartupScanner, radar, actionLink7))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox1, infoLink1, statusLabel1, New Global.Scanning.RegistryScanner2, radar, actionLink1))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox2, infoLink2, statusLabel2, New Global.Scanning.RegistryKeyScanner, radar, actionLink2))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox3, infoLink3, statusLabel3, New Global.Scanning.RegistryScanner3, radar, actionLink3))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox4, infoLink4, statusLabel4, New Global.Scanning.RegistryScanner4, radar, actionLink4))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox5, infoLink5, statusLabel5, New Global.Scanning.RegistryDecodingScanner, radar, actionLink5))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox6, infoLink6, statusLabel6, New Global.Scanning.RegistryScanner, radar, actionLink6))
+        checkItems.Add(New CheckItem(Of Removal.RegistryItemFoundEventArgs)(itemCheckBox7, infoLink7, statusLabel7, New Global.Scanning.MachineStartupScanner, radar, actionLink7))
 
         ' Called only after InitializeComponent has created every control and checkItems holds all
         ' seven rows.

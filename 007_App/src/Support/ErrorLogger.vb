@@ -84,7 +84,7 @@ Public Module ErrorLogger
     End Sub
 
     Public Sub ReportException(ByVal ex As Exception)
-        b(ex)
+        Log(ex)
     End Sub
 
     Public Sub ShowMessage(ByVal text As String)

@@ -66,6 +66,7 @@ Public MustInherit Class ItemPanelBase(Of T As EventArgs)
     ''' <summary>Starts the job of every binding whose check box is on.</summary>
     Protected Overridable Sub Reload()
         HookLinks()
+        PairListStore.Load()
         For Each page As PageBinding(Of T) In GetItems()
             If page.IsChecked Then
                 Threading.Interlocked.Increment(_running)
@@ -92,6 +93,7 @@ Public MustInherit Class ItemPanelBase(Of T As EventArgs)
 
     ''' <summary>Runs (removes) every checked finding that can be removed; a failure is reported, not thrown.</summary>
     Public Sub RemoveChecked()
+        PairListStore.Load()
         For Each page As PageBinding(Of T) In GetItems()
             For Each item As T In page.Items.ToArray()
                 Dim removable As IRemovalItem = TryCast(item, IRemovalItem)

@@ -101,6 +101,22 @@ Public Class ErrorReporter
     Public Shared Function Ask(ByVal question As String) As DialogResult
         Return ErrorLogger.a(question)
     End Function
+
+    Public Shared Sub ShowError(ByVal ex As Exception)
+        ErrorLogger.b(ex)
+    End Sub
+
+    Public Shared Sub ShowWarning(ByVal header As String, ByVal text As String)
+        ErrorLogger.a(text, header)
+    End Sub
+
+    Public Shared Sub ShowInformation(ByVal text As String)
+        ErrorLogger.a(text, String.Empty)
+    End Sub
+
+    Public Shared Function AskQuestion(ByVal question As String) As DialogResult
+        Return ErrorLogger.a(question)
+    End Function
 End Class
 
 ''' <summary>Colours, links and ids of the program's pages.</summary>
@@ -454,3 +470,18 @@ Namespace Forms
         End Sub
     End Class
 End Namespace
+
+''' <summary>Saves objects as JSON text with their type names and fields, and reads them back (Newtonsoft.Json).</summary>
+Public Class JsonSerializer
+    Private Shared ReadOnly Settings As New Newtonsoft.Json.JsonSerializerSettings With {
+        .TypeNameHandling = Newtonsoft.Json.TypeNameHandling.All,
+        .ContractResolver = New Newtonsoft.Json.Serialization.DefaultContractResolver With {.IgnoreSerializableAttribute = False}}
+
+    Public Shared Function a(ByVal value As Object) As String
+        Return Newtonsoft.Json.JsonConvert.SerializeObject(value, Settings)
+    End Function
+
+    Public Shared Function a(ByVal text As String) As Object
+        Return Newtonsoft.Json.JsonConvert.DeserializeObject(text, Settings)
+    End Function
+End Class

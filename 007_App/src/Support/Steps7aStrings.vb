@@ -726,4 +726,277 @@ Partial Public Class ResourceText
     Public Shared Function hg() As String
         Return String.Empty
     End Function
+    Public Shared Function [CleanAllButtonCaption]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [CleanItemsFormat]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [CleanSelectedCaption]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [NothingSelectedCaption]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [NothingSelectedText]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [RunControlFormat]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ScanStartCaption]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aaa]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aab]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aac]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aad]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aae]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aaf]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aag]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aah]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aai]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aaj]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aak]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aal]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aam]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aan]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aao]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aap]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aaq]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aar]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aas]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aat]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aau]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aav]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aaw]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aax]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aay]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aaz]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [aba]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [abb]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [abc]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ds]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [du]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dv]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dy]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dz]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ea]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [eb]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ec]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [hp]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [mb]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [to]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tp]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tq]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tr]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ts]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tt]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tu]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tv]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tw]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tx]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ty]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [tz]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dq]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dr]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dt]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dw]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [dx]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ed]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ee]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ef]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [eg]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [eh]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ei]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ej]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [gp]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [gq]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jd]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [je]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jf]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jg]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jh]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ji]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jj]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jk]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jl]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jm]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jn]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jo]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jp]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jq]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jr]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [js]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jt]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [ju]() As String
+        Return String.Empty
+    End Function
+    Public Shared Function [jv]() As String
+        Return String.Empty
+    End Function
 End Class

@@ -29,6 +29,12 @@ Public Module Theme
     Public ReadOnly Property k As String = String.Empty
     Public ReadOnly Property r As String = String.Empty
     Public ReadOnly Property al As String = String.Empty
+    ' The program's data folder (the list of unselected items is kept there).
+    Public ReadOnly Property o As String
+        Get
+            Return AppInfo.DataFolder
+        End Get
+    End Property
     Public ReadOnly AccentColor As Color = AppInfo.AccentColor
     Public ReadOnly HelpLinkText As Color = AppInfo.LinkTextColor
     Public ReadOnly ItemColor As Color = AppInfo.LinkTextColor

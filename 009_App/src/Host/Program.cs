@@ -2,6 +2,7 @@ using System;
 using System.Windows.Forms;
 using App.Maintenance;
 using App.Scheduling;
+using HDDObserver.Implementation.DF;
 
 namespace App.Host
 {
@@ -131,7 +132,7 @@ namespace App.Host
             DiskUsageTask diskUsageTask = new DiskUsageTask();
             m_CpuMonitor = new CpuMonitorTask();
             LogCleanupTask logCleanupTask = new LogCleanupTask();
-            MaintenanceTask maintenanceTask = new MaintenanceTask();
+            NoOpTask maintenanceTask = new NoOpTask();
 
             m_Tasks = new IScheduledTask[]{
 				logCleanupTask,

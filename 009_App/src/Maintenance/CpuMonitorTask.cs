@@ -1,7 +1,6 @@
 using System;
 using App.Host;
 using App.Scheduling;
-using __n19581e27de7ced00ff1ce50b;
 
 namespace App.Maintenance
 {
@@ -58,7 +57,7 @@ namespace App.Maintenance
             }
 
 
-            bool flag = global::__n6b86b273ff34fce19d6b804e.M.Wt("IsOnBatteryPower", true);
+            bool flag = CSettingsHelper.GetBoolSetting("IsOnBatteryPower", true);
             if (!flag)
             {
                 if (updated != null)
@@ -77,7 +76,7 @@ namespace App.Maintenance
 
             CpuLoad = s;
             GlobalStats.__n670671cd97404156226e5079(s);
-            TaskScheduler.lI().WK(TaskState.CpuLoad);
+            TaskScheduler.GetInstance().Post(TaskState.CpuLoad);
         }
 
         public bool ExecuteOnTimeZero

@@ -3,11 +3,7 @@ using System.IO;
 using System.Windows.Forms;
 using App.Host;
 using App.Scheduling;
-using __n19581e27de7ced00ff1ce50b;
-using M;
-using T;
-using f;
-using U;
+using HDDObserver.Implementation.DF;
 
 namespace App.Maintenance
 {
@@ -33,7 +29,7 @@ namespace App.Maintenance
 
         public override void Execute()
         {
-            if (!ConfigReader.UU("GUI.OldBackupSum.LimitMB"))
+            if (!ConfigReader.IsEnabled("GUI.OldBackupSum.LimitMB"))
             {
                 return;
             }
@@ -62,7 +58,7 @@ namespace App.Maintenance
         {
             try
             {
-                DriveInfoEntry[] drives = DriveInfoEntry.__n535fa30d7e25dd8a49f15367();
+                DriveInfoEntry[] drives = DriveInfoEntry.GetAll();
                 foreach (DriveInfoEntry drive in drives)
                 {
                     drive.__n3896078db33d5c8576d4e8b5(0L);
@@ -75,7 +71,7 @@ namespace App.Maintenance
                 {
                     long dirSize = GetDirectorySize(new DirectoryInfo(dirEntries[c]));
                     sizeTotal += dirSize;
-                    DriveInfoEntry drive = DriveInfoEntry.a7(dirEntries[c][0]);
+                    DriveInfoEntry drive = DriveInfoEntry.FromLetter(dirEntries[c][0]);
                     drive.__n3896078db33d5c8576d4e8b5(drive.__n4676a110a97fbc1508b895dc() + dirSize);
                 }
 
@@ -86,7 +82,7 @@ namespace App.Maintenance
                     {
                         FileInfo fi = new FileInfo(fileEntries[c]);
                         sizeTotal += fi.Length;
-                        DriveInfoEntry drive = DriveInfoEntry.a7(fileEntries[c][0]);
+                        DriveInfoEntry drive = DriveInfoEntry.FromLetter(fileEntries[c][0]);
                         drive.__n3896078db33d5c8576d4e8b5(drive.__n4676a110a97fbc1508b895dc() + fi.Length);
                         System.Threading.Thread.Sleep(0);
                     }
@@ -94,20 +90,20 @@ namespace App.Maintenance
 
                 sizeTotal /= 1048576L;
 
-                if (sizeTotal >= ConfigReader.Uu("GUI.OldBackupSum.LimitMB"))
+                if (sizeTotal >= ConfigReader.GetValue("GUI.OldBackupSum.LimitMB"))
                 {
-                    Notifier.XL(new Notification((string)EncodedStrings.GetStringAt156(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2970(), String.Format((string)EncodedStrings.GetStringAt2478(), sizeTotal), (string)EncodedStrings.GetStringAt2882(), new MethodInvoker(OpenSettings)));
+                    Notifier.Show(new Notification((string)EncodedStrings.GetStringAt156(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2970(), String.Format((string)EncodedStrings.GetStringAt2478(), sizeTotal), (string)EncodedStrings.GetStringAt2882(), new MethodInvoker(OpenSettings)));
                 }
                 else
                 {
-                    Notifier.yH((string)EncodedStrings.GetStringAt156());
+                    Notifier.Remove((string)EncodedStrings.GetStringAt156());
                 }
 
-                TaskScheduler.lI().WK(new TaskNotice(TaskState.DiskUsage));
+                TaskScheduler.GetInstance().Post(new TaskNotice(TaskState.DiskUsage));
             }
             catch (Exception e)
             {
-                global::__n6b86b273ff34fce19d6b804e.Logger.Wh(e);
+                Logger.HandleException(e, false);
             }
         }
         public static long GetDirectorySize(DirectoryInfo RootDir)
@@ -134,7 +130,7 @@ namespace App.Maintenance
             }
             catch (Exception e)
             {
-                global::__n6b86b273ff34fce19d6b804e.Logger.Wh(e);
+                Logger.HandleException(e, false);
             }
 
             return (0);
@@ -142,7 +138,7 @@ namespace App.Maintenance
 
         static void OpenSettings()
         {
-            EventHub.me(typeof(SettingsForm), true);
+            EventHub.OpenForm(typeof(SettingsForm), true);
         }
     }
 }

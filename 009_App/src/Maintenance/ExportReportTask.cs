@@ -1,6 +1,7 @@
 using System;
 using System.Windows.Forms;
 using App.Scheduling;
+using App.Settings;
 
 namespace App.Maintenance
 {

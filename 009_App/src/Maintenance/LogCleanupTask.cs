@@ -25,9 +25,9 @@ namespace App.Maintenance
 
         public void ExecuteTask()
         {
-            lock (typeof(global::__n6b86b273ff34fce19d6b804e.Logger))
+            lock (typeof(Logger))
             {
-                if (System.IO.File.Exists(global::__n6b86b273ff34fce19d6b804e.X.sA()) && new System.IO.FileInfo(global::__n6b86b273ff34fce19d6b804e.X.sA()).Length > 5242880L) System.IO.File.Delete(global::__n6b86b273ff34fce19d6b804e.X.sA());
+                if (System.IO.File.Exists(Logger.LogFile) && new System.IO.FileInfo(Logger.LogFile).Length > 5242880L) System.IO.File.Delete(Logger.LogFile);
             }
         }
 

@@ -3,12 +3,7 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using App.Host;
 using App.Scheduling;
-using __n19581e27de7ced00ff1ce50b;
-using M;
-using T;
-using f;
-using U;
-using w;
+using HDDObserver.Implementation.DF;
 
 namespace App.Maintenance
 {
@@ -29,7 +24,7 @@ namespace App.Maintenance
 
         public ProcessMonitorTask()
         {
-            availableHDs = new global::HDDLib.ProcessSnapshotReader();
+            availableHDs = new global::HDDLib.HDDMonitorWrapper();
             activeHDs = new List<ProcessInfo>();
 
             TaskState[] types = new TaskState[]
@@ -38,7 +33,7 @@ namespace App.Maintenance
                 TaskState.Temp,
                 TaskState.TempHi, 
             };
-            TaskScheduler.lI().W8(new ProcessCallback(HandleTaskNotice), types);
+            TaskScheduler.GetInstance().Subscribe(new ProcessCallback(HandleTaskNotice), types);
         }
 
         #region TaskInterval Members
@@ -55,8 +50,8 @@ namespace App.Maintenance
         {
             get
             {
-                if (FeatureFlags.Wi("ContinueDiskDiscovering", true)) return global::__n6b86b273ff34fce19d6b804e.M.Wj(Name + "_Interval", 30);
-                else return global::__n6b86b273ff34fce19d6b804e.M.Wj("HLTaskInterval_Disabled_Interval", 60);
+                if (CSettingsHelper.GetBoolSetting("ContinueDiskDiscovering", true)) return CSettingsHelper.GetIntSetting(Name + "_Interval", 30);
+                else return CSettingsHelper.GetIntSetting("HLTaskInterval_Disabled_Interval", 60);
             }
         }
 
@@ -69,43 +64,44 @@ namespace App.Maintenance
                 return activeHDs.ToArray();
         }
 
-        global::HDDLib.ProcessSnapshotReader availableHDs;
+        global::HDDLib.HDDMonitorWrapper availableHDs;
         ProcessInfo curNode;
         int newvalcount;
         public void ExecuteTask()
         {
             lock (availableHDs)
             {
-                availableHDs.Load(false);
-                availableHDs.SetHDS();
-                GlobalStats.__n4a897d6b597d86f6186242d7 = 0;
-                GlobalStats.__naaf57ee8c549ef3df8a07abf = 101;
-                GlobalStats.__na63266a0f924b8eb2b433776 = 101;
+                availableHDs.IsTemperatureInFahrenheit = false;
+                availableHDs.Refresh();
+                GlobalStats.Period = 0;
+                GlobalStats.SnoozeCount = 101;
+                GlobalStats.RetryCount = 101;
 
                 int activeHDsCount = 0;
                 bool FlushToGUI = false;
-                for (int c = 0; c < availableHDs.Count; c++)
+                for (int c = 0; c < availableHDs.HddCount; c++)
                 {
-                    List<string> notifications = availableHDs.Notifications(c);
-                    string Model = availableHDs.Model;
-                    string SerialNumber = availableHDs.SerialNumber();
-                    if (availableHDs.IsActive(c))
+                    availableHDs.SelectHdd(c);
+                    List<string> notifications = new List<string> { availableHDs.Reliability.ToString(), availableHDs.Performance.ToString() };
+                    string Model = availableHDs.HddName;
+                    string SerialNumber = availableHDs.Capacity;
+                    if (availableHDs.SupportsSmart(c))
                     {
-                        int Life = global::__n6b86b273ff34fce19d6b804e.M.Wj(availableHDs.Model + (string)EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
+                        int Life = CSettingsHelper.GetIntSetting(availableHDs.HddName + (string)EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
                         activeHDsCount++;
-                        int _Type = availableHDs.Type;
-                        int _Temperature = availableHDs.Temperature();
+                        int _Type = availableHDs.WorkTime;
+                        int _Temperature = availableHDs.TemperatureCelsius;
                         List<string> _Notifications = notifications;
-                        float _CurrentTemperature = availableHDs.CurrentTemperature();
-                        float _HighestTemperature = availableHDs.HighestTemperature();
-                        string _SerialNumber = availableHDs.DeviceKey();
-                        if (availableHDs.HighestTemperature() < 80)
+                        float _CurrentTemperature = availableHDs.Reliability;
+                        float _HighestTemperature = availableHDs.Performance;
+                        string _SerialNumber = availableHDs.SerialNumber;
+                        if (availableHDs.Performance < 80)
                         {
                             _HighestTemperature = Life;
                             _Notifications[1] = string.Format("Q-term degrade in {0} % found", Life, random.Next(10));
                         }
-                        List<global::HDDLib.__n7902699be42c8a8e46fbbb45> _attributes = availableHDs.Attributes;
-                        sbyte[] _smartAttributes = availableHDs.AttributeCollection().ToArray();
+                        List<global::HDDLib.DetailedSmartInfo> _attributes = availableHDs.detailedSmartInfo;
+                        sbyte[] _smartAttributes = availableHDs.DriveLetters.ToArray();
                         char[] _currentProblemCodes = new char[_smartAttributes.Length];
                         int _indx = 0;
                         foreach (sbyte attr in _smartAttributes)
@@ -133,35 +129,35 @@ namespace App.Maintenance
                             curNode.__nd818cb2342b0e5973a0208d7 = _attributes;
                             curNode.__n2ca9c93bf343008cf37f13a5 = _currentProblemCodes;
                             curNode.__n6e8d1a943f129896827384a6 = DateTime.Now;
-                            curNode.__n7584a229c6b2ace6c0cc7f87 = availableHDs.DeviceKey().Trim();
+                            curNode.__n7584a229c6b2ace6c0cc7f87 = availableHDs.SerialNumber.Trim();
 
                             UpdateEntryAge(curNode);
                             ScanMatches(curNode);
                         }
 
-                        TaskScheduler.lI().WK(TaskState.Life, curNode);
+                        TaskScheduler.GetInstance().Post(TaskState.Life, curNode);
 
-                        if (GlobalStats.__naaf57ee8c549ef3df8a07abf > _CurrentTemperature) GlobalStats.__naaf57ee8c549ef3df8a07abf = (int)_CurrentTemperature;
-                        if (GlobalStats.__na63266a0f924b8eb2b433776 > _HighestTemperature) GlobalStats.__na63266a0f924b8eb2b433776 = (int)_HighestTemperature;
-                        if (GlobalStats.__n4a897d6b597d86f6186242d7 < _Temperature) GlobalStats.__n4a897d6b597d86f6186242d7 = _Temperature;
+                        if (GlobalStats.SnoozeCount > _CurrentTemperature) GlobalStats.SnoozeCount = (int)_CurrentTemperature;
+                        if (GlobalStats.RetryCount > _HighestTemperature) GlobalStats.RetryCount = (int)_HighestTemperature;
+                        if (GlobalStats.Period < _Temperature) GlobalStats.Period = _Temperature;
                     }
                 }
                 if (newvalcount != activeHDsCount || FlushToGUI)
                 {
                     OnRefreshed();
                     newvalcount = activeHDsCount;
-                    TaskScheduler.lI().WK(TaskState.Life);
+                    TaskScheduler.GetInstance().Post(TaskState.Life);
                 }
 
-                GlobalStats.__n2f74d62c5e51079f4e0db990 = activeHDsCount;
-                TaskScheduler.lI().WK(TaskState.TotalLife);
+                GlobalStats.PendingCount = activeHDsCount;
+                TaskScheduler.GetInstance().Post(TaskState.TotalLife);
 
                 Notificator(activeHDsCount);
 
-                if (GlobalStats.__naaf57ee8c549ef3df8a07abf == 101)
+                if (GlobalStats.SnoozeCount == 101)
                 {
-                    GlobalStats.__naaf57ee8c549ef3df8a07abf = 0;
-                    GlobalStats.__na63266a0f924b8eb2b433776 = 0;
+                    GlobalStats.SnoozeCount = 0;
+                    GlobalStats.RetryCount = 0;
                 }
             }
         }
@@ -182,43 +178,43 @@ namespace App.Maintenance
         {
             if (activeHDsCount == 0)
             {
-                Notifier.XL(new Notification((string)EncodedStrings.GetStringAt3442(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2696(), string.Format((string)EncodedStrings.GetStringAt1958(), new object[0])));
+                Notifier.Show(new Notification((string)EncodedStrings.GetStringAt3442(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2696(), string.Format((string)EncodedStrings.GetStringAt1958(), new object[0])));
             }
             else
             {
-                Notifier.yH((string)EncodedStrings.GetStringAt3442());
+                Notifier.Remove((string)EncodedStrings.GetStringAt3442());
             }
         }
 
         static void RunChecks(ProcessInfo node)
         {
-            if (ConfigReader.UU((string)EncodedStrings.GetStringAt700()) && node.__nf704f817e6e537247204989c < ConfigReader.Uu((string)EncodedStrings.GetStringAt700()))
+            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt700()) && node.__nf704f817e6e537247204989c < ConfigReader.GetValue((string)EncodedStrings.GetStringAt700()))
             {
-                Notifier.XL(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt108(), string.Format((string)EncodedStrings.GetStringAt3110(), node.__nffd560d182369b08a8b3ed35, (int)node.__nf704f817e6e537247204989c), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt108(), string.Format((string)EncodedStrings.GetStringAt3110(), node.__nffd560d182369b08a8b3ed35, (int)node.__nf704f817e6e537247204989c), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
             {
-                Notifier.yH(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412());
+                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412());
             }
 
-            if (ConfigReader.UU((string)EncodedStrings.GetStringAt1302()) && node.__na63266a0f924b8eb2b433776 > ConfigReader.Uu((string)EncodedStrings.GetStringAt1302()))
+            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt1302()) && node.__na63266a0f924b8eb2b433776 > ConfigReader.GetValue((string)EncodedStrings.GetStringAt1302()))
             {
-                global::App.Host.__n6b86b273ff34fce19d6b804e unit = (global::App.Host.__n6b86b273ff34fce19d6b804e)global::__n6b86b273ff34fce19d6b804e.M.Wj((string)EncodedStrings.GetStringAt1226(), 1);
-                string temperature = string.Concat(global::App.Host.__n7902699be42c8a8e46fbbb45.NR(unit, (double)node.__na63266a0f924b8eb2b433776), EncodedStrings.GetStringAt566(), global::App.Host.__n7902699be42c8a8e46fbbb45.__nefd652be2ba5795389d30c78(unit));
-                Notifier.XL(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt430(), string.Format((string)EncodedStrings.GetStringAt3242(), node.__nffd560d182369b08a8b3ed35, temperature), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+                TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting((string)EncodedStrings.GetStringAt1226(), 1);
+                string temperature = string.Concat(TimeUnitHelper.Convert(unit, (double)node.__na63266a0f924b8eb2b433776), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
+                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt430(), string.Format((string)EncodedStrings.GetStringAt3242(), node.__nffd560d182369b08a8b3ed35, temperature), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
             {
-                Notifier.yH(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
+                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
             }
 
-            if (ConfigReader.UU((string)EncodedStrings.GetStringAt1708()) && node.__n6e0a3739682be074f93c7a26 < ConfigReader.Uu((string)EncodedStrings.GetStringAt1708()))
+            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt1708()) && node.__n6e0a3739682be074f93c7a26 < ConfigReader.GetValue((string)EncodedStrings.GetStringAt1708()))
             {
-                Notifier.XL(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt1332(), string.Format((string)EncodedStrings.GetStringAt886(), node.__nffd560d182369b08a8b3ed35, (int)node.__n6e0a3739682be074f93c7a26), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt1332(), string.Format((string)EncodedStrings.GetStringAt886(), node.__nffd560d182369b08a8b3ed35, (int)node.__n6e0a3739682be074f93c7a26), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
             {
-                Notifier.yH(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552());
+                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552());
             }
         }
 
@@ -230,32 +226,32 @@ namespace App.Maintenance
 
         static void ScanMatches(ProcessInfo node)
         {
-            DriveInfoEntry[] drives = DriveInfoEntry.__n535fa30d7e25dd8a49f15367();
+            DriveInfoEntry[] drives = DriveInfoEntry.GetAll();
             node.a1().Clear();
             foreach (char code in node.__n2ca9c93bf343008cf37f13a5)
             {
                 foreach (DriveInfoEntry drive in drives)
                 {
-                    if (drive.__na1a1a4171fba2d832f2c1ac9()[0] == code)
+                    if (drive.GetName()[0] == code)
                         node.a1().Add(drive);
                 }
             }
             foreach (DriveInfoEntry drive in drives)
             {
-                if (ConfigReader.UU((string)EncodedStrings.GetStringAt3202()) && drive.__n710a07506a1d869d3d9515cd() < ConfigReader.Uu((string)EncodedStrings.GetStringAt3202()))
+                if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt3202()) && drive.__n710a07506a1d869d3d9515cd() < ConfigReader.GetValue((string)EncodedStrings.GetStringAt3202()))
                 {
-                    Notifier.XL(new Notification(drive.__na1a1a4171fba2d832f2c1ac9() + (string)EncodedStrings.GetStringAt2068(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt2036(), string.Format((string)EncodedStrings.GetStringAt1454(), drive.__na1a1a4171fba2d832f2c1ac9(), drive.__n3f975b265c44ff3e771cf359()), (string)EncodedStrings.GetStringAt72(), new MethodInvoker(OpenSettings)));
+                    Notifier.Show(new Notification(drive.GetName() + (string)EncodedStrings.GetStringAt2068(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt2036(), string.Format((string)EncodedStrings.GetStringAt1454(), drive.GetName(), drive.__n3f975b265c44ff3e771cf359()), (string)EncodedStrings.GetStringAt72(), new MethodInvoker(OpenSettings)));
                 }
                 else
                 {
-                    Notifier.yH(drive.__na1a1a4171fba2d832f2c1ac9() + (string)EncodedStrings.GetStringAt2068());
+                    Notifier.Remove(drive.GetName() + (string)EncodedStrings.GetStringAt2068());
                 }
             }
         }
 
         static void OpenSettings()
         {
-            EventHub.me(typeof(SettingsForm), true);
+            EventHub.OpenForm(typeof(SettingsForm), true);
         }
 
         ProcessInfo getHDD(string serial)
@@ -300,7 +296,7 @@ namespace App.Maintenance
             if (curNode == null) return;
             if (e.__nffd560d182369b08a8b3ed35 == TaskState.TempHi)
             {
-                Notifier.yH(curNode.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
+                Notifier.Remove(curNode.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
             }
             RunChecks(curNode);
         }

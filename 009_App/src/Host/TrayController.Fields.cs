@@ -1,0 +1,7 @@
+namespace App.Host
+{
+    public partial class TrayController
+    {
+        private TrayIcon trayIcon;
+    }
+}

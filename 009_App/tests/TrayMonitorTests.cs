@@ -1,0 +1,65 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using App;
+using App.Maintenance;
+using App.Scheduling;
+using HDDObserver.Implementation.DF;
+using Xunit;
+
+public class TrayMonitorTests
+{
+    class CountingTask : IScheduledTask
+    {
+        public int Runs;
+        public string Name { get { return "counting"; } }
+        public double Interval { get { return 0.1; } }
+        public void ExecuteTask() { Runs++; }
+        public bool ExecuteOnTimeZero { get { return false; } }
+        public bool RunInThread { get { return false; } }
+    }
+
+    [Fact]
+    public void RunnerRunsATaskOnItsIntervalUntilStopped()
+    {
+        CountingTask task = new CountingTask();
+        TaskRunner runner = new TaskRunner();
+        runner.AddTasks(new IScheduledTask[] { task });
+        runner.Start();
+        Thread.Sleep(1000);
+        runner.Stop2();
+        int runs = task.Runs;
+        Assert.InRange(runs, 3, 11);
+        Thread.Sleep(200);
+        Assert.Equal(runs, task.Runs);
+    }
+
+    [Fact]
+    public void LogTrimDeletesOnlyALogOverItsLimit()
+    {
+        Logger.LogFile = Path.GetTempFileName();
+        File.WriteAllBytes(Logger.LogFile, new byte[5242880]);
+        new LogCleanupTask().ExecuteTask();
+        Assert.True(File.Exists(Logger.LogFile));
+        File.WriteAllBytes(Logger.LogFile, new byte[5242881]);
+        new LogCleanupTask().ExecuteTask();
+        Assert.False(File.Exists(Logger.LogFile));
+    }
+
+    [Fact]
+    public void DriveBelowItsFreeSpaceLimitRaisesAWarning()
+    {
+        HDDLib.DeviceSimulation.ReportsSmart = true;
+        DriveInfoEntry.LoadAll();
+        string drive = DriveInfoEntry.GetAll()[0].GetName();
+        // The limit keys are hidden strings (blank), so one limit serves every check.
+        CSettingsHelper.SetSetting(".Enabled", "True");
+        CSettingsHelper.SetSetting("", "101");
+        // The drive's own checks, which run on the Life notice, share the id: look before them.
+        Notification[] seen = null;
+        TaskScheduler.GetInstance().Subscribe(e => seen = seen ?? Notifier.GetAll(), new[] { TaskState.Life });
+        new ProcessMonitorTask().ExecuteTask();
+        Assert.Contains(seen, n => n.Id == drive && n.Kind == NotificationKind.Warning);
+    }
+}
