@@ -1,3 +1,4 @@
+Imports Color = UIManager.Color
 Public Class AboutDialog
 
     Public Sub New()

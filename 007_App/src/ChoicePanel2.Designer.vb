@@ -60,7 +60,7 @@ Partial Class ChoicePanel2
         Me._lActivitySetup.TabIndex = 3
         Me._lActivitySetup.TabStop = True
         Me._lActivitySetup.Text = "CPU Frequency && Voltage"
-        Me._lActivitySetup.TreeSource = Nothing
+        Me._lActivitySetup.LinkAction = Nothing
         '
         '_cbCPUFrequency
         '

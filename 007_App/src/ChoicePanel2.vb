@@ -7,7 +7,7 @@ Public Class ChoicePanel2
         Me._cbIdle.Setting = New IdleSetting()
         Me._cbCPUFrequency.Setting = New CpuFrequencySetting()
         Me._cbCPUVoltage.Setting = New CpuVoltageSetting()
-        Me._lActivitySetup.TreeSource = New CpuActivitySource()
+        Me._lActivitySetup.LinkAction = New CpuActivitySource()
 
         Me.SetIcon(ResourceLoader.GetIcon(Decode("", 19)))
     End Sub

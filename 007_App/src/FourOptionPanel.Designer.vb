@@ -84,7 +84,7 @@ Partial Class FourOptionPanel
         Me._lActivityPartitions.TabIndex = 5
         Me._lActivityPartitions.TabStop = True
         Me._lActivityPartitions.Text = "Define disk activity partitions"
-        Me._lActivityPartitions.TreeSource = Nothing
+        Me._lActivityPartitions.LinkAction = Nothing
         '
         'FourOptionPanel
         '

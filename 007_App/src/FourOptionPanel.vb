@@ -7,7 +7,7 @@ Public Class FourOptionPanel
         Me._cbInactiveState.Setting = New InactiveStateSetting()
         Me._cbSuspendState.Setting = New SuspendStateSetting()
         Me._cbWakeUpState.Setting = New WakeUpStateSetting()
-        Me._lActivityPartitions.TreeSource = New ActivityPartitionsSource()
+        Me._lActivityPartitions.LinkAction = New ActivityPartitionsSource()
 
         Me.SetIcon(ResourceLoader.GetIcon(Decode("", 0)))
     End Sub

@@ -107,7 +107,7 @@ Partial Class InfoForm
         Me.toolbarsListPanel.Name = ""
         Me.toolbarsListPanel.Size = New System.Drawing.Size(732, 53)
         Me.toolbarsListPanel.TabIndex = 1
-        Me.toolbarsListPanel.LinkAction = Nothing
+        Me.toolbarsListPanel.Source = Nothing
         '
         'viewShowSmallButtonsToolbarButton
         '
@@ -133,7 +133,7 @@ Partial Class InfoForm
         Me.showToolbarsDetailsPanel.Name = ""
         Me.showToolbarsDetailsPanel.Size = New System.Drawing.Size(732, 54)
         Me.showToolbarsDetailsPanel.TabIndex = 4
-        Me.showToolbarsDetailsPanel.LinkAction = Nothing
+        Me.showToolbarsDetailsPanel.Source = Nothing
         '
         'viewShowToolbarDetailsToolbarButton
         '
@@ -174,7 +174,7 @@ Partial Class InfoForm
         Me.allowDiagnosticsWindowToAppearPanel.Name = ""
         Me.allowDiagnosticsWindowToAppearPanel.Size = New System.Drawing.Size(732, 56)
         Me.allowDiagnosticsWindowToAppearPanel.TabIndex = 6
-        Me.allowDiagnosticsWindowToAppearPanel.LinkAction = Nothing
+        Me.allowDiagnosticsWindowToAppearPanel.Source = Nothing
         '
         'runDiagnosticsOnLaunchToolbarButton
         '
@@ -200,7 +200,7 @@ Partial Class InfoForm
         Me.additionalSettingsPanel.Name = ""
         Me.additionalSettingsPanel.Size = New System.Drawing.Size(732, 59)
         Me.additionalSettingsPanel.TabIndex = 8
-        Me.additionalSettingsPanel.LinkAction = Nothing
+        Me.additionalSettingsPanel.Source = Nothing
         '
         'InfoForm
         '

@@ -12,7 +12,7 @@ Partial Public NotInheritable Class LinkStatusPanel
         Me.llSmartView.LinkColor = Theme.w
         Me.llPanic.LinkColor = Theme.w
         Me.llInstallHDDObserver.LinkColor = Theme.w
-        LicenseManager.AddInvalidated(New EventHandler(AddressOf UpdateStatus))
+        AddHandler LicenseManager.Invalidated, AddressOf UpdateStatus
     End Sub
 
     Private Sub UpdateStatus(ByVal sender As Object, ByVal e As EventArgs)

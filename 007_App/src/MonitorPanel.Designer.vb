@@ -50,16 +50,16 @@ Partial Public Class MonitorPanel
         ' cpusGroup
         '
         Me.cpusGroup.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.cpusGroup.BottomPadding(0)
-        Me.cpusGroup.PageIndex(0)
-        Me.cpusGroup.ItemSpacing(30)
-        Me.cpusGroup.LeftPadding(0)
+        Me.cpusGroup.BottomPadding = 0
+        Me.cpusGroup.PageIndex = 0
+        Me.cpusGroup.ItemSpacing = 30
+        Me.cpusGroup.LeftPadding = 0
         Me.cpusGroup.Location = New System.Drawing.Point(3, 49)
         Me.cpusGroup.Margin = New System.Windows.Forms.Padding(4)
         Me.cpusGroup.Name = "cpusTree"
         Me.cpusGroup.Size = New System.Drawing.Size(582, 349)
         Me.cpusGroup.TabIndex = 6
-        Me.cpusGroup.TopPadding(30)
+        Me.cpusGroup.TopPadding = 30
 
         ' 
         ' chkBoxAutoRefresh
@@ -67,13 +67,13 @@ Partial Public Class MonitorPanel
         Me.chkBoxAutoRefresh.AutoSize = True
         Me.chkBoxAutoRefresh.BackColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(84, Byte), Integer))
         Me.chkBoxAutoRefresh.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.chkBoxAutoRefresh.IsLoading(False)
+        Me.chkBoxAutoRefresh.IsLoading = False
         Me.chkBoxAutoRefresh.Location = New System.Drawing.Point(15, 30)
         Me.chkBoxAutoRefresh.Name = "chkBoxAutoRefresh"
         Me.chkBoxAutoRefresh.Size = New System.Drawing.Size(121, 17)
         Me.chkBoxAutoRefresh.TabIndex = 7
         Me.chkBoxAutoRefresh.Text = "Auto refresh every"
-        Me.chkBoxAutoRefresh.Setting(Nothing)
+        Me.chkBoxAutoRefresh.Setting = Nothing
         Me.chkBoxAutoRefresh.UseVisualStyleBackColor = True
 
         ' Build the link

@@ -36,9 +36,9 @@ Partial Public Class MonitorPanel
         InitializeUI()
         Me.chkBoxAutoRefresh.BackColor = Theme.Form
         Me.chkBoxAutoRefresh.ForeColor = Theme.Text
-        Me.chkBoxAutoRefresh.Setting(New StoredFlag("General", chkBoxAutoRefresh.Text, True))
+        Me.chkBoxAutoRefresh.Setting = New StoredFlag("General", chkBoxAutoRefresh.Text, True)
         AddHandler Me.chkBoxAutoRefresh.CheckedChanged, AddressOf Me.chkBoxAutoRefresh_CheckedChanged
-        Me.AutoRefresh = Me.chkBoxAutoRefresh.Setting().GetEnabled()
+        Me.AutoRefresh = Me.chkBoxAutoRefresh.Setting.Value
 
         Me.lblAutoRefresh.LinkColor = Theme.Link
         AddHandler Me.lblAutoRefresh.LinkClicked, AddressOf Me.lblAutoRefresh_LinkClicked

@@ -82,7 +82,7 @@ Partial Class OptionsForm
         Me.lnkClose.TabIndex = 5
         Me.lnkClose.TabStop = True
         Me.lnkClose.Text = [Module].Decode("", 8)
-        Me.lnkClose.a(Nothing)
+        Me.lnkClose.LinkAction = Nothing
         AddHandler Me.lnkClose.LinkClicked, AddressOf Me.lnkClose_LinkClicked
         '
         'lnkClearPage
@@ -97,7 +97,7 @@ Partial Class OptionsForm
         Me.lnkClearPage.TabIndex = 4
         Me.lnkClearPage.TabStop = True
         Me.lnkClearPage.Text = [Module].Decode("", 8)
-        Me.lnkClearPage.a(Nothing)
+        Me.lnkClearPage.LinkAction = Nothing
         AddHandler Me.lnkClearPage.LinkClicked, AddressOf Me.lnkClearPage_LinkClicked
         '
         'lnkClearAll
@@ -112,7 +112,7 @@ Partial Class OptionsForm
         Me.lnkClearAll.TabIndex = 3
         Me.lnkClearAll.TabStop = True
         Me.lnkClearAll.Text = [Module].Decode("", 8)
-        Me.lnkClearAll.a(Nothing)
+        Me.lnkClearAll.LinkAction = Nothing
         AddHandler Me.lnkClearAll.LinkClicked, AddressOf Me.lnkClearAll_LinkClicked
         '
         'lnkInvertPage
@@ -127,7 +127,7 @@ Partial Class OptionsForm
         Me.lnkInvertPage.TabIndex = 2
         Me.lnkInvertPage.TabStop = True
         Me.lnkInvertPage.Text = [Module].Decode("", 8)
-        Me.lnkInvertPage.a(Nothing)
+        Me.lnkInvertPage.LinkAction = Nothing
         AddHandler Me.lnkInvertPage.LinkClicked, AddressOf Me.lnkInvertPage_LinkClicked
         '
         'lnkInvertAll
@@ -142,7 +142,7 @@ Partial Class OptionsForm
         Me.lnkInvertAll.TabIndex = 1
         Me.lnkInvertAll.TabStop = True
         Me.lnkInvertAll.Text = [Module].Decode("", 8)
-        Me.lnkInvertAll.a(Nothing)
+        Me.lnkInvertAll.LinkAction = Nothing
         AddHandler Me.lnkInvertAll.LinkClicked, AddressOf Me.lnkInvertAll_LinkClicked
         '
         'OptionPanel

@@ -40,13 +40,13 @@ Partial Public Class OptionsPanel2
         Me.chkEnableCache.AutoSize = True
         Me.chkEnableCache.BackColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(84, Byte), Integer))
         Me.chkEnableCache.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.chkEnableCache.IsLoading(False)
+        Me.chkEnableCache.IsLoading = False
         Me.chkEnableCache.Location = New System.Drawing.Point(15, 30)
         Me.chkEnableCache.Name = ""
         Me.chkEnableCache.Size = New System.Drawing.Size(121, 17)
         Me.chkEnableCache.TabIndex = 6
         Me.chkEnableCache.Text = ""
-        Me.chkEnableCache.Setting(Nothing)
+        Me.chkEnableCache.Setting = Nothing
         Me.chkEnableCache.UseVisualStyleBackColor = True
 
         ' 
@@ -55,13 +55,13 @@ Partial Public Class OptionsPanel2
         Me.nodeSettingsTree.AutoSize = True
         Me.nodeSettingsTree.BackColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(84, Byte), Integer))
         Me.nodeSettingsTree.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.nodeSettingsTree.IsLoading(False)
+        Me.nodeSettingsTree.IsLoading = False
         Me.nodeSettingsTree.Location = New System.Drawing.Point(298, 30)
         Me.nodeSettingsTree.Name = ""
         Me.nodeSettingsTree.Size = New System.Drawing.Size(121, 17)
         Me.nodeSettingsTree.TabIndex = 7
         Me.nodeSettingsTree.Text = ""
-        Me.nodeSettingsTree.Setting(Nothing)
+        Me.nodeSettingsTree.Setting = Nothing
         Me.nodeSettingsTree.UseVisualStyleBackColor = True
 
         ' 

@@ -9,8 +9,8 @@ Partial Public Class OptionsPanel2
         Me.nodeSettingsTree.BackColor = Theme.Form
         Me.chkEnableCache.BackColor = Theme.Form
         AddHandler Me.chkEnableCache.CheckedChanged, AddressOf Me.chkEnableCache_CheckedChanged
-        Me.nodeSettingsTree.Setting(New ThresholdBinding())
-        Me.chkEnableCache.Setting(New ScaleBinding())
+        Me.nodeSettingsTree.Setting = New ThresholdBinding()
+        Me.chkEnableCache.Setting = New ScaleBinding()
 
         Me.SetIcon(ResourceLoader.LoadIcon(""))
 

@@ -37,7 +37,7 @@ Partial Class OptionsPanel4
         Me.TopLinks.Name = [Module].Decode("", key)
         Me.TopLinks.Size = New System.Drawing.Size(508, 60)
         Me.TopLinks.TabIndex = 6
-        Me.TopLinks.LinkAction = Nothing
+        Me.TopLinks.Source = Nothing
         '
         'BottomLinks
         '
@@ -47,7 +47,7 @@ Partial Class OptionsPanel4
         Me.BottomLinks.Name = [Module].Decode("", key)
         Me.BottomLinks.Size = New System.Drawing.Size(508, 60)
         Me.BottomLinks.TabIndex = 7
-        Me.BottomLinks.LinkAction = Nothing
+        Me.BottomLinks.Source = Nothing
         '
         'MiddleLinks
         '
@@ -57,7 +57,7 @@ Partial Class OptionsPanel4
         Me.MiddleLinks.Name = [Module].Decode("", key)
         Me.MiddleLinks.Size = New System.Drawing.Size(508, 60)
         Me.MiddleLinks.TabIndex = 8
-        Me.MiddleLinks.LinkAction = Nothing
+        Me.MiddleLinks.Source = Nothing
         '
         'OptionCheckBox
         '

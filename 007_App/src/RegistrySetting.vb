@@ -64,4 +64,12 @@ Public Class RegistrySetting
       End Get
    End Property
 
+   Public Function GetValue() As Integer
+      Return Value
+   End Function
+
+   Public Function d() As Integer
+      Return Value
+   End Function
+
 End Class

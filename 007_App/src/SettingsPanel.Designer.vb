@@ -159,13 +159,13 @@ Partial Class SettingsPanel
         Me.m_resetCheck.AutoSize = True
         Me.m_resetCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_resetCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_resetCheck.IsLoading(False)
+        Me.m_resetCheck.IsLoading = False
         Me.m_resetCheck.Location = New System.Drawing.Point(10, 230)
         Me.m_resetCheck.Name = "m_ipPageRadio"
         Me.m_resetCheck.Size = New System.Drawing.Size(121, 17)
         Me.m_resetCheck.TabIndex = 14
         Me.m_resetCheck.Text = "IP buf"
-        Me.m_resetCheck.Setting(Nothing)
+        Me.m_resetCheck.Setting = Nothing
         Me.m_resetCheck.UseVisualStyleBackColor = False
         '
         'm_featureFlagCheck
@@ -173,13 +173,13 @@ Partial Class SettingsPanel
         Me.m_featureFlagCheck.AutoSize = True
         Me.m_featureFlagCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_featureFlagCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_featureFlagCheck.IsLoading(False)
+        Me.m_featureFlagCheck.IsLoading = False
         Me.m_featureFlagCheck.Location = New System.Drawing.Point(299, 230)
         Me.m_featureFlagCheck.Name = "m_htmlRegPageRadio"
         Me.m_featureFlagCheck.Size = New System.Drawing.Size(121, 17)
         Me.m_featureFlagCheck.TabIndex = 15
         Me.m_featureFlagCheck.Text = "HTML Reg buf"
-        Me.m_featureFlagCheck.Setting(Nothing)
+        Me.m_featureFlagCheck.Setting = Nothing
         Me.m_featureFlagCheck.UseVisualStyleBackColor = False
         '
         'm_startupCheck
@@ -187,13 +187,13 @@ Partial Class SettingsPanel
         Me.m_startupCheck.AutoSize = True
         Me.m_startupCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_startupCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_startupCheck.IsLoading(False)
+        Me.m_startupCheck.IsLoading = False
         Me.m_startupCheck.Location = New System.Drawing.Point(10, 263)
         Me.m_startupCheck.Name = "m_htmlTagPageRadio"
         Me.m_startupCheck.Size = New System.Drawing.Size(121, 17)
         Me.m_startupCheck.TabIndex = 16
         Me.m_startupCheck.Text = "HTML Tag buf"
-        Me.m_startupCheck.Setting(Nothing)
+        Me.m_startupCheck.Setting = Nothing
         Me.m_startupCheck.UseVisualStyleBackColor = False
         '
         'm_localMachineCheck
@@ -201,13 +201,13 @@ Partial Class SettingsPanel
         Me.m_localMachineCheck.AutoSize = True
         Me.m_localMachineCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_localMachineCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_localMachineCheck.IsLoading(False)
+        Me.m_localMachineCheck.IsLoading = False
         Me.m_localMachineCheck.Location = New System.Drawing.Point(299, 263)
         Me.m_localMachineCheck.Name = "m_htmlRegPageRadio"
         Me.m_localMachineCheck.Size = New System.Drawing.Size(121, 17)
         Me.m_localMachineCheck.TabIndex = 17
         Me.m_localMachineCheck.Text = "HTML Reg buf"
-        Me.m_localMachineCheck.Setting(Nothing)
+        Me.m_localMachineCheck.Setting = Nothing
         Me.m_localMachineCheck.UseVisualStyleBackColor = False
         '
         'm_policyCheck
@@ -215,13 +215,13 @@ Partial Class SettingsPanel
         Me.m_policyCheck.AutoSize = True
         Me.m_policyCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_policyCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_policyCheck.IsLoading(False)
+        Me.m_policyCheck.IsLoading = False
         Me.m_policyCheck.Location = New System.Drawing.Point(10, 302)
         Me.m_policyCheck.Name = "m_htmlTagPageRadio"
         Me.m_policyCheck.Size = New System.Drawing.Size(121, 17)
         Me.m_policyCheck.TabIndex = 18
         Me.m_policyCheck.Text = "HTML Tag buf"
-        Me.m_policyCheck.Setting(Nothing)
+        Me.m_policyCheck.Setting = Nothing
         Me.m_policyCheck.UseVisualStyleBackColor = False
         '
         'm_registryStartupCheck
@@ -229,13 +229,13 @@ Partial Class SettingsPanel
         Me.m_registryStartupCheck.AutoSize = True
         Me.m_registryStartupCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_registryStartupCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_registryStartupCheck.IsLoading(False)
+        Me.m_registryStartupCheck.IsLoading = False
         Me.m_registryStartupCheck.Location = New System.Drawing.Point(299, 302)
         Me.m_registryStartupCheck.Name = "m_htmlTagPageRadio"
         Me.m_registryStartupCheck.Size = New System.Drawing.Size(121, 17)
         Me.m_registryStartupCheck.TabIndex = 19
         Me.m_registryStartupCheck.Text = "HTML Tag buf"
-        Me.m_registryStartupCheck.Setting(Nothing)
+        Me.m_registryStartupCheck.Setting = Nothing
         Me.m_registryStartupCheck.UseVisualStyleBackColor = False
         '
         'Horizontal Zone Smart Caching
@@ -243,13 +243,13 @@ Partial Class SettingsPanel
         Me.m_HZSmartCheck.AutoSize = True
         Me.m_HZSmartCheck.BackColor = System.Drawing.Color.Transparent
         Me.m_HZSmartCheck.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.m_HZSmartCheck.IsLoading(False)
+        Me.m_HZSmartCheck.IsLoading = False
         Me.m_HZSmartCheck.Location = New System.Drawing.Point(10, 342)
         Me.m_HZSmartCheck.Name = "m_htmlRegPageRadio"
         Me.m_HZSmartCheck.Size = New System.Drawing.Size(276, 17)
         Me.m_HZSmartCheck.TabIndex = 20
         Me.m_HZSmartCheck.Text = "Horizontal Zone Smart Caching"
-        Me.m_HZSmartCheck.Setting(Nothing)
+        Me.m_HZSmartCheck.Setting = Nothing
         Me.m_HZSmartCheck.UseVisualStyleBackColor = False
         AddHandler Me.m_HZSmartCheck.CheckedChanged, New EventHandler(AddressOf CheckBox_CheckedChanged)
         '

@@ -1,5 +1,5 @@
 Partial Public Class SettingsPanel
-    Implements Command
+    Implements ISaveable
 
 #Region " Private members "
 
@@ -41,17 +41,17 @@ Partial Public Class SettingsPanel
         m_htmlRegPageRadio = New NotifyingSetting("htmlreg", Nothing, False)
         m_buffersPages = New NotifyingSetting() {m_ipPageRadio, m_htmlRegPageRadio}
 
-        m_ipPageRadio.AddChanged(New EventHandler(AddressOf IpPageRadio_Changed))
-        m_htmlRegPageRadio.AddChanged(New EventHandler(AddressOf HtmlRegPageRadio_Changed))
+        AddHandler m_ipPageRadio.Changed, AddressOf IpPageRadio_Changed
+        AddHandler m_htmlRegPageRadio.Changed, AddressOf HtmlRegPageRadio_Changed
 
-        m_tweaksGroupBox.SetGroup(New ItemGroup(New ButtonStyle() {m_ipPageRadio, m_htmlRegPageRadio}))
+        m_tweaksGroupBox.SetGroup(New ItemGroup(New IBooleanTweaker() {m_ipPageRadio, m_htmlRegPageRadio}))
 
-        m_resetCheck.Setting(New ResetOption())
-        m_featureFlagCheck.Setting(New FeatureFlagSettings())
-        m_startupCheck.Setting(New StartupManager())
-        m_localMachineCheck.Setting(New LocalMachineSettings())
-        m_policyCheck.Setting(New PolicyRegistryToggle())
-        m_registryStartupCheck.Setting(New RegistryStartupToggle())
+        m_resetCheck.Setting = New ResetOption()
+        m_featureFlagCheck.Setting = New FeatureFlagSettings()
+        m_startupCheck.Setting = New StartupManager()
+        m_localMachineCheck.Setting = New LocalMachineSettings()
+        m_policyCheck.Setting = New PolicyRegistryToggle()
+        m_registryStartupCheck.Setting = New RegistryStartupToggle()
 
         Dim toolTipHandler As New ToolTip()
         toolTipHandler.SetToolTip(m_HZSmartCheck, "Specifies, whether TPT buffering is to be used")
@@ -112,7 +112,7 @@ Partial Public Class SettingsPanel
         End If
     End Sub
 
-    Private Sub ExecuteCommand() Implements Command.a
+    Private Sub ExecuteCommand() Implements ISaveable.Save
         SaveSettings()
     End Sub
 

@@ -5,7 +5,7 @@ Partial Class ScanControl
     ''' </summary>
     Private components As System.ComponentModel.IContainer = Nothing
 
-    Private zoneSlider As FolderPicker.Slider
+    Private zoneSlider As Controls.ItemPanel
     Private lblCurrentFile As System.Windows.Forms.Label
     Private lblTimer As System.Windows.Forms.Label
     Private lblLocation As System.Windows.Forms.Label
@@ -17,7 +17,7 @@ Partial Class ScanControl
     Private lblTotalCaption As System.Windows.Forms.Label
     Private lblElapsed As System.Windows.Forms.Label
     Private lblLocationCaption As System.Windows.Forms.Label
-    Private chkDeepMode As FolderPicker.BoundCheckBox
+    Private chkDeepMode As Controls.ItemCheckBox
     Private logView As ScanLogView
     Private lblZoneProgress As System.Windows.Forms.Label
     Private lnkStart As System.Windows.Forms.LinkLabel
@@ -34,7 +34,7 @@ Partial Class ScanControl
     End Sub
 
     Private Sub InitializeComponent()
-        Me.zoneSlider = New FolderPicker.Slider()
+        Me.zoneSlider = New Controls.ItemPanel()
         Me.lblCurrentFile = New System.Windows.Forms.Label()
         Me.lblTimer = New System.Windows.Forms.Label()
         Me.lblLocation = New System.Windows.Forms.Label()
@@ -46,7 +46,7 @@ Partial Class ScanControl
         Me.lblTotalCaption = New System.Windows.Forms.Label()
         Me.lblElapsed = New System.Windows.Forms.Label()
         Me.lblLocationCaption = New System.Windows.Forms.Label()
-        Me.chkDeepMode = New FolderPicker.BoundCheckBox()
+        Me.chkDeepMode = New Controls.ItemCheckBox()
         Me.logView = New ScanLogView()
         Me.lblZoneProgress = New System.Windows.Forms.Label()
         Me.lnkStart = New System.Windows.Forms.LinkLabel()
@@ -186,13 +186,13 @@ Partial Class ScanControl
         Me.chkDeepMode.AutoSize = True
         Me.chkDeepMode.BackColor = System.Drawing.Color.WhiteSmoke
         Me.chkDeepMode.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.chkDeepMode.SetAutoSave(False)
+        Me.chkDeepMode.SetUseBackgroundLoad(False)
         Me.chkDeepMode.Location = New System.Drawing.Point(142, 27)
         Me.chkDeepMode.Name = Panels.Texts.DeepModeBoxName()
         Me.chkDeepMode.Size = New System.Drawing.Size(72, 18)
         Me.chkDeepMode.TabIndex = 26
         Me.chkDeepMode.Text = Panels.Texts.DeepModeBoxText()
-        Me.chkDeepMode.SetOption(Nothing)
+        Me.chkDeepMode.SetItem(Nothing)
         Me.chkDeepMode.UseVisualStyleBackColor = True
         '
         'logView

@@ -2,7 +2,7 @@ Imports Configuration
 Imports Contracts
 Imports Core
 Imports Entries
-Imports FolderPicker
+Imports HDDObserver.Implementation.DF
 Imports Localization
 Imports Panels
 Imports Tracking
@@ -10,7 +10,7 @@ Imports Tracking
 Namespace Presets
 Partial Public Class ScanControl
     Inherits TweakPanel
-    Implements IScanView
+    Implements IRunable
 
     ''' <summary>
     ''' Ticks every 50 ms. Each tick refreshes the timer text and, when the engine has a status, the
@@ -22,7 +22,7 @@ Partial Public Class ScanControl
     Private running As Boolean
 #Region "Created controls"
     Private zones As ScanZone()
-    Private zoneBoxes As BoundCheckBox()
+    Private zoneBoxes As Controls.ItemCheckBox()
 
 #End Region
 
@@ -52,12 +52,10 @@ Partial Public Class ScanControl
         Me.lnkStart.LinkColor = Palette.LinkColor
 
 
-        ' Both calls cast the engine to the concrete ScanEngine, so an engine of another type
-        ' throws InvalidCastException here.
-        CType(EngineAccess.GetEngine(), HDDObserver.Implementation.DF.ScanEngine).SetEnabled(True)
-        CType(EngineAccess.GetEngine(), HDDObserver.Implementation.DF.ScanEngine).SetPriority(2)
+        ScanEngine.GetInstance().SetEnabled(True)
+        ScanEngine.GetInstance().SetPriority(2)
 
-        Me.chkDeepMode.SetOption(New SettingOption(Texts.DeepModeKey(), Texts.DeepModeName(), False))
+        Me.chkDeepMode.SetItem(New Forms.BooleanOption(Texts.DeepModeKey(), Texts.DeepModeName(), False))
         Dim tip = New ToolTip
         tip.SetToolTip(Me.chkDeepMode, Texts.DeepModeTip())
         ResetView()
@@ -87,8 +85,8 @@ Partial Public Class ScanControl
             Me.lblTimer.Text = String.Format(Texts.ElapsedFormat(), minutes, secondsText)
 
             ' Until the engine reports a status, a tick updates only the timer text.
-            If Not EngineAccess.GetEngine().CurrentStatus() Is Nothing Then
-                ShowStatus(EngineAccess.GetEngine().CurrentStatus(), EngineAccess.GetEngine().CurrentLocation())
+            If Not ScanEngine.GetInstance().GetProgress() Is Nothing Then
+                ShowStatus(ScanEngine.GetInstance().GetProgress(), ScanEngine.GetInstance().GetLocation())
             End If
 
 
@@ -111,7 +109,7 @@ Partial Public Class ScanControl
             mode = ScanMode.Normal
         End If
 
-        Dim requests = New List(Of ZoneRequest)
+        Dim requests = New List(Of TaskRequest)
         Dim q As Integer = 0
 
         ' The boxes exist only after the handle is created. Before that, a click starts nothing.
@@ -123,7 +121,7 @@ Partial Public Class ScanControl
         While q < zoneBoxes.Length()
 
             If (Not zoneBoxes(q) Is Nothing AndAlso zoneBoxes(q).Checked AndAlso Not zones Is Nothing AndAlso Not zones(q) Is Nothing) Then
-                requests.Add(New ZoneRequest(zones(q).GetName(), mode, zones(q).GetUsed() / zones(q).GetTotal() * 100.0))
+                requests.Add(New TaskRequest(zones(q).GetName(), mode, zones(q).GetUsed() / zones(q).GetTotal() * 100.0))
             End If
 
             q += 1
@@ -138,7 +136,7 @@ Partial Public Class ScanControl
             running = True
             lnkStart.Text = Texts.StopRunText()
             lnkStart.LinkColor = System.Drawing.Color.Red
-            EngineAccess.GetEngine().StartScan(requests.ToArray())
+            ScanEngine.GetInstance().Start(requests.ToArray())
             runTimer.Start()
             ' Zone choice and mode stay locked for the whole run; OnScanFinished unlocks them.
             zoneSlider.Enabled = False
@@ -160,28 +158,26 @@ Partial Public Class ScanControl
 
         Me.lnkStart.LinkColor = Palette.LinkColor
         running = False
-        EngineAccess.GetEngine().StopScan(False)
+        ScanEngine.GetInstance().Stop(False)
     End Sub
 
 #Region "Subscriptions to api events"
 
     Private Sub Subscribe()
-        EngineAccess.GetEngine().AddScanStarted(AddressOf OnScanStarted)
-        EngineAccess.GetEngine().AddZoneStarted(AddressOf OnZoneStarted)
-        EngineAccess.GetEngine().AddZoneFinished(AddressOf OnZoneFinished)
-        EngineAccess.GetEngine().AddFileChanged(AddressOf OnFileChanged)
-        EngineAccess.GetEngine().AddStateChanged(AddressOf OnStateChanged)
-        EngineAccess.GetEngine().AddScanFinished(AddressOf OnScanFinished)
-        EngineAccess.GetEngine().AddDriveScanned(AddressOf OnDriveScanned)
-        EngineAccess.GetEngine().AddLogEntry(AddressOf OnLogEntry)
+        ScanEngine.GetInstance().AddProgressChanged(AddressOf OnFileChanged)
+        ScanEngine.GetInstance().AddDriveStarted(AddressOf OnZoneStarted)
+        ScanEngine.GetInstance().AddDriveFinished(AddressOf OnZoneFinished)
+        ScanEngine.GetInstance().AddFinished(AddressOf OnScanFinished)
+        ScanEngine.GetInstance().AddDriveFinished(AddressOf OnDriveScanned)
+        ScanEngine.GetInstance().AddDriveFinished(AddressOf OnLogEntry)
 
     End Sub
-    Private Sub OnDriveScanned(ByVal sender As Object, ByVal e As DriveEventArgs)
+    Private Sub OnDriveScanned(ByVal sender As Object, ByVal e As ScanEventArgs)
         ' The key uses the first character of the drive name in upper case, so a drive named "d:\"
         ' is stored under "D". An empty name throws IndexOutOfRangeException.
-        Registry.SetValue((Texts.DriveKeyPrefix() + e.Drive.Name(0).ToString().ToUpper() + Texts.DriveKeySuffix()), Convert.ToString(DateTime.Now))
+        Registry.SetValue((Texts.DriveKeyPrefix() + e.Request.DriveName(0).ToString().ToUpper() + Texts.DriveKeySuffix()), Convert.ToString(DateTime.Now))
     End Sub
-    Private Sub OnLogEntry(ByVal sender As Object, ByVal e As LogEntryEventArgs)
+    Private Sub OnLogEntry(ByVal sender As Object, ByVal e As ScanEventArgs)
         logView.AddEntry(e)
     End Sub
     Private Sub OnScanFinished(ByVal sender As Object, ByVal e As EventArgs)
@@ -216,13 +212,13 @@ Partial Public Class ScanControl
         logView.Clear()
 
     End Sub
-    Private Sub ShowStatus(ByVal status As HDDObserver.Implementation.DF.ScanStatus, ByVal location As String)
+    Private Sub ShowStatus(ByVal status As ScanProgress, ByVal location As String)
 
         Dim zonePercent As Integer
         ' Adding 1 to the total keeps the division defined when the total is 0. For example, 50
         ' processed of 99 gives 5000 \ 100 = 50. The value is capped at 99, so the bar never shows
         ' full while a status is reported.
-        zonePercent = CInt(status.Processed() * 100UL \ (status.Total() + 1UL))
+        zonePercent = CInt(status.GetCheckedCount() * 100UL \ (status.GetTotalCount() + 1UL))
         If (zonePercent >= 100) Then
             zonePercent = 99
         End If
@@ -234,7 +230,7 @@ Partial Public Class ScanControl
         ' Each of six stages takes a sixth of the total bar: stage 3 at 60 % gives 200 \ 6 + 60 \
         ' 6 = 33 + 10 = 43. Stage 7 would exceed 99 and is capped; stage 0 gives -16 and is raised
         ' to 0.
-        totalPercent = (status.Stage() - 1) * 100 \ 6 + zonePercent \ 6
+        totalPercent = (status.GetStage() - 1) * 100 \ 6 + zonePercent \ 6
         If (totalPercent < 0) Then
             totalPercent = 0
         End If
@@ -247,15 +243,15 @@ Partial Public Class ScanControl
 
         ' Stage 7 is shown without a stage number or percentage, and the stage count shown is
         ' fixed at 6.
-        If (status.Stage() <> 7) Then
-            Dim stage = status.Stage()
+        If (status.GetStage() <> 7) Then
+            Dim stage = status.GetStage()
             stageText = stage.ToString()
         Else
             stageText = Texts.NoneText()
         End If
 
         Dim caption = stageText
-        Me.lblStage.Text = String.Format(Texts.StageFormat(), caption, 6, GetStageName(status.Stage()), If(status.Stage() <> 7, (zonePercent & Texts.PercentSuffix()), Texts.Blank()))
+        Me.lblStage.Text = String.Format(Texts.StageFormat(), caption, 6, GetStageName(status.GetStage()), If(status.GetStage() <> 7, (zonePercent & Texts.PercentSuffix()), Texts.Blank()))
 
         If (Not location Is Nothing) Then
             Me.lblLocation.Text = Texts.Blank() & location
@@ -264,29 +260,29 @@ Partial Public Class ScanControl
         End If
 
 
-        Me.lblElapsed.Text = Texts.ElapsedPrefix() & status.Duration()
+        Me.lblElapsed.Text = Texts.ElapsedPrefix() & status.GetDuration()
         ' Fix truncates, so position 3 of length 8 gives 37.5, shown as 37.
-        Dim zoneProgress As Integer = CInt(Fix(CSng(status.Position()) / CSng(status.Length()) * 100.0F))
+        Dim zoneProgress As Integer = CInt(Fix(CSng(status.GetPosition()) / CSng(status.GetLength()) * 100.0F))
         Me.lblZoneProgress.Text = String.Format(Texts.ZoneProgressFormat(), zoneProgress)
     End Sub
 
-    Private Sub OnStateChanged(ByVal sender As Object, ByVal e As StateEventArgs)
+    Private Sub OnStateChanged(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub OnFileChanged(ByVal sender As Object, ByVal e As FileEventArgs)
-        Me.lblCurrentFile.Text = String.Format(Texts.FileFormat(), e.FileName, e.Size)
+    Private Sub OnFileChanged(ByVal sender As Object, ByVal e As ScanProgressEventArgs)
+        Me.lblCurrentFile.Text = String.Format(Texts.FileFormat(), ScanEngine.GetInstance().GetLocation(), e.Progress.GetPosition())
     End Sub
 
-    Private Sub OnZoneFinished(ByVal sender As Object, ByVal e As ZoneFinishedEventArgs)
-
-    End Sub
-
-    Private Sub OnZoneStarted(ByVal sender As Object, ByVal e As ZoneStartedEventArgs)
+    Private Sub OnZoneFinished(ByVal sender As Object, ByVal e As ScanEventArgs)
 
     End Sub
 
-    Private Sub OnScanStarted(ByVal sender As Object, ByVal e As ScanStartedEventArgs)
+    Private Sub OnZoneStarted(ByVal sender As Object, ByVal e As ScanEventArgs)
+
+    End Sub
+
+    Private Sub OnScanStarted(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
@@ -301,14 +297,14 @@ Partial Public Class ScanControl
     End Sub
     Private Sub CreateZoneBoxes()
         ' The upper bound is Length - 1, so no zones gives an empty array and nothing to start.
-        zoneBoxes = New BoundCheckBox(zones.Length() - 1) {}
+        zoneBoxes = New Controls.ItemCheckBox(zones.Length() - 1) {}
         Dim h As Integer = 0
         While h < zones.Length()
-            zoneBoxes(h) = New BoundCheckBox()
+            zoneBoxes(h) = New Controls.ItemCheckBox()
             zoneBoxes(h).Text = String.Format(Texts.ZoneCaptionFormat(), zones(h).GetName(), zones(h).GetDescription(), zones(h).GetSize())
             ' The key comes from the index, so a stored choice belongs to a list position, not to
             ' a zone name.
-            zoneBoxes(h).SetOption(New SettingOption(Texts.ZoneKeyPrefix() & h, True))
+            zoneBoxes(h).SetItem(New Forms.BooleanOption(Texts.ZoneKeyPrefix() & h, True))
             h += 1
         End While
 
@@ -358,7 +354,7 @@ Partial Public Class ScanControl
     ''' <summary>
     ''' Unlike the link, this never stops a scan; it does nothing while one runs.
     ''' </summary>
-    Public Sub StartRun() Implements IScanView.StartRun
+    Public Sub StartRun() Implements IRunable.StartRun
         If (Not running) Then
             RunScan()
         End If

@@ -7,23 +7,23 @@ Namespace RegistryScan
     ''' </summary>
     Friend Class MachineFlagItem
         Inherits RegistryHiveBase
-        Implements IRegistryItem
+        Implements IBooleanTweaker
 
 #Region " Properties "
 
-        Public ReadOnly Property DisplayName() As String Implements IRegistryItem.DisplayName
+        Public ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
             Get
                 Return Strings2.dbm
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IRegistryItem.Description
+        Public ReadOnly Property Description() As String Implements IBooleanTweaker.Description
             Get
                 Return Strings2.dbl
             End Get
         End Property
 
-        Public Property Enabled() As Boolean Implements IRegistryItem.Enabled
+        Public Property Enabled() As Boolean Implements IBooleanTweaker.Value
             Get
                 ' The hive is assigned on every get and set rather than once in the constructor,
                 ' so each access starts from HKEY_LOCAL_MACHINE.

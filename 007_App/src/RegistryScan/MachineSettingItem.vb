@@ -7,23 +7,23 @@ Namespace RegistryScan
     ''' </summary>
     Friend Class MachineSettingItem
         Inherits RegistryHiveBase
-        Implements IRegistryItem
+        Implements IBooleanTweaker
 
 #Region " Properties "
 
-        Public ReadOnly Property Caption() As String Implements IRegistryItem.DisplayName
+        Public ReadOnly Property Caption() As String Implements IBooleanTweaker.Name
             Get
                 Return Strings2.cpe
             End Get
         End Property
 
-        Public ReadOnly Property Note() As String Implements IRegistryItem.Description
+        Public ReadOnly Property Note() As String Implements IBooleanTweaker.Description
             Get
                 Return Strings2.cpd
             End Get
         End Property
 
-        Public Property IsActive() As Boolean Implements IRegistryItem.Enabled
+        Public Property IsActive() As Boolean Implements IBooleanTweaker.Value
             Get
                 ' The hive is assigned on every get and set rather than once in the constructor,
                 ' so each access starts from HKEY_LOCAL_MACHINE.

@@ -18,12 +18,12 @@ Public Class ScanFlagSetting
 
     Public Overrides Property Enabled() As Boolean
         Get
-            Return SettingsStore.GetBoolean(m_ConstRegVal)
+            Return SettingsStore.IsEnabled(m_ConstRegVal)
         End Get
         Set(ByVal Value As Boolean)
             ' Written as Boolean.ToString text and read back through GetBoolean, so both sides
             ' must agree on that form.
-            SettingsStore.SetValue(m_ConstRegVal, Value.ToString)
+            SettingsStore.SetEnabled(m_ConstRegVal, Value.ToString)
         End Set
     End Property
 

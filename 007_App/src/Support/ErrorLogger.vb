@@ -95,4 +95,12 @@ Public Module ErrorLogger
         Return a(question)
     End Function
 
+    Public Sub WriteTrace(ByVal text As String)
+        d(text)
+    End Sub
+
+    Public Sub LogError(ByVal ex As Exception)
+        Log(ex)
+    End Sub
+
 End Module

@@ -1,3 +1,6 @@
+' The main program's catalog (001, assembly NorlaRia) names the Friend RegistryScan toggles.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("NorlaRia")>
+
 ' The control factory under the one-letter name that the main program's catalog (001) calls it by.
 Partial Module ControlFactory
 
@@ -46,3 +49,31 @@ Partial Module ControlFactory
     End Function
 
 End Module
+
+' The links that the exit dialogs' handlers (App\Scanning) answer; their designer halves lost them. Captions are hidden: blank.
+Namespace App.Scanning
+
+    Partial Public Class ConfirmDialog
+        Public Sub New()
+            AddHandler ForBannerLinks.Add(Me, 40).LinkClicked, AddressOf linkOk_LinkClicked
+            AddHandler ForBannerLinks.Add(Me, 70).LinkClicked, AddressOf linkCancel_LinkClicked
+        End Sub
+    End Class
+
+    Partial Public Class InfoDialog
+        Public Sub New()
+            AddHandler ForBannerLinks.Add(Me, 40).LinkClicked, AddressOf OnCloseLinkClicked
+        End Sub
+    End Class
+
+    Friend Module ForBannerLinks
+        Public Function Add(ByVal form As Form, ByVal top As Integer) As LinkLabel
+            Dim link As New LinkLabel With {.Top = top, .Left = 12, .AutoSize = True}
+            form.Controls.Add(link)
+            link.BringToFront()
+            Return link
+        End Function
+    End Module
+
+End Namespace
+

@@ -84,4 +84,8 @@ Public Module SettingsStore
         End Using
     End Function
 
+    Public Function ReadInteger(ByVal key As String, ByVal defaultValue As Integer) As Integer
+        Return d(key, defaultValue)
+    End Function
+
 End Module

@@ -247,17 +247,6 @@ Namespace Core
             SettingsStore.Write(key, value)
         End Sub
     End Class
-
-    ''' <summary>Hidden names and keys of the option pages (String.Empty).</summary>
-    Public Class Texts
-        Public Shared Function LockBarsName() As String
-            Return String.Empty
-        End Function
-
-        Public Shared Function LockBarsKey() As String
-            Return String.Empty
-        End Function
-    End Class
 End Namespace
 
 Namespace d

@@ -53,6 +53,8 @@ Namespace ListViews
     Public Interface Y
         Property IsChecked() As Boolean
         Sub Delete()
+        ' The finding's own menu, to which the file list adds its check entries.
+        ReadOnly Property ContextMenu() As ContextMenu
     End Interface
 End Namespace
 
@@ -111,6 +113,8 @@ Namespace Removal
             Me.Description = description
             Me.Flag = flag
         End Sub
+
+        Public ReadOnly Property ContextMenu() As New ContextMenu() Implements ListViews.Y.ContextMenu
 
         Public Property IsChecked() As Boolean Implements ListViews.Y.IsChecked
             Get
@@ -295,6 +299,8 @@ Public Class TrashElementUIComponent
         Me.Type = type
         Me.FileDate = fileDate
     End Sub
+
+    Public ReadOnly Property ContextMenu() As New ContextMenu() Implements ListViews.Y.ContextMenu
 
     Public Property IsChecked() As Boolean Implements ListViews.Y.IsChecked
         Get

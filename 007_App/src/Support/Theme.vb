@@ -46,4 +46,17 @@ Public Module Theme
     Public ReadOnly Property Version As String = String.Empty
     Public ReadOnly Property Build As String = String.Empty
     Public ReadOnly Property Edition As String = String.Empty
+    ' Step 6c (disk monitor, its settings form).
+    Public ReadOnly Form As Color = AppInfo.PanelColor
+    Public ReadOnly Text As Color = AppInfo.TextColor
+    Public ReadOnly Link As Color = AppInfo.LinkTextColor
+    Public ReadOnly LinkText As Color = AppInfo.LinkTextColor
+    Public ReadOnly FormBackground As Color = AppInfo.PanelColor
+    Public ReadOnly ControlText As Color = AppInfo.TextColor
+    Public StatusText As String = String.Empty
+    ' Step 6b (tweak and option panels).
+    Public ReadOnly StyleBackground1 As Color = AppInfo.PanelColor
+    Public ReadOnly StyleTextColor1 As Color = AppInfo.TextColor
+    Public ReadOnly Property FirstValue As String = String.Empty
+    Public ReadOnly Property SecondValue As String = String.Empty
 End Module

@@ -11,7 +11,7 @@ Namespace App.Benchmark
       Private _isRunning As Boolean
       Private _timer As System.Windows.Forms.Timer
       Private _startTime As DateTime
-      Private _defrag As N.__n7902699be42c8a8e46fbbb45
+      Private _defrag As HDDObserver.Implementation.DF.ScanEngine
       Private currentDiskIndex As Integer
 
       Public Sub New()
@@ -30,9 +30,9 @@ Namespace App.Benchmark
 
          AddHandler Me.btnStart.Click, AddressOf Me.btnStart_Click
 
-         Me._defrag = New N.__n7902699be42c8a8e46fbbb45()
-         Me._defrag.__n6b86b273ff34fce19d6b804e(True)
-         Me._defrag.__n7902699be42c8a8e46fbbb45(2)
+         Me._defrag = HDDObserver.Implementation.DF.ScanEngine.GetInstance()
+         Me._defrag.SetEnabled(True)
+         Me._defrag.SetPriority(2)
          ' Handlers are attached once, here, and stay attached for the life of the form.
          Me.bindDefragEvents()
 
@@ -111,7 +111,7 @@ Namespace App.Benchmark
       ''' </summary>
       Public Sub StartRun(ByVal finish As Boolean) Implements __n7902699be42c8a8e46fbbb45.ICheckItemSource.StartRun
          If Not Me._isRunning Then
-            Me.startDefrag(__n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.FullDefrag)
+            Me.startDefrag(HDDObserver.Implementation.DF.ScanMode.Deep)
          End If
       End Sub
 
@@ -124,7 +124,7 @@ Namespace App.Benchmark
          If Not Me._isRunning Then
             ' This only reports. startDefrag is what refuses to run when no drive is ticked.
             Me.checkAnyTaskChecked()
-            Me.startDefrag(__n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.FullDefrag)
+            Me.startDefrag(HDDObserver.Implementation.DF.ScanMode.Deep)
          Else
             Me.stopDefrag()
          End If
@@ -136,7 +136,7 @@ Namespace App.Benchmark
       Private Sub btnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
          If Not Me._isRunning Then
             Me.checkAnyTaskChecked()
-            Me.startDefrag(__n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze)
+            Me.startDefrag(HDDObserver.Implementation.DF.ScanMode.Quick)
          Else
             Me.stopDefrag()
          End If
@@ -155,7 +155,7 @@ Namespace App.Benchmark
       ''' exists.
       ''' </summary>
       Private Sub BenchmarkForm_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
-         Me.defrags = __n19581e27de7ced00ff1ce50b.__n6b86b273ff34fce19d6b804e.__n535fa30d7e25dd8a49f15367()
+         Me.defrags = Entries.EntryLoader.LoadZones()
          Me.initListView()
       End Sub
 
@@ -174,9 +174,9 @@ Namespace App.Benchmark
 
             ' The fifth column is fragmentation as a percentage with two decimals. For example,
             ' 150 of 1000 gives "15.00" followed by the suffix text.
-            Dim lvi As New ListViewItem(New String() {Global.Z.ResourceText.co(), defrags(i).__na1a1a4171fba2d832f2c1ac9(), defrags(i).Nq(), defrags(i).__nc9ce451e2fc5170591d16ed8(), FormatNumber(defrags(i).__n8438925a75f710ecc7c41000() / defrags(i).__n629431434a738bb3c47e8fd9() * 100, 2) & Global.Z.ResourceText.tl(), Global.Z.ResourceText.ik(), Global.Z.ResourceText.co(), Global.Z.ResourceText.co()})
+            Dim lvi As New ListViewItem(New String() {Global.Z.ResourceText.co(), defrags(i).GetName(), defrags(i).GetSize(), defrags(i).GetDescription(), FormatNumber(defrags(i).GetUsed() / defrags(i).GetTotal() * 100, 2) & Global.Z.ResourceText.tl(), Global.Z.ResourceText.ik(), Global.Z.ResourceText.co(), Global.Z.ResourceText.co()})
             ' The row name is the drive key that _defrag_TaskStarted passes to IndexOfKey.
-            lvi.Name = defrags(i).__na1a1a4171fba2d832f2c1ac9()
+            lvi.Name = defrags(i).GetName()
             Me.listView.Items.Add(lvi)
 
             ' Column numbers used here must match the property setters: 0 check box, 5
@@ -213,11 +213,11 @@ Namespace App.Benchmark
 
 #Region " --- Deframgentation ---"
 
-      Private defrags() As N.__n6b86b273ff34fce19d6b804e
-      Private Sub startDefrag(ByVal action As __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e)
+      Private defrags() As Entries.ScanZone
+      Private Sub startDefrag(ByVal action As HDDObserver.Implementation.DF.ScanMode)
          Me.myBargraph.YM()
          ' Get selected tasks
-         Dim selectedTasks As New List(Of N.Y)
+         Dim selectedTasks As New List(Of HDDObserver.Implementation.DF.TaskRequest)
          ' A scheduled start before the handle exists finds no tasks and does nothing.
          If Me.tasks Is Nothing Then Exit Sub
          For i As Integer = 0 To Me.tasks.Length - 1
@@ -225,9 +225,9 @@ Namespace App.Benchmark
                If Not Me.defrags Is Nothing AndAlso Not Me.defrags(i) Is Nothing Then
                   ' Every ticked drive gets a task with the requested action. For any other
                   ' action, an Analyze task for the same drive follows it in the array.
-                  selectedTasks.Add(New N.Y(Me.defrags(i).__na1a1a4171fba2d832f2c1ac9(), action, Me.defrags(i).__n8438925a75f710ecc7c41000() / Me.defrags(i).__n629431434a738bb3c47e8fd9() * 100))
+                  selectedTasks.Add(New HDDObserver.Implementation.DF.TaskRequest(Me.defrags(i).GetName(), action, Me.defrags(i).GetUsed() / Me.defrags(i).GetTotal() * 100))
                   ' adding default action
-                  If action <> __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze Then selectedTasks.Add(New N.Y(Me.defrags(i).__na1a1a4171fba2d832f2c1ac9(), __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze, Me.defrags(i).__n8438925a75f710ecc7c41000() / Me.defrags(i).__n629431434a738bb3c47e8fd9() * 100))
+                  If action <> HDDObserver.Implementation.DF.ScanMode.Quick Then selectedTasks.Add(New HDDObserver.Implementation.DF.TaskRequest(Me.defrags(i).GetName(), HDDObserver.Implementation.DF.ScanMode.Quick, Me.defrags(i).GetUsed() / Me.defrags(i).GetTotal() * 100))
                End If
             End If
          Next
@@ -236,7 +236,7 @@ Namespace App.Benchmark
             ' Stores the start time in the settings, using the same WO call that TuningParameter
             ' uses to save values.
             __n6b86b273ff34fce19d6b804e.Messages.WO(Global.Z.ResourceText.aih(), DateTime.Now.ToString)
-            Global.T.JobQueue.yH(Global.Z.ResourceText.aih())
+            Global.T.JobQueue.Begin(Global.Z.ResourceText.aih())
 
             ' _startTime is set before _isRunning and the timer start, so the first tick never
             ' reads an old start.
@@ -245,12 +245,12 @@ Namespace App.Benchmark
             Me.btnStart.Text = Global.Z.ResourceText.asd()
             Me.btnStop.Text = Global.Z.ResourceText.ase()
 
-            Me._defrag.Y4(selectedTasks.ToArray())
+            Me._defrag.Start(selectedTasks.ToArray())
             Me._timer.Start()
             Me.TasksEnabled = False
             ' The button for the other action is disabled. The remaining one acts as stop because
             ' both handlers call stopDefrag while running.
-            If action = __n6b86b273ff34fce19d6b804e.__n6b86b273ff34fce19d6b804e.Analyze Then Me.btnStart.Enabled = False Else Me.btnStop.Enabled = False
+            If action = HDDObserver.Implementation.DF.ScanMode.Quick Then Me.btnStart.Enabled = False Else Me.btnStop.Enabled = False
          End If
       End Sub
 
@@ -265,37 +265,37 @@ Namespace App.Benchmark
          Me.btnStop.Enabled = False
          Me.btnStart.Enabled = False
          Me._isRunning = False
-         Me._defrag.YJ(False)
+         Me._defrag.Stop(False)
       End Sub
 
       Private Sub bindDefragEvents()
-         AddHandler Me._defrag.__nce238ef827ed91c0823e6167, AddressOf _defrag_NewMessage
-         AddHandler Me._defrag.__nc84c17c197060b18cc4cdc98, AddressOf _defrag_DetailReceived
-         AddHandler Me._defrag.__n785f3ec7eb32f30b90cd0fcf, AddressOf _defrag_StepChanged
-         AddHandler Me._defrag.__n7259a0720e4266ed1a175ede, AddressOf Me._defrag_FileProcessing
-         AddHandler Me._defrag.__nb1bd7eac624b0cc432c59d6f, AddressOf _defrag_DiskStarting
-         AddHandler Me._defrag.Yv, AddressOf Me._defrag_Completed
-         AddHandler Me._defrag.__n4da3f93c6d2ec7a890c35a22, AddressOf Me._defrag_ClusterMapChanged
-         AddHandler Me._defrag.__n58ac8b3b9b4d50badd49e746, AddressOf Me._defrag_TaskStarted
-         AddHandler Me._defrag.__na7597f379e1dbaed037ab309, AddressOf Me._defrag_Finished
+         ' The front end has no message event: _defrag_NewMessage stays unbound.
+         Me._defrag.AddProgressChanged(AddressOf _defrag_DetailReceived)
+         Me._defrag.AddProgressChanged(AddressOf _defrag_StepChanged)
+         Me._defrag.AddProgressChanged(AddressOf Me._defrag_FileProcessing)
+         Me._defrag.AddDriveStarted(AddressOf _defrag_DiskStarting)
+         Me._defrag.AddFinished(AddressOf Me._defrag_Completed)
+         Me._defrag.AddProgressChanged(AddressOf Me._defrag_ClusterMapChanged)
+         Me._defrag.AddDriveStarted(AddressOf Me._defrag_TaskStarted)
+         Me._defrag.AddDriveFinished(AddressOf Me._defrag_Finished)
       End Sub
 
       ''' <summary>
       ''' currentDiskIndex still points at the drive that just finished.
       ''' </summary>
-      Private Sub _defrag_Finished(ByVal sender As Object, ByVal e As N.__n6b86b273ff34fce19d6b804e)
+      Private Sub _defrag_Finished(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanEventArgs)
          Me.CurrentProgress = 0
          Me.CurrentStatus = getStageText(7)
       End Sub
 
-      Private Sub _defrag_TaskStarted(ByVal sender As Object, ByVal e As N.__n6b86b273ff34fce19d6b804e)
+      Private Sub _defrag_TaskStarted(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanEventArgs)
          ' IndexOfKey returns -1 when no row has this key. The setters then skip every update.
-         Me.currentDiskIndex = Me.listView.Items.IndexOfKey(e.__nffd560d182369b08a8b3ed35.__nffd560d182369b08a8b3ed35)
+         Me.currentDiskIndex = Me.listView.Items.IndexOfKey(e.Request.DriveName)
          Me.myBargraph.WQ()
       End Sub
 
-      Private Sub _defrag_ClusterMapChanged(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.D)
-         Me.myBargraph.Wq(e, Me._defrag.__n7902699be42c8a8e46fbbb45)
+      Private Sub _defrag_ClusterMapChanged(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanProgressEventArgs)
+         Me.myBargraph.Wq(e, Me._defrag.GetProgress())
       End Sub
 
       ''' <summary>
@@ -322,20 +322,20 @@ Namespace App.Benchmark
          Me.lblDescription.Text = Global.Z.ResourceText.arb()
       End Sub
 
-      Private Shared Sub _defrag_DiskStarting(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.__n19581e27de7ced00ff1ce50b)
+      Private Shared Sub _defrag_DiskStarting(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanEventArgs)
       End Sub
 
-      Private Sub _defrag_FileProcessing(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.Q)
-         Me.lblDescription.Text = String.Format(Global.Z.ResourceText.arz(), e.__n2f74d62c5e51079f4e0db990, e.__n4a897d6b597d86f6186242d7)
+      Private Sub _defrag_FileProcessing(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanProgressEventArgs)
+         Me.lblDescription.Text = String.Format(Global.Z.ResourceText.arz(), Me._defrag.GetLocation(), e.Progress.GetPosition())
       End Sub
 
-      Private Shared Sub _defrag_StepChanged(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.N)
+      Private Shared Sub _defrag_StepChanged(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanProgressEventArgs)
       End Sub
 
-      Private Shared Sub _defrag_DetailReceived(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.d)
+      Private Shared Sub _defrag_DetailReceived(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanProgressEventArgs)
       End Sub
 
-      Private Shared Sub _defrag_NewMessage(ByVal sender As Object, ByVal e As __n6b86b273ff34fce19d6b804e.Y)
+      Private Shared Sub _defrag_NewMessage(ByVal sender As Object, ByVal e As System.EventArgs)
       End Sub
 
       ''' <summary>

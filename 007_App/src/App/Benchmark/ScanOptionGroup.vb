@@ -4,19 +4,19 @@ Namespace App.Benchmark
 ''' instances never share option objects.
 ''' </summary>
 Friend Class ScanOptionGroup
-    Implements __n7902699be42c8a8e46fbbb45.IItemGroup
+    Implements ISelectTweaker
 
     Public Sub New()
         MyBase.New()
     End Sub
 
-    Public ReadOnly Property Name() As String Implements __n7902699be42c8a8e46fbbb45.IItemGroup.Name
+    Public ReadOnly Property Name() As String Implements ISelectTweaker.Name
         Get
             Return Global.Z.ResourceText.cw()
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements __n7902699be42c8a8e46fbbb45.IItemGroup.Description
+    Public ReadOnly Property Description() As String Implements ISelectTweaker.Description
         Get
             ' This group has no description; Nothing is returned rather than an empty string.
             Return Nothing
@@ -24,7 +24,7 @@ Friend Class ScanOptionGroup
     End Property
 
 
-    Public ReadOnly Property Values() As __n7902699be42c8a8e46fbbb45.OptionBase() Implements __n7902699be42c8a8e46fbbb45.IItemGroup.Values
+    Public ReadOnly Property Values() As IBooleanTweaker() Implements ISelectTweaker.Values
         Get
             ' Returns the field itself, not a copy, so a change made to an option through one read
             ' is seen by every later read of this instance.
@@ -35,7 +35,7 @@ Friend Class ScanOptionGroup
     ''' Nine options, each from two ResourceText strings and a Boolean that is True only for the
     ''' second.
     ''' </summary>
-    Private options() As __n7902699be42c8a8e46fbbb45.OptionBase = {New Global.Forms.BooleanOption(Global.Z.ResourceText.cx(), Global.Z.ResourceText.cy(), False), _
+    Private options() As Global.OptionBase = {New Global.Forms.BooleanOption(Global.Z.ResourceText.cx(), Global.Z.ResourceText.cy(), False), _
                                                                     New Global.Forms.BooleanOption(Global.Z.ResourceText.cz(), Global.Z.ResourceText.da(), True), _
                                                                     New Global.Forms.BooleanOption(Global.Z.ResourceText.db(), Global.Z.ResourceText.dc(), False), _
                                                                 New Global.Forms.BooleanOption(Global.Z.ResourceText.dd(), Global.Z.ResourceText.de(), False), _

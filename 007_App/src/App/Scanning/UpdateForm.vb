@@ -6,7 +6,7 @@ Namespace App.Scanning
     ''' them and then exits the application.
     ''' </summary>
     Public Class UpdateForm
-        Implements IScanView
+        Implements IRunable
 
 #Region " Konstruktor "
 
@@ -152,7 +152,7 @@ Namespace App.Scanning
         '''     Spusti stahovani aktualizaci
         ''' </summary>
         ''' <remarks></remarks>
-        Public Sub StartUpdateNow() Implements IScanView.StartUpdateNow
+        Public Sub StartUpdateNow() Implements IRunable.StartRun
             ' Unlike the update link, this path asks no confirmation question.
             StartUpdate()
         End Sub

@@ -1,0 +1,22 @@
+Imports Microsoft.Win32
+
+Public Class Steps6dTests
+
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) New Control() {c}.Concat(AllControls(c)))
+    End Function
+
+    <Fact>
+    Public Sub PanelCheckBoxWritesItsRegistryFlagAndReadsItBack()
+        Using panel As New ChoicePanel2()
+            Dim box = AllControls(panel).OfType(Of SettingCheckBox)().First(Function(b) TypeOf b.Setting Is ActiveSetting)
+            For Each wanted In {Not box.Checked, box.Checked}
+                box.Checked = wanted
+                ' The key and value names are hidden (blank): the 0/1 flag is the default value of the local-machine hive.
+                Assert.Equal(If(wanted, 1, 0), CInt(Registry.LocalMachine.GetValue("")))
+                Assert.Equal(wanted, New ActiveSetting().Value)
+            Next
+        End Using
+    End Sub
+
+End Class
