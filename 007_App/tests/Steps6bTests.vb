@@ -14,12 +14,14 @@ Public Class Steps6bTests
 
     <Fact>
     Public Sub RegistryCleanerFindsAnEmptyClassKeyAndDeletesItWhenChecked()
-        Registry.ClassesRoot.CreateSubKey("norlaria6bempty").Close()
+        ' A deleted entry joins the ignore list, which outlives the run: each run makes its own key.
+        Dim name As String = "norlaria6b" & Guid.NewGuid().ToString("N")
+        Registry.ClassesRoot.CreateSubKey(name).Close()
         Using page As New SettingsPage()
-            Assert.Contains(ScanPage(page).Items, Function(i) i.KeyPath2 = "norlaria6bempty")
+            Assert.Contains(ScanPage(page).Items, Function(i) i.KeyPath2 = name)
             page.RemoveChecked()
         End Using
-        Assert.Null(Registry.ClassesRoot.OpenSubKey("norlaria6bempty"))
+        Assert.Null(Registry.ClassesRoot.OpenSubKey(name))
     End Sub
 
     <Fact>

@@ -12,24 +12,35 @@ Public Class Steps7bTests
         DirectCast(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), Control).Text = text
     End Sub
 
+    ' Runs what the service posts on the test thread, as the form's UI thread would. (Mono's WindowsFormsSynchronizationContext
+    ' posts to the thread that made the process's first control, often another test's, so the reply was never run.)
+    Private Class PostedCalls
+        Inherits SynchronizationContext
+        Public ReadOnly Calls As New Collections.Concurrent.BlockingCollection(Of Action)
+        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
+            Calls.Add(Sub() d(state))
+        End Sub
+    End Class
+
     <Fact>
     Public Sub RegistrationIsRefusedAndTheFormSaysSo()
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Dim posted As New PostedCalls(), reply As Action = Nothing
+        SynchronizationContext.SetSynchronizationContext(posted)
         Using server As New RefusingLicenceServer(), form As New Dialogs2.RegistrationForm()
             SetField(form, "textBoxLogin", "user")
             SetField(form, "textBoxEmail", "user@example.org")
             SetField(form, "textBoxPassword", "secret")
             form.GetType().GetMethod("btnRegisterClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, EventArgs.Empty})
-            Dim until As Date = Date.Now.AddSeconds(20)
-            Do While Not form.Enabled AndAlso Date.Now < until
-                Application.DoEvents()
-                Thread.Sleep(20)
-            Loop
+            Assert.True(posted.Calls.TryTake(reply, 20000))
+            reply()
             Assert.Equal(1, server.Requests)
             Assert.True(form.Enabled)
             Assert.NotEqual(DialogResult.OK, form.DialogResult)
             Assert.Contains(RefusingLicenceServer.RefusalText, File.ReadAllText(NorlaRia.Base.CONSTS.DEBUG_FILE))
         End Using
+        ' The refusal is stored nowhere: the licence manager still has no key.
+        Assert.False(LicenseManager.IsLicensed)
+        Assert.Null(SettingsStore.a("LicenseKey"))
     End Sub
 
     Private Class Page

@@ -59,7 +59,19 @@ public class TrayMonitorTests
         // The drive's own checks, which run on the Life notice, share the id: look before them.
         Notification[] seen = null;
         TaskScheduler.GetInstance().Subscribe(e => seen = seen ?? Notifier.GetAll(), new[] { TaskState.Life });
-        new ProcessMonitorTask().ExecuteTask();
+        try
+        {
+            new ProcessMonitorTask().ExecuteTask();
+        }
+        finally
+        {
+            // The blank key is shared by every hidden setting: leave it as it was for the other tests.
+            using (var key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@"Software\" + NorlaRia.Base.CONSTS.COMPANY_NAME + @"\" + NorlaRia.Base.CONSTS.PROGRAM_NAME, true))
+            {
+                key.DeleteValue("", false);
+                key.DeleteValue(".Enabled", false);
+            }
+        }
         Assert.Contains(seen, n => n.Id == drive && n.Kind == NotificationKind.Warning);
     }
 }
