@@ -25,8 +25,8 @@ Public Class Steps7bTests
     <Fact>
     Public Sub RegistrationIsRefusedAndTheFormSaysSo()
         Dim posted As New PostedCalls(), reply As Action = Nothing
-        SynchronizationContext.SetSynchronizationContext(posted)
         Using server As New RefusingLicenceServer(), form As New Dialogs2.RegistrationForm()
+            SynchronizationContext.SetSynchronizationContext(posted) ' after the form, whose creation installs Mono's own
             SetField(form, "textBoxLogin", "user")
             SetField(form, "textBoxEmail", "user@example.org")
             SetField(form, "textBoxPassword", "secret")
