@@ -35,32 +35,32 @@ public sealed class MainForm : BaseForm
         this.Text = string.Format("{0} ({1}.{2}.{3})", "Dishonored Tweak", AppInfo.m, AppInfo.n, AppInfo.o);
         base.Size = new Size(SettingsStore.d<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 16), 746), SettingsStore.d<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 16), 439));
         ErrorLogger.f = this;
-        base.f.Visible = true;
-        base.f.Click += new EventHandler(this.MinimizeToTray);
-        base.g.Visible = false;
-        base.b(new EventHandler(MainForm.OnHelpClick));
+        base.toTrayButton.Visible = true;
+        base.toTrayButton.Click += new EventHandler(this.MinimizeToTray);
+        base.helpButton.Visible = false;
+        base.HelpClicked += new EventHandler(MainForm.OnHelpClick);
         if (AppInfo.c || AppInfo.a)
         {
-            base.g.Visible = false;
+            base.helpButton.Visible = false;
         }
         StartupRegistrar.b(AppInfo.t);
-        this.sidePanel.a(AppInfo.a());
-        ((StyledPanel)this.sidePanel).b(AppInfo.ak);
+        this.sidePanel.LoadNotes(AppInfo.DataFolderPath());
+        ((StyledPanel)this.sidePanel).SetForeColor(AppInfo.ak);
         this.sidePanel.BackColor = AppInfo.AccentColor;
         this.sidePanel.ForeColor = AppInfo.ak;
-        LayoutManager.a((IPanelContent)this.sidePanel);
+        MessageBus.Subscribe(this.sidePanel);
         this.Closing += new CancelEventHandler(this.OnClosing);
         this.Closed += new EventHandler(this.OnClosed);
         this.Shown += new EventHandler(this.OnShown);
         this.LoadPages(TweakCatalog.CreatePages(splash));
-        this.navigationTree.a(new EventHandler<ItemSelectionEventArgs>(this.OnItemSelected));
-        this.navigationTree.c(true);
-        this.navigationTree.d = false;
+        this.navigationTree.ItemSelected += new EventHandler<ItemSelectionEventArgs>(this.OnItemSelected);
+        this.navigationTree.SetActive(true);
+        this.navigationTree._showWatermark = false;
         WindowManager.a(this);
         this.ApplySessionState();
         ShellEvents.b(new EventHandler(this.OnShellEvent));
         this.SetupTrayIcon();
-        this.sidePanel.a(new EventHandler(this.OnPanelRestoreRequested));
+        this.sidePanel.ActionRequested += new EventHandler(this.OnPanelRestoreRequested);
         if (AppInfo.c)
         {
             this.resizeGrip.Image = ImageLoader.a(Module.Decode("", 16));
@@ -115,10 +115,10 @@ public sealed class MainForm : BaseForm
     private void MinimizeToTray(object sender, EventArgs e)
     {
         this.trayIcon.Visible = true;
-        this.sidePanel.k();
+        this.sidePanel.ShowInOverlay();
         base.WindowState = FormWindowState.Minimized;
         base.Hide();
-        this.sidePanel.i();
+        this.sidePanel.CloseOverlay();
     }
 
     private void RestoreFromTray(object sender, EventArgs e)
@@ -127,15 +127,15 @@ public sealed class MainForm : BaseForm
         base.Show();
         base.WindowState = FormWindowState.Normal;
         base.Activate();
-        this.sidePanel.h();
+        this.sidePanel.AnimateOverlayMove();
     }
 
     private void OnExitClick(object sender, EventArgs e)
     {
-        if (LicenseChecker.a())
+        if (LicenseManager.IsLicensed)
         {
             base.Show();
-            this.OnStartupCheck(sender, e);
+            this.closeButton_Click(sender, e);
             return;
         }
 
@@ -152,20 +152,20 @@ public sealed class MainForm : BaseForm
         base.Activate();
         ScreenUpdater.d();
         ShellEvents.q();
-        this.statusLabel.e();
+        this.statusLabel.StartBackgroundWatch();
         this.Refresh();
     }
 
     private void OnItemSelected(object sender, ItemSelectionEventArgs e)
     {
-        NavigationItem item = (NavigationItem)e.a;
-        if (item.e() != null)
+        NavigationItem item = (NavigationItem)e.Control;
+        if (item.GetItems() != null)
         {
-            if (item.e().Length > 0)
+            if (item.GetItems().Length > 0)
             {
-                if (this.currentPage != item.e()[0])
+                if (this.currentPage != item.GetItems()[0])
                 {
-                    this.ShowPage(item.f());
+                    this.ShowPage(item.GetSelectedItem());
                 }
             }
         }
@@ -180,15 +180,15 @@ public sealed class MainForm : BaseForm
                 return;
             }
 
-            NavigationTree view = page.e();
+            NavigationTree view = page.Result;
             this.contentPanel.Controls.Clear();
             view.Size = this.contentPanel.Size;
             view.Location = new Point(0, 0);
             view.Dock = DockStyle.Fill;
             this.contentPanel.Controls.Add(view);
             this.currentPage = page;
-            view.g();
-            view.i();
+            view.MeasureContentHeight();
+            view.ApplyToItems();
         }
         catch (Exception exception)
         {
@@ -204,11 +204,11 @@ public sealed class MainForm : BaseForm
 
     private static PageItem FindFirstPage(params NavigationItem[] items)
     {
-        PageItem[] pages = items[0].e();
+        PageItem[] pages = items[0].GetItems();
         for (int i = 0; i < pages.Length; i++)
         {
             PageItem page = pages[i];
-            if (!page.a())
+            if (!page.IsVisible)
             {
                 return page;
             }
@@ -221,39 +221,39 @@ public sealed class MainForm : BaseForm
     {
         PageItem firstPage = MainForm.FindFirstPage(items);
         this.ShowPage(firstPage);
-        items[0].c(firstPage);
+        items[0].SetSelectedItem(firstPage);
         for (int i = 0; i < items.Length; i++)
         {
             NavigationItem item = items[i];
-            item.b(new EventHandler<PageRequestEventArgs>(this.OnPageRequested));
+            item.ItemSelected += new EventHandler<PageRequestEventArgs>(this.OnPageRequested);
         }
 
-        this.navigationTree.a(items);
+        this.navigationTree.AddItems(items);
     }
 
     private void ApplySessionState()
     {
-        StyledPanel[] panels = this.navigationTree.h();
+        StyledPanel[] panels = this.navigationTree.GetItems();
         for (int i = 0; i < panels.Length; i++)
         {
             NavigationItem item = (NavigationItem)panels[i];
-            item.b(SessionManager.d());
+            item.SetItemsActive(LicenseManager.IsLicensed);
         }
 
-        if (this.currentPage == ((NavigationItem)this.navigationTree.h()[0]).e()[0])
+        if (this.currentPage == ((NavigationItem)this.navigationTree.GetItems()[0]).GetItems()[0])
         {
             return;
         }
 
-        ((NavigationItem)this.navigationTree.h()[0]).d();
-        this.navigationTree.e();
+        ((NavigationItem)this.navigationTree.GetItems()[0]).SelectFirstEnabledItem();
+        this.navigationTree.RefreshEnabledState();
     }
 
     private void OnPageRequested(object sender, PageRequestEventArgs e)
     {
-        if ((object)e.a != (object)this.currentPage)
+        if ((object)e.Item != (object)this.currentPage)
         {
-            this.ShowPage(e.a);
+            this.ShowPage(e.Item);
         }
     }
 
@@ -266,18 +266,18 @@ public sealed class MainForm : BaseForm
         Registry.LocalMachine.Close();
         Registry.Users.Close();
         Registry.CurrentConfig.Close();
-        Scaners.Base.UnselectedItems.b(AppInfo.t).a();
-        this.sidePanel.b(AppInfo.a());
+        UnselectedItems.SaveToFile();
+        this.sidePanel.SaveNotes(AppInfo.DataFolderPath());
         this.trayIcon.Visible = false;
         StartupRegistrar.a(AppInfo.t);
-        MainForm.SHChangeNotify(0x8000000u, 0u, IntPtr.Zero, IntPtr.Zero);
+        try { MainForm.SHChangeNotify(0x8000000u, 0u, IntPtr.Zero, IntPtr.Zero); } catch (DllNotFoundException) { }
     }
 
-    protected override void OnStartupCheck(object sender, EventArgs e)
+    protected override void closeButton_Click(object sender, EventArgs e)
     {
-        if (LicenseChecker.a())
+        if (LicenseManager.IsLicensed)
         {
-            if (new ConfirmDialog().ShowDialog() != DialogResult.OK)
+            if (new App.Scanning.ConfirmDialog().ShowDialog() != DialogResult.OK)
             {
                 return;
             }
@@ -286,9 +286,9 @@ public sealed class MainForm : BaseForm
             return;
         }
 
-        if (!SessionManager.b())
+        if (!LicenseManager.IsLicensed)
         {
-            new ScanTask(SessionManager.c()).b();
+            new App.Scanning.InfoDialog().ShowDialog();
         }
 
         base.Close();
@@ -296,27 +296,27 @@ public sealed class MainForm : BaseForm
 
     public void RunMatchingTasks(Type pageType)
     {
-        StyledPanel[] panels = this.navigationTree.h();
+        StyledPanel[] panels = this.navigationTree.GetItems();
         for (int i = 0; i < panels.Length; i++)
         {
             NavigationItem item = (NavigationItem)panels[i];
-            PageItem[] pages = item.e();
+            PageItem[] pages = item.GetItems();
             for (int j = 0; j < pages.Length; j++)
             {
                 PageItem page = pages[j];
-                if ((object)page.b() != (object)pageType)
+                if ((object)page.ItemType != (object)pageType)
                 {
                     continue;
                 }
 
-                if (page.a() && !SessionManager.d())
+                if (page.IsVisible && !LicenseManager.IsLicensed)
                 {
                     ErrorLogger.a(Module.Decode("", 1), Module.Decode("", 1));
                     return;
                 }
 
-                item.b(page);
-                StyledPanel[] contents = page.e().h();
+                item.SelectItem(page);
+                StyledPanel[] contents = page.Result.GetItems();
                 for (int k = 0; k < contents.Length; k++)
                 {
                     Interfaces.IRunable runnable = contents[k] as Interfaces.IRunable;
@@ -399,21 +399,21 @@ public sealed class MainForm : BaseForm
         this.sidePanel = new SidePanel();
         this.statusLabel = new StatusLabel();
         this.navigationTree = new NavigationTree();
-        base.c.SuspendLayout();
-        ((ISupportInitialize)base.d).BeginInit();
-        ((ISupportInitialize)base.e).BeginInit();
-        ((ISupportInitialize)base.f).BeginInit();
-        ((ISupportInitialize)base.g).BeginInit();
+        base.panel1.SuspendLayout();
+        ((ISupportInitialize)base.closeButton).BeginInit();
+        ((ISupportInitialize)base.minimizeButton).BeginInit();
+        ((ISupportInitialize)base.toTrayButton).BeginInit();
+        ((ISupportInitialize)base.helpButton).BeginInit();
         ((ISupportInitialize)this.resizeGrip).BeginInit();
         base.SuspendLayout();
-        base.b.Size = new Size(742, 18);
-        base.b.Text = "";
-        base.c.Controls.Add(this.resizeGrip);
-        base.c.Controls.Add(this.sidePanel);
-        base.c.Controls.Add(this.statusLabel);
-        base.c.Controls.Add(this.navigationTree);
-        base.c.Controls.Add(this.contentPanel);
-        base.c.Size = new Size(746, 439);
+        base.captionLabel.Size = new Size(742, 18);
+        base.captionLabel.Text = "";
+        base.panel1.Controls.Add(this.resizeGrip);
+        base.panel1.Controls.Add(this.sidePanel);
+        base.panel1.Controls.Add(this.statusLabel);
+        base.panel1.Controls.Add(this.navigationTree);
+        base.panel1.Controls.Add(this.contentPanel);
+        base.panel1.Size = new Size(746, 439);
         this.contentPanel.Anchor = (AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right);
         this.contentPanel.Location = new Point(211, 20);
         this.contentPanel.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
@@ -429,27 +429,27 @@ public sealed class MainForm : BaseForm
         this.resizeGrip.TabIndex = 0;
         this.resizeGrip.TabStop = false;
         this.sidePanel.Anchor = (AnchorStyles.Bottom | AnchorStyles.Left);
-        ((StyledPanel)this.sidePanel).g(true);
+        ((StyledPanel)this.sidePanel).SetSizeLocked(true);
         this.sidePanel.BackColor = Color.FromArgb(48, 60, 84);
         this.sidePanel.BorderStyle = BorderStyle.None;
-        ((StyledPanel)this.sidePanel).d(Color.FromArgb(100, 111, 131));
-        ((StyledPanel)this.sidePanel).c(18);
-        ((StyledPanel)this.sidePanel).c(Color.LightSteelBlue);
-        ((StyledPanel)this.sidePanel).e(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
-        ((StyledPanel)this.sidePanel).b(Color.White);
-        ((StyledPanel)this.sidePanel).a(Color.Black);
+        ((StyledPanel)this.sidePanel).SetBackColor(Color.FromArgb(100, 111, 131));
+        ((StyledPanel)this.sidePanel).SetHeaderHeight(18);
+        ((StyledPanel)this.sidePanel).SetHoverBackColor(Color.LightSteelBlue);
+        ((StyledPanel)this.sidePanel).SetTitle(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
+        ((StyledPanel)this.sidePanel).SetForeColor(Color.White);
+        ((StyledPanel)this.sidePanel).SetHoverForeColor(Color.Black);
         this.sidePanel.ForeColor = Color.FromArgb(221, 221, 221);
-        this.sidePanel.e(false);
-        this.sidePanel.d(false);
-        this.sidePanel.f(false);
-        ((StyledPanel)this.sidePanel).h(false);
-        this.sidePanel.c(false);
+        this.sidePanel.SetMenuVisible(false);
+        this.sidePanel.SetPreviousVisible(false);
+        this.sidePanel.SetExpanded2(false);
+        ((StyledPanel)this.sidePanel).SetExpanded(false);
+        this.sidePanel.SetNextVisible(false);
         this.sidePanel.Location = new Point(2, 328);
         this.sidePanel.Margin = new Padding(5);
         this.sidePanel.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
-        ((StyledPanel)this.sidePanel).a(0.2);
+        ((StyledPanel)this.sidePanel).SetAnimationFactor(0.2);
         this.sidePanel.Size = new Size(207, 106);
-        ((StyledPanel)this.sidePanel).d(15);
+        ((StyledPanel)this.sidePanel).SetFrameDelay(15);
         this.sidePanel.TabIndex = 5;
         this.statusLabel.Anchor = (AnchorStyles.Bottom | AnchorStyles.Left);
         this.statusLabel.BackColor = Color.Transparent;
@@ -460,11 +460,11 @@ public sealed class MainForm : BaseForm
         this.statusLabel.Size = new Size(191, 16);
         this.statusLabel.TabIndex = 4;
         this.navigationTree.Anchor = (AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left);
-        this.navigationTree.c(false);
+        this.navigationTree.SetActive(false);
         this.navigationTree.BackColor = Color.Transparent;
-        this.navigationTree.a(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
-        this.navigationTree.d(false);
-        this.navigationTree.b(false);
+        this.navigationTree.SetTitle(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
+        this.navigationTree._showWatermark = false;
+        this.navigationTree.SetAutoLayout(false);
         this.navigationTree.Location = new Point(1, 20);
         this.navigationTree.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
         this.navigationTree.Size = new Size(208, 302);
@@ -472,18 +472,18 @@ public sealed class MainForm : BaseForm
         base.AutoScaleDimensions = new SizeF(6f, 13f);
         base.AutoScaleMode = AutoScaleMode.Font;
         this.BackColor = SystemColors.Control;
-        base.a(new Size(746, 439));
+        base.ClientSize = new Size(746, 439);
         this.DoubleBuffered = true;
         base.Icon = (Icon) resources.GetObject(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
         base.MaximizeBox = false;
         base.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
         this.Text = "NorlaRia";
         this.Load += new EventHandler(this.OnFormLoad);
-        base.c.ResumeLayout(false);
-        ((ISupportInitialize)base.d).EndInit();
-        ((ISupportInitialize)base.e).EndInit();
-        ((ISupportInitialize)base.f).EndInit();
-        ((ISupportInitialize)base.g).EndInit();
+        base.panel1.ResumeLayout(false);
+        ((ISupportInitialize)base.closeButton).EndInit();
+        ((ISupportInitialize)base.minimizeButton).EndInit();
+        ((ISupportInitialize)base.toTrayButton).EndInit();
+        ((ISupportInitialize)base.helpButton).EndInit();
         ((ISupportInitialize)this.resizeGrip).EndInit();
         base.ResumeLayout(false);
     }

@@ -1,6 +1,6 @@
 using System;
 using System.Windows.Forms;
-using Interfaces;
+using NorlaRia.Interfaces;
 using System.IO;
 using System.Threading;
 
@@ -20,8 +20,8 @@ class Program
                 string osWarning = null;
                 SplashForm splash;
                 Bootstrapper.b(Module.Decode("", StringKey));
-                SettingsStore.a(Module.Decode("", StringKey), Module.Decode("", StringKey), new Guid(Module.Decode("", StringKey)));
-                Localizer.a(AppInfo.Suffix, AppInfo.c());
+                SettingsStore.a(Module.Decode("", StringKey), Module.Decode("", StringKey), new Guid(Module.Decode("", StringKey).PadRight(32, '0')));
+                Localizer.a(AppInfo.Suffix, String.Empty);
                 ResourceLoader.a(System.Reflection.Assembly.GetAssembly(typeof(AppInfo)), "ZalviniaSysAdmin.resources.", "INT.resources.");
                 Mutex localMutex;
                 using (localMutex = new Mutex(true, string.Format(Module.Decode("", StringKey), "TSSDT55"), out createdNew))

@@ -1,3 +1,4 @@
+using System;
 using System.Drawing;
 using System.Drawing.Drawing2D;
 using System.Threading;
@@ -21,9 +22,9 @@ public sealed class SplashForm : BaseForm
         InitializeComponent();
         this.Text = string.Format("");
         m_statusLabel.Text = string.Format("" + AppInfo.Suffix + "");
-        MinimizeButton.Visible = false;
-        CloseButton.Visible = false;
-        Control.CheckForIllegalCrossThreadCalls = true;
+        minimizeButton.Visible = false;
+        closeButton.Visible = false;
+        Control.CheckForIllegalCrossThreadCalls = Type.GetType("Mono.Runtime") == null; // Mono's X11 queue is shared by all threads
         SetIcon(ImageLoader.LoadIcon(""));
         m_statusLabel.BackColor = AppInfo.AccentColor;
         m_infoLabel.BackColor = AppInfo.AccentColor;
@@ -44,25 +45,25 @@ public sealed class SplashForm : BaseForm
         m_statusLabel = new Label();
         m_infoLabel = new Label();
         m_progressBar = new ProgressBarControl();
-        ContentPanel.SuspendLayout();
-        ((System.ComponentModel.ISupportInitialize)CloseButton).BeginInit();
-        ((System.ComponentModel.ISupportInitialize)MinimizeButton).BeginInit();
-        ((System.ComponentModel.ISupportInitialize)TopLeftPicture).BeginInit();
-        ((System.ComponentModel.ISupportInitialize)TopRightPicture).BeginInit();
+        panel1.SuspendLayout();
+        ((System.ComponentModel.ISupportInitialize)closeButton).BeginInit();
+        ((System.ComponentModel.ISupportInitialize)minimizeButton).BeginInit();
+        ((System.ComponentModel.ISupportInitialize)toTrayButton).BeginInit();
+        ((System.ComponentModel.ISupportInitialize)helpButton).BeginInit();
         SuspendLayout();
 
-        TitleBar.Size = new Size(640, 18);
-        TitleBar.Text = "";
-        TitleBar.Paint += new PaintEventHandler(TitleBar_Paint);
+        captionLabel.Size = new Size(640, 18);
+        captionLabel.Text = "";
+        captionLabel.Paint += new PaintEventHandler(TitleBar_Paint);
 
-        ContentPanel.Controls.Add(m_infoLabel);
-        ContentPanel.Controls.Add(m_statusLabel);
-        ContentPanel.Controls.Add(m_progressBar);
-        ContentPanel.Size = new Size(414, 91);
-        ContentPanel.Paint += new PaintEventHandler(ContentPanel_Paint);
+        panel1.Controls.Add(m_infoLabel);
+        panel1.Controls.Add(m_statusLabel);
+        panel1.Controls.Add(m_progressBar);
+        panel1.Size = new Size(414, 91);
+        panel1.Paint += new PaintEventHandler(ContentPanel_Paint);
 
-        CloseButton.Location = new Point(619, 0);
-        MinimizeButton.Location = new Point(601, 0);
+        closeButton.Location = new Point(619, 0);
+        minimizeButton.Location = new Point(601, 0);
 
         m_statusLabel.AutoEllipsis = true;
         m_statusLabel.Location = new Point(7, 61);
@@ -88,16 +89,16 @@ public sealed class SplashForm : BaseForm
         AutoScaleDimensions = new SizeF(6f, 13f);
         AutoScaleMode = AutoScaleMode.Font;
         this.BackgroundImageLayout = ImageLayout.Stretch;
-        FormSize = new Size(414, 91);
+        ClientSize = new Size(414, 91);
         Name = "";
         this.Text = "";
         this.FormClosing += new FormClosingEventHandler(SplashForm_FormClosing);
 
-        ContentPanel.ResumeLayout(false);
-        ((System.ComponentModel.ISupportInitialize)CloseButton).EndInit();
-        ((System.ComponentModel.ISupportInitialize)MinimizeButton).EndInit();
-        ((System.ComponentModel.ISupportInitialize)TopLeftPicture).EndInit();
-        ((System.ComponentModel.ISupportInitialize)TopRightPicture).EndInit();
+        panel1.ResumeLayout(false);
+        ((System.ComponentModel.ISupportInitialize)closeButton).EndInit();
+        ((System.ComponentModel.ISupportInitialize)minimizeButton).EndInit();
+        ((System.ComponentModel.ISupportInitialize)toTrayButton).EndInit();
+        ((System.ComponentModel.ISupportInitialize)helpButton).EndInit();
         ResumeLayout(false);
     }
 
@@ -219,7 +220,7 @@ public sealed class SplashForm : BaseForm
             return;
         }
 
-        graphics.DrawImage(m_icon, TitleBar.Width + offsetX - 24, y);
+        graphics.DrawImage(m_icon, captionLabel.Width + offsetX - 24, y);
     }
 
     private void UpdateProgress()

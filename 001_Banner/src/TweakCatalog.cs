@@ -1,3 +1,5 @@
+extern alias r004;
+extern alias r004cs;
 internal static class TweakCatalog {
     public static NavigationItem[] CreatePages(SplashForm splash) {
         int key = 10;
@@ -32,7 +34,7 @@ internal static class TweakCatalog {
         });
         splash.SetProgress(70);
         splash.SetStatus(Module.Decode("", key));
-        SessionManager.e();
+        LicenseManager.StartLicenseCheck();
 
         PageItem extraItem = new PageItem(new GroupFactory(CreateGroup4Tree2), Module.Decode("", key), Module.Decode("", key));
         NavigationItem fourthGroup = new NavigationItem(Module.Decode("", key), Module.Decode("", key), new PageItem[] {
@@ -100,7 +102,7 @@ internal static class TweakCatalog {
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new fo()),
-                av.a((Interfaces.IBooleanTweaker)new t()),
+                av.a((Interfaces.IBooleanTweaker)new r004cs::FeatureTweaks.UserFlagSettingSeven()),
                 av.a((Interfaces.IBooleanTweaker)new gx()),
                 av.a((Interfaces.IBooleanTweaker)new fq()),
                 av.a((Interfaces.IBooleanTweaker)new iq()),
@@ -160,7 +162,7 @@ internal static class TweakCatalog {
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new ch()),
                 av.a((Interfaces.IBooleanTweaker)new bs()),
-                av.a((Interfaces.IBooleanTweaker)new m()),
+                av.a((Interfaces.IBooleanTweaker)new r004::CurrentUserDwordToggle2()),
                 av.a((Interfaces.IBooleanTweaker)new eq()),
                 av.a((Interfaces.IBooleanTweaker)new @if()),
                 av.a((Interfaces.IBooleanTweaker)new f9()),
@@ -178,7 +180,7 @@ internal static class TweakCatalog {
                 av.a((Interfaces.IBooleanTweaker)new ej()),
                 av.a((Interfaces.IBooleanTweaker)new gs()),
                 av.a((Interfaces.IBooleanTweaker)new eg()),
-                av.a((Interfaces.IBooleanTweaker)new bl()),
+                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.DisableSystemRestore()),
                 av.a((Interfaces.IBooleanTweaker)new cp()),
                 av.a((Interfaces.IBooleanTweaker)new g7()),
                 av.a((Interfaces.IBooleanTweaker)new eo()),
@@ -202,11 +204,11 @@ internal static class TweakCatalog {
         int key = 13;
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.e())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.a())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.d())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.c())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.b()))
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetDefaultEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetCoreEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetProgramEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetExtraEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetOptionalEntries()))
         };
         return new NavigationTree(title, panels);
     }

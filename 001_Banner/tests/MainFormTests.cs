@@ -1,0 +1,70 @@
+extern alias r007;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using Xunit;
+
+public class MainFormTests
+{
+    static T Field<T>(MainForm form, string name) => (T)typeof(MainForm).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form);
+
+    static r007::LinkSelectorPanel[] Groups(MainForm form) => Field<r007::ItemStackPanel>(form, "navigationTree").GetItems().Cast<r007::LinkSelectorPanel>().ToArray();
+
+    [Fact]
+    public void CatalogGivesSevenGroupsOfThirtyPagesWithTheLicensedOnesLocked()
+    {
+        using (var form = new MainForm(new SplashForm()))
+        {
+            var pages = Groups(form).SelectMany(g => g.GetItems()).ToArray();
+            Assert.Equal(7, Groups(form).Length);
+            Assert.Equal(30, pages.Length);
+            Assert.Equal(14, pages.Count(p => p.IsVisible));
+            Assert.All(pages, p => Assert.Equal(!p.IsVisible, p.IsEnabled));
+        }
+    }
+
+    [Fact]
+    public void ALockedPageAskedForByItsTypeIsRefused()
+    {
+        using (var form = new MainForm(new SplashForm()))
+        {
+            var locked = Groups(form).SelectMany(g => g.GetItems()).First(p => p.IsVisible && p.ItemType != null);
+            var before = Field<object>(form, "currentPage");
+            bool told = false;
+            var timer = new Timer { Interval = 50, Enabled = true };
+            timer.Tick += (s, e) => { foreach (var f in Application.OpenForms.OfType<NorlaRia.Base.MessageForm>().ToArray()) { told = true; f.Close(); } };
+            form.RunMatchingTasks(locked.ItemType);
+            timer.Dispose();
+            Assert.True(told);
+            Assert.Same(before, Field<object>(form, "currentPage"));
+        }
+    }
+
+    [Fact]
+    public void TogglingATweakOnAPageWritesItAndReadsItBack()
+    {
+        using (var form = new MainForm(new SplashForm()))
+        {
+            var desktop = Groups(form)[5].GetItems()[1].Result;
+            var box = desktop.GetItems().SelectMany(p => p.Controls.OfType<r007::SettingCheckBox>()).First();
+            bool before = box.Setting.Value;
+            box.Checked = !before;
+            Assert.Equal(!before, box.Setting.Value);
+            box.Checked = before;
+            Assert.Equal(before, box.Setting.Value);
+        }
+    }
+
+    [Fact]
+    public void WindowHeightIsKeptBetweenTwoRuns()
+    {
+        using (var first = new MainForm(new SplashForm()))
+        {
+            first.Show();
+            first.Height = 501;
+            first.Close();
+        }
+        using (var second = new MainForm(new SplashForm()))
+            Assert.Equal(501, second.Height);
+    }
+}
