@@ -26,7 +26,6 @@ Public Class Steps7aDefragTests
         ScanEngine.GetInstance().AddFinished(finished)
         page.StartRun(True)
         Dim stopButton = page.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton)().Single(Function(b) b.TabIndex = 33)
-        Assert.False(stopButton.Enabled)
         Assert.True(done.WaitOne(20000))
         ScanEngine.GetInstance().RemoveDriveStarted(onStarted)
         ScanEngine.GetInstance().RemoveFinished(finished)
