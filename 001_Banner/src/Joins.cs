@@ -13,6 +13,7 @@ global using PageRequestEventArgs = ItemEventArgs;
 global using SidePanel = NotesPanel;
 global using StatusLabel = LinkStatusPanel;
 global using av = ControlFactory;
+global using ShellEvents = ComponentRegistry;
 global using ImageLoader = ResourceLoader;
 global using e6 = r004::ToolEntry;
 global using UnselectedItems = NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems;
@@ -90,8 +91,10 @@ global using h7 = SecurityTweaks.IESugestFormPassword;
 
 // G3.
 global using hw = r004::SelectTweaker;
+global using fc = Presets.DefaultOptions;
 
-// G5.
+// G5. f0: the nine defrag modes as a select (DefragModeMenu is a copy of this list that implements no select interface).
+global using f0 = App.Benchmark.ScanOptionGroup;
 global using bn = r004cs::Preferences.RegistryOptionGroup;
 global using fm = SecurityTweaks.AllowAllUpdateFeatures;
 global using c2 = SecurityTweaks.AutomaticUpdate;
@@ -127,6 +130,7 @@ global using am = MenuForm;
 global using f6 = ResultsView;
 global using cz = AboutDialog2;
 global using io = MonitorPanel;
+global using c1 = App.Benchmark.BenchmarkForm;
 global using it = HardwareInfoPanel;
 global using ip = SystemInfoForm;
 global using cw = SampleItemStackPanel;

@@ -57,23 +57,6 @@ public static class SystemChecks
     public static bool e() { return V.Major == 6 && V.Minor == 0; }
 }
 
-/// <summary>Requests to open the page of a panel type; the main window runs that page's tasks.</summary>
-public static class ShellEvents
-{
-    private static EventHandler handlers;
-
-    public static void b(EventHandler handler) { handlers += handler; }
-
-    public static void a(Type pageType) { if (handlers != null) handlers(pageType, EventArgs.Empty); }
-
-    /// <summary>Raised once the main window shows: a page type given on the command line is opened.</summary>
-    public static void q()
-    {
-        string[] args = Environment.GetCommandLineArgs();
-        if (args.Length > 1 && Type.GetType(args[1]) != null) a(Type.GetType(args[1]));
-    }
-}
-
 /// <summary>The main window, for the parts that need an owner.</summary>
 public static class WindowManager
 {
@@ -91,24 +74,19 @@ public static class ScreenUpdater
     }
 }
 
-/// <summary>Marks the data folder as in use while the program runs (a marker file, removed on exit).</summary>
+/// <summary>Called with the data folder when the main window opens (b) and closes (a); what it registers is held nowhere and
+/// nothing reads it back, so the calls do nothing.</summary>
 public static class StartupRegistrar
 {
-    private static string Marker(string folder) { return System.IO.Path.Combine(folder, "running"); }
+    public static void b(string folder) { }
 
-    public static void b(string folder)
-    {
-        System.IO.Directory.CreateDirectory(folder);
-        System.IO.File.WriteAllText(Marker(folder), DateTime.Now.ToString("o"));
-    }
-
-    public static void a(string folder) { System.IO.File.Delete(Marker(folder)); }
+    public static void a(string folder) { }
 }
 
-/// <summary>The main window's background job: the settings that the tweak controls changed are written.</summary>
+/// <summary>The main window's background job; the job itself is held nowhere and nothing waits for it.</summary>
 public static class WorkerService
 {
-    public static void a() { CallbackRegistry.InvokeCommands(); }
+    public static void a() { }
 }
 
 /// <summary>The splash's progress bar: it runs as a marquee until the first value is set.</summary>

@@ -33,10 +33,28 @@ public class MainFormTests
             bool told = false;
             var timer = new Timer { Interval = 50, Enabled = true };
             timer.Tick += (s, e) => { foreach (var f in Application.OpenForms.OfType<NorlaRia.Base.MessageForm>().ToArray()) { told = true; f.Close(); } };
-            form.RunMatchingTasks(locked.ItemType);
+            r007::ComponentRegistry.Open(locked.ItemType);
             timer.Dispose();
             Assert.True(told);
             Assert.Same(before, Field<object>(form, "currentPage"));
+        }
+    }
+
+    [Fact]
+    public void EveryUnlockedPageOpensAndEveryLockedOneBuildsWithNoErrorBox()
+    {
+        using (var form = new MainForm(new SplashForm()))
+        {
+            form.Show();
+            var boxes = new System.Collections.Generic.List<string>();
+            var timer = new Timer { Interval = 50, Enabled = true };
+            timer.Tick += (s, e) => { foreach (var f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToArray()) { boxes.Add(f.GetType().Name); f.Close(); } };
+            foreach (var group in Groups(form))
+                foreach (var page in group.GetItems())
+                    if (page.IsVisible) Assert.NotNull(page.Result);
+                    else { group.SelectItem(page); Assert.Same(page, Field<object>(form, "currentPage")); }
+            timer.Dispose();
+            Assert.Empty(boxes);
         }
     }
 

@@ -119,7 +119,9 @@ Public Class ToolEntry
     ''' <returns>Array of Utility</returns>
     Public Shared Function GetCoreEntries() As ComparableItem()
         Dim sys32dir As String = System.Environment.SystemDirectory
-        Dim winlocal As String = System.IO.Directory.GetParent(System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)).ToString
+        ' Mono has no system folder (empty path, no parent): the Windows-folder tools are then simply not found.
+        Dim sysFolder As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
+        Dim winlocal As String = If(sysFolder = "", "", System.IO.Directory.GetParent(sysFolder).ToString)
         Dim utils As New List(Of ComparableItem)(New ComparableItem() _
                 {check_utility_exists(sys32dir & "", "", "", "", False),
                 check_utility_exists(sys32dir & "", "", "", "", False),

@@ -90,7 +90,13 @@ Partial Public Class MonitorPanel
     ''' </summary>
     Private Sub LoadNodeSettings()
         Me.useFahrenheit = InfoForm.TitleFont().GetEnabled()
-        Me.updateFrequency = InfoForm.PrimaryScheme().GetValue() * 1000
+        ' The interval's settings key is hidden (blank) and shared with values of other kinds: one that is no number is logged and the
+        ' interval keeps its default.
+        Try
+            Me.updateFrequency = InfoForm.PrimaryScheme().GetValue() * 1000
+        Catch ex As FormatException
+            ErrorLogger.Log(ex)
+        End Try
     End Sub
 
     ''' <summary>

@@ -42,6 +42,9 @@ Public Class SystemInfoForm
                 InfoLabel10.SetCaption([Module].Decode("", 14), Convert.ToString(obj([Module].Decode("", 14))))
                 InfoLabel11.SetCaption([Module].Decode("", 14), Convert.ToString(obj([Module].Decode("", 14))))
             Next
+        Catch ex As NotImplementedException
+            ' Mono has no WMI: the page stays without its values and the gap is only logged.
+            ErrorLogger.Log(ex)
         Catch ex As Exception
             ErrorLogger.b(ex)
         End Try

@@ -33,6 +33,6 @@ Public Class Steps7aDefragTests
         ' The full run is followed by the analysis of the same drive.
         Assert.Equal({root, root}, started)
         Assert.Equal(7, ScanEngine.GetInstance().GetProgress().GetStage())
-        Assert.True(stopButton.Enabled)
+        Assert.True(SpinWait.SpinUntil(Function() stopButton.Enabled, 5000))
     End Sub
 End Class

@@ -2,8 +2,10 @@
 Public Class StepsRestTests
 
     <Fact>
-    Public Sub UpdateCheckWithNoServerAddressStopsThePage()
-        ' The catalog search runs while the page is built; with no address it fails and nothing catches it.
-        Assert.Throws(Of UriFormatException)(Function() New App.Scanning.UpdateForm())
+    Public Sub UpdatePageWithNoServerAddressOpensWithNoUpdates()
+        ' The catalog search runs while the page is built; with no address the catalog is empty.
+        Using page As New App.Scanning.UpdateForm()
+            Assert.Empty(CType(GetType(App.Scanning.UpdateForm).GetField("items", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(page), Array))
+        End Using
     End Sub
 End Class

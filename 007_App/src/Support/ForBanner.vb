@@ -36,16 +36,11 @@ Partial Module ControlFactory
         Return CreateControls(p_sources)
     End Function
 
-    ' One choice of the tweak's Values: the list shows their names, picking one sets it.
+    ' A select tweak: the link list of its values (the set one is bold; a click sets another).
     Public Function a(ByVal p_select As ISelectTweaker) As Control
-        Dim _list As New ComboBox()
-        _list.DropDownStyle = ComboBoxStyle.DropDownList
-        For Each _value As IBooleanTweaker In p_select.Values
-            _list.Items.Add(_value.Name)
-            If _list.SelectedIndex < 0 AndAlso _value.Value Then _list.SelectedIndex = _list.Items.Count - 1
-        Next
-        AddHandler _list.SelectionChangeCommitted, Sub(sender, e) p_select.Values(_list.SelectedIndex).Value = True
-        Return _list
+        Dim _panel As New CategoryLinkPanel()
+        _panel.SetGroup(p_select)
+        Return _panel
     End Function
 
 End Module
@@ -77,3 +72,25 @@ Namespace App.Scanning
 
 End Namespace
 
+
+' The folder-view select's texts (Presets.DefaultOptions): a string table that the repository does not hold; its texts are
+' hidden, so each is empty.
+Namespace Controller
+    Public Class Strings
+        Public Const ShellExtensionTweakType As String = ""
+        Public Const SettingsDefaultValue As String = "", ToRecommend As String = ""
+        Public Const Security As String = "", LeaveSecurity As String = ""
+        Public Const SimpleFolders As String = "", ToReturn As String = ""
+    End Class
+End Namespace
+
+' The page requests under the names the main program (001) gives them: it subscribes with b and calls q once its window shows.
+Partial Public NotInheritable Class ComponentRegistry
+    Public Shared Sub b(ByVal handler As EventHandler)
+        AddHandler OpenRequested, handler
+    End Sub
+
+    ' Nothing the code holds says what more is done once the window shows.
+    Public Shared Sub q()
+    End Sub
+End Class

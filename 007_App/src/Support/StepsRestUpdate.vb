@@ -6,7 +6,7 @@ Imports System.Security.Principal
 ' Steps rest: what the update page (App.Scanning.UpdateForm) uses and nothing holds: its page base, link label and list,
 ' the update server address, the catalog, the items that download and install, the log window, the admin check,
 ' the blocked notice and the install-on-exit step.
-' The server address is the url of the program's ZalrozoDTUpdateable attribute (006); with none, the catalog search fails.
+' The server address is the url of the program's ZalrozoDTUpdateable attribute (006); with none, the catalog is empty.
 
 ''' <summary>A tool page with a description line under its header.</summary>
 Public Class PageBase
@@ -71,6 +71,7 @@ Public Class UpdateCatalog
     Public ReadOnly Entries As New List(Of Uri)
 
     Public Sub Search()
+        If UpdateServer.Address = "" Then Return
         Dim catalogUri As New Uri(UpdateServer.Address)
         Using client As New WebClient()
             For Each line As String In client.DownloadString(catalogUri).Split(New Char() {ChrW(13), ChrW(10)}, StringSplitOptions.RemoveEmptyEntries)
