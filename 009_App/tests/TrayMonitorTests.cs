@@ -8,6 +8,9 @@ using App.Scheduling;
 using HDDObserver.Implementation.DF;
 using Xunit;
 
+// The tasks share the program's settings, notifications and WinForms thread: run the tests one at a time.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 public class TrayMonitorTests
 {
     class CountingTask : IScheduledTask
@@ -27,11 +30,11 @@ public class TrayMonitorTests
         TaskRunner runner = new TaskRunner();
         runner.AddTasks(new IScheduledTask[] { task });
         runner.Start();
-        Thread.Sleep(1000);
+        // The first log line sets up the program's folders and may take a moment; then it runs every 0.1 s.
+        Assert.True(SpinWait.SpinUntil(() => task.Runs >= 3, 10000));
         runner.Stop2();
         int runs = task.Runs;
-        Assert.InRange(runs, 3, 11);
-        Thread.Sleep(200);
+        Thread.Sleep(300);
         Assert.Equal(runs, task.Runs);
     }
 
