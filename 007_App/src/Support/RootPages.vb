@@ -313,14 +313,23 @@ End Class
 ''' <summary>0/1 values under a key of RegistryAccessBase.RootKey.</summary>
 Public Class RegistryFlags
     Public Function ReadFlag(ByVal defaultValue As Boolean, ByVal keyPath As String, ByVal valueName As String) As Boolean
-        Using key As RegistryKey = RegistryAccessBase.RootKey.OpenSubKey(keyPath)
+        Return ReadFlag(RegistryAccessBase.RootKey, defaultValue, keyPath, valueName)
+    End Function
+
+    Public Sub WriteFlag(ByVal create As Boolean, ByVal keyPath As String, ByVal valueName As String, ByVal value As Boolean)
+        WriteFlag(RegistryAccessBase.RootKey, create, keyPath, valueName, value)
+    End Sub
+
+    ''' <summary>The flag under a key of the given root: shared with RegistryAccessor, which keeps a root of its own.</summary>
+    Public Shared Function ReadFlag(ByVal root As RegistryKey, ByVal defaultValue As Boolean, ByVal keyPath As String, ByVal valueName As String) As Boolean
+        Using key As RegistryKey = root.OpenSubKey(keyPath)
             If key Is Nothing OrElse key.GetValue(valueName) Is Nothing Then Return defaultValue
             Return CInt(key.GetValue(valueName)) <> 0
         End Using
     End Function
 
-    Public Sub WriteFlag(ByVal create As Boolean, ByVal keyPath As String, ByVal valueName As String, ByVal value As Boolean)
-        Using key As RegistryKey = If(create, RegistryAccessBase.RootKey.CreateSubKey(keyPath), RegistryAccessBase.RootKey.OpenSubKey(keyPath, True))
+    Public Shared Sub WriteFlag(ByVal root As RegistryKey, ByVal create As Boolean, ByVal keyPath As String, ByVal valueName As String, ByVal value As Boolean)
+        Using key As RegistryKey = If(create, root.CreateSubKey(keyPath), root.OpenSubKey(keyPath, True))
             If key IsNot Nothing Then key.SetValue(valueName, If(value, 1, 0), RegistryValueKind.DWord)
         End Using
     End Sub

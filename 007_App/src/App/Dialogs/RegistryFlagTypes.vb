@@ -9,21 +9,17 @@ Public Interface IRegistryValueStore
     Property Enabled As Boolean
 End Interface
 
-''' <summary>Reads and writes DWORD flags (1 on, 0 off) under the root key that its users set before each call.</summary>
+''' <summary>Reads and writes DWORD flags (1 on, 0 off), through RegistryFlags, under the root key that its users set before each call.</summary>
 Public Class RegistryAccessor
     Public Shared __n6b86b273ff34fce19d6b804e As RegistryKey = Registry.CurrentUser
 
     Public Class __n495bddf5f7dbde39c5a11f3e
         Public Shared Function __n5feceb66ffc86f38d952786c(ByVal path As String, ByVal name As String) As Boolean
-            Using key As RegistryKey = RegistryAccessor.__n6b86b273ff34fce19d6b804e.OpenSubKey(path)
-                Return key IsNot Nothing AndAlso Convert.ToInt32(key.GetValue(name, 0)) <> 0
-            End Using
+            Return RegistryFlags.ReadFlag(RegistryAccessor.__n6b86b273ff34fce19d6b804e, False, path, name)
         End Function
 
         Public Shared Sub __n5feceb66ffc86f38d952786c(ByVal path As String, ByVal name As String, ByVal value As Boolean)
-            Using key As RegistryKey = RegistryAccessor.__n6b86b273ff34fce19d6b804e.CreateSubKey(path)
-                key.SetValue(name, If(value, 1, 0), RegistryValueKind.DWord)
-            End Using
+            RegistryFlags.WriteFlag(RegistryAccessor.__n6b86b273ff34fce19d6b804e, True, path, name, value)
         End Sub
     End Class
 End Class
