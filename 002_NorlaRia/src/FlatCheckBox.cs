@@ -132,6 +132,10 @@ public class FlatCheckBox: CheckBox {
 
 		Stream stream = Assembly.GetAssembly(typeof(FlatCheckBox)).GetManifestResourceStream(Module.Transform("ED?/#H", 18) + resourceName);
 		Bitmap bitmap;
+		if(stream == null) {
+			// The box images' resource prefix is hidden: missing art is a blank box of the box's size.
+			return new Bitmap(14, 14);
+		}
 		try {
 			bitmap = new Bitmap(stream);
 		} finally {

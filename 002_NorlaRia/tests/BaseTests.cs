@@ -30,6 +30,26 @@ namespace NorlaRia.Tests
         }
 
         [Fact]
+        public void FlatCheckBoxPaintsInEveryState()
+        {
+            using (var form = new Form())
+            {
+                var box = new FlatCheckBox { Text = "x" };
+                form.Controls.Add(box);
+                form.Show();
+                foreach (bool enabled in new[] { true, false })
+                    foreach (bool check in new[] { true, false })
+                    {
+                        box.Enabled = enabled;
+                        box.Checked = check;
+                        using (var bitmap = new System.Drawing.Bitmap(box.Width, box.Height))
+                            box.DrawToBitmap(bitmap, box.ClientRectangle);
+                        box.Refresh();
+                    }
+            }
+        }
+
+        [Fact]
         public void BaseFormOpensWithPlaceholderImages()
         {
             using (var form = new BaseForm())
