@@ -117,13 +117,14 @@ public abstract class NumericValue : IIntervalSelecter
 }
 
 /// <summary>
-/// Launcher tweak. The files name no program or action to run, so Launch does nothing here.
+/// Launcher tweak: Launch does what Launches.Table holds for its class (starts a program, clears a list
+/// or folder, removes an order key).
 /// </summary>
 public abstract class TweakBase : IProgramsLauncher
 {
     public abstract string Name { get; }
     public abstract string Description { get; }
-    public virtual void Launch() { }
+    public virtual void Launch() { Action action; if (Launches.Table.TryGetValue(GetType(), out action)) action(); }
 }
 
 /// <summary>
