@@ -62,7 +62,6 @@ class Program
                         Application.ThreadException += new ThreadExceptionEventHandler(OnThreadException);
 
                         if (!Directory.Exists(AppInfo.t)) Directory.CreateDirectory(AppInfo.t);
-                        Directory.CreateDirectory(NorlaRia.Base.CONSTS.APP_DATA_DIR);
                         ErrorLogger.d(Module.Decode("", StringKey));
                         VistaOnlyAttribute.IsOnVista = SystemChecks.e();
                         splash.Start();

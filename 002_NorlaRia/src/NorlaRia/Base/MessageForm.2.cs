@@ -211,7 +211,9 @@ namespace NorlaRia.Base
             // interleave in the file.
             lock (typeof(MessageForm))
             {
-                // Opens in append mode; this throws if the log directory does not exist.
+                // Opens in append mode, in the log's folder, made here on the first entry.
+                if (!Directory.Exists(CONSTS.APP_DATA_DIR))
+                    Directory.CreateDirectory(CONSTS.APP_DATA_DIR);
                 using (StreamWriter sw = new StreamWriter(CONSTS.DEBUG_FILE, true))
                     sw.WriteLine(DateTime.Now + "\r\n--------------" + message + "------------------\r\n");
             }
