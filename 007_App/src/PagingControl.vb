@@ -14,6 +14,12 @@ Public Class PagingControl
         Me.BtnPrev.LinkColor = linkColor
         Me.BtnNext.LinkColor = linkColor
         Me.BtnEnd.LinkColor = linkColor
+        ' The pages depend on the panel's height: lay the items out again whenever it changes.
+        AddHandler Me.PnlControls.Resize, AddressOf Me.PnlControls_Resize
+    End Sub
+
+    Private Sub PnlControls_Resize(ByVal sender As Object, ByVal e As EventArgs)
+        RepositionItems()
     End Sub
 
 #Region "Public Methods"

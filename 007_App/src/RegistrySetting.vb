@@ -9,13 +9,13 @@ Public Class RegistrySetting
    Private m_MaxValue As Integer
    Private m_StepSize As Integer
 
-   Public Sub New(ByVal key As String, ByVal title As String, ByVal summary As String, ByVal defaultValue As Integer, ByVal minValue As Integer, ByVal maxValue As Integer, ByVal stepSize As Integer)
+   Public Sub New(ByVal key As String, ByVal title As String, ByVal summary As String, ByVal defaultValue As Integer, ByVal maxValue As Integer, ByVal minValue As Integer, ByVal stepSize As Integer)
       m_Key = key
       m_Title = title
       m_Summary = summary
       m_DefaultValue = defaultValue
-      m_MinValue = minValue
       m_MaxValue = maxValue
+      m_MinValue = minValue
       m_StepSize = stepSize
    End Sub
 

@@ -152,9 +152,10 @@ Namespace App.Benchmark
 
       ''' <summary>
       ''' Drive rows are built here, not in the constructor, so tasks stays Nothing until the handle
-      ''' exists.
+      ''' exists. They are built once: the handle can be created again (Mono does so as the page is shown).
       ''' </summary>
       Private Sub BenchmarkForm_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
+         RemoveHandler Me.HandleCreated, AddressOf Me.BenchmarkForm_HandleCreated
          Me.defrags = Entries.EntryLoader.LoadZones()
          Me.initListView()
       End Sub
