@@ -45,7 +45,6 @@ Partial Public Class MonitorPanel
 
         ' Create the reading collector.
         Me.cpuInfoCollector = New HDDLib.HDDMonitorWrapper()
-        Me.cpuInfoCollector.Refresh()
 
         ' Collection that stores details about each processor core.
         Me.cpuInfo = New List(Of StatusPanel)()
@@ -171,6 +170,8 @@ Partial Public Class MonitorPanel
         Dim temperature As Double
 
         SyncLock Me.cpuInfoCollector
+            ' The disk library's readings change only when it is refreshed.
+            Me.cpuInfoCollector.Refresh()
             ' A changed core count rebuilds the collection.
             If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
                 Me.cpuInfo.Clear()
@@ -193,7 +194,7 @@ Partial Public Class MonitorPanel
                 If Me.cpuInfoCollector.SupportsSmart(coreIndex) Then
                     speed = SettingsStore.ReadInteger(Me.cpuInfoCollector.HddName & "", Me.sensor.Next(-10, 0)) + 100
                     Theme.StatusText = ""
-                    item.ThirdText = Me.cpuInfoCollector.TemperatureCelsius
+                    item.ThirdText = Me.cpuInfoCollector.WorkTime
 
                     If Not Me.useFahrenheit Then
                         temperature = Me.cpuInfoCollector.TemperatureCelsius
