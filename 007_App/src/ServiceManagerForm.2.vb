@@ -60,7 +60,7 @@ Partial Public Class ServiceManagerForm
 		End Try
 	End Sub
 
-	Private Sub ItemMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+	Private Sub ItemMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ListContextMenu.Opening
 		If ExitButton.Enabled Then
 			ServiceMenu.Enabled = True
 			ServiceMenu.Image = ResourceLoader.a(Decode("", 8))

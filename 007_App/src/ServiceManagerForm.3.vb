@@ -327,27 +327,27 @@ Partial Public Class ServiceManagerForm
 
 #Region "הגדרת שירות וכלי מהמגירה"
 
-    Private Sub OnListKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnListKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ServiceList.KeyDown
 
         RefreshButtonStates()
 
     End Sub
 #End Region
 
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         LoadServices()
 
     End Sub
 
-    Private Sub OnColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub OnColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ServiceList.ColumnClick
         Dim oCompare As New ColumnSorter(e.Column, ColumnSorter.SortDirection.Ascending)
         Me.ServiceList.ListViewItemSorter = oCompare
 
         _serviceCount = e.Column
     End Sub
 
-    Private Sub OnServiceSelected(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnServiceSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles ServiceList.ItemActivate
 
         RefreshButtonStates()
 
@@ -359,10 +359,10 @@ Partial Public Class ServiceManagerForm
         Dim startText As String
         Dim oCompare As ColumnSorter
 
-        _services = System.ServiceProcess.ServiceController.GetServices()
         ServiceList.Items.Clear()
 
         Try
+            _services = System.ServiceProcess.ServiceController.GetServices()
             For Each _currentService In _services
                 _currentItem = ServiceList.Items.Add(_currentService.DisplayName, 0)
                 _currentItem.SubItems.Add(_currentService.Status.ToString())
@@ -496,19 +496,19 @@ Partial Public Class ServiceManagerForm
         LoadServices()
     End Sub
 
-    Private Sub OnStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
 
         Me.StopService()
 
     End Sub
 
-    Private Sub OnStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
 
         StartService()
 
     End Sub
 
-    Private Sub OnResetSortClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnResetSortClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileMenu.Click
 
         ResetSort()
 

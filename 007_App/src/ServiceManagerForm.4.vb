@@ -61,7 +61,7 @@ Partial Public Class ServiceManagerForm
 #End Region
 
 #Region "Event Handler"
-    Private Sub UpdateButtonState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateButtonState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServiceMenu.Click
         ' Which action runs depends only on ExitButton's enabled state, not on the service itself.
         If Not ExitButton.Enabled Then
             StopService()
@@ -70,15 +70,15 @@ Partial Public Class ServiceManagerForm
         End If
     End Sub
 
-    Private Sub HandleFirstButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFirstButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenu.Click
         LaunchServiceConsole()
     End Sub
 
-    Private Sub HandleSecondButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSecondButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpMenu.Click
         LaunchServiceFolder()
     End Sub
 
-    Private Sub HandleThirdButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleThirdButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenu.Click
         LaunchServiceTool()
     End Sub
 

@@ -33,8 +33,9 @@ Public Class Steps6aProcessTests
                 Dim panel = menu.Controls.Find(tile, True)(0)
                 opened.AddRange(CloseModals(Sub() panel.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {EventArgs.Empty})))
             Next
-            ' On Mono LauncherForm can't be built (blank Environment.SystemDirectory); the tile logs the error.
-            Assert.Equal({"ServiceManagerForm", "MainForm", "LauncherForm"}.Take(If(Environment.SystemDirectory = "", 2, 3)), opened.Where(Function(n) n <> "MessageForm"))
+            ' On Mono LauncherForm can't be built (blank Environment.SystemDirectory); the tile logs the error. The service
+            ' manager's list can't be read there either; its own message box says so.
+            Assert.Equal({"ServiceManagerForm", "MainForm", "LauncherForm"}.Take(If(Environment.SystemDirectory = "", 2, 3)), opened.Where(Function(n) n <> "MessageForm" AndAlso n <> "MessageBoxForm"))
         End Using
     End Sub
 
