@@ -39,7 +39,11 @@ Public Class TimeBomb
                 node = CType(New BinaryFormatter().Deserialize(stream), TimeBombStore.TreeNode)
             End Using
             _start = Date.Parse(node.GetValue("Start"), CultureInfo.InvariantCulture)
-            IsExpired = Boolean.Parse(node.GetValue("Expired")) OrElse DaysLeft <= 0
+            IsExpired = Boolean.Parse(node.GetValue("Expired"))
+            If Not IsExpired AndAlso DaysLeft <= 0 Then
+                IsExpired = True
+                Save()
+            End If
         End If
     End Sub
 
