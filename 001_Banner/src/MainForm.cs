@@ -132,7 +132,7 @@ public sealed class MainForm : BaseForm
 
     private void OnExitClick(object sender, EventArgs e)
     {
-        if (LicenseManager.IsLicensed)
+        if (CallbackRegistry.HasPendingHandlers())
         {
             base.Show();
             this.closeButton_Click(sender, e);
@@ -275,7 +275,7 @@ public sealed class MainForm : BaseForm
 
     protected override void closeButton_Click(object sender, EventArgs e)
     {
-        if (LicenseManager.IsLicensed)
+        if (CallbackRegistry.HasPendingHandlers())
         {
             if (new App.Scanning.ConfirmDialog().ShowDialog() != DialogResult.OK)
             {

@@ -85,4 +85,36 @@ public class MainFormTests
         using (var second = new MainForm(new SplashForm()))
             Assert.Equal(501, second.Height);
     }
+
+    static void Call(MainForm form, string name) => typeof(MainForm).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form, new object[] { null, System.EventArgs.Empty });
+
+    // Answers each exit dialog as it opens and records which ones opened.
+    static Timer Answer(System.Collections.Generic.List<string> seen, DialogResult answer, MainForm form)
+    {
+        var timer = new Timer { Interval = 50, Enabled = true };
+        timer.Tick += (s, e) => { foreach (var f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToArray()) { seen.Add(f.GetType().Name + (form.Visible ? "" : " (window hidden)")); f.DialogResult = answer; } };
+        return timer;
+    }
+
+    [Fact]
+    public void ClosingWithAChangedSettingAsksAndObeysAndWithNoneClosesAfterTheNotice()
+    {
+        var seen = new System.Collections.Generic.List<string>();
+        var form = new MainForm(new SplashForm());
+        form.Show();
+        var box = Groups(form).SelectMany(g => g.GetItems()).Where(p => !p.IsVisible)
+            .SelectMany(p => p.Result.GetItems()).SelectMany(p => p.Controls.OfType<r007::SettingCheckBox>()).First(b => b.Enabled);
+        box.Checked = !box.Checked;
+        using (Answer(seen, DialogResult.Cancel, form)) Call(form, "closeButton_Click");
+        Assert.False(form.IsDisposed);
+        form.Hide();
+        using (Answer(seen, DialogResult.OK, form)) Call(form, "OnExitClick");
+        Assert.True(form.IsDisposed);
+        box.Checked = !box.Checked;
+        form = new MainForm(new SplashForm());
+        form.Show();
+        using (Answer(seen, DialogResult.OK, form)) Call(form, "closeButton_Click");
+        Assert.True(form.IsDisposed);
+        Assert.Equal(new[] { "ConfirmDialog", "ConfirmDialog", "InfoDialog" }, seen);
+    }
 }
