@@ -181,6 +181,7 @@ public sealed class MainForm : BaseForm
             }
 
             NavigationTree view = page.Result;
+            view.Enabled = page.IsEnabled;
             this.contentPanel.Controls.Clear();
             view.Size = this.contentPanel.Size;
             view.Location = new Point(0, 0);

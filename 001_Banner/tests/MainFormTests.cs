@@ -117,4 +117,22 @@ public class MainFormTests
         Assert.True(form.IsDisposed);
         Assert.Equal(new[] { "ConfirmDialog", "ConfirmDialog", "InfoDialog" }, seen);
     }
+
+    [Fact]
+    public void NoLockedPageCanBeUsedUnlicensedOpenedByItsGroupOrItsLink()
+    {
+        using (var form = new MainForm(new SplashForm()))
+        {
+            form.Show();
+            var content = Field<Panel>(form, "contentPanel");
+            System.Action shownIsUsableOnlyIfUnlocked = () => Assert.Equal(!Field<r007::ResourceEntry>(form, "currentPage").IsVisible, content.Controls[0].Enabled);
+            foreach (var group in Groups(form))
+            {
+                if (!group.IsExpanded()) group.Expand();
+                group.Collapse();
+                shownIsUsableOnlyIfUnlocked();
+                foreach (var page in group.GetItems()) { group.SelectItem(page); shownIsUsableOnlyIfUnlocked(); }
+            }
+        }
+    }
 }
