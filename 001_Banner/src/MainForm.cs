@@ -132,7 +132,7 @@ public sealed class MainForm : BaseForm
 
     private void OnExitClick(object sender, EventArgs e)
     {
-        if (LicenseManager.IsLicensed)
+        if (CallbackRegistry.HasPendingHandlers())
         {
             base.Show();
             this.closeButton_Click(sender, e);
@@ -181,6 +181,7 @@ public sealed class MainForm : BaseForm
             }
 
             NavigationTree view = page.Result;
+            view.Enabled = page.IsEnabled;
             this.contentPanel.Controls.Clear();
             view.Size = this.contentPanel.Size;
             view.Location = new Point(0, 0);
@@ -275,7 +276,7 @@ public sealed class MainForm : BaseForm
 
     protected override void closeButton_Click(object sender, EventArgs e)
     {
-        if (LicenseManager.IsLicensed)
+        if (CallbackRegistry.HasPendingHandlers())
         {
             if (new App.Scanning.ConfirmDialog().ShowDialog() != DialogResult.OK)
             {
