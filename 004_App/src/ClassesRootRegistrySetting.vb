@@ -18,7 +18,7 @@ Public Class ClassesRootRegistrySetting
 
     Public Property HasEntry As Boolean Implements ITweak.IsEnabled
         Get
-            Return Convert.ToString(RegistryHelper2.ReadValue(Registry.ClassesRoot, "Folder\shell\empty", "", Nothing)) = "isEnabled"
+            Return Convert.ToString(RegistryHelper2.ReadValue(Registry.ClassesRoot, "Folder\shell\empty", "", Nothing)) = "&Empty"
         End Get
         Set(ByVal value As Boolean)
             If value = False Then

@@ -46,7 +46,7 @@ Friend Class RegistryHelper2
 	Public Shared Function MoveSubKey(ByVal regKey As RegistryKey, ByVal classPath As String, ByVal backupPath As String) As Boolean
 		Try
 			BackupSubTree(regKey, classPath, backupPath)	'Backup
-			regKey.DeleteSubKeyTree(classPath)		'Delete
+			DeleteTree(regKey, classPath)		'Delete
 			Return True
 		Catch ex As ArgumentException
 			Return True
@@ -61,7 +61,7 @@ Friend Class RegistryHelper2
 	''' <remarks>Ex) ShellIconOverlayIdentifiers\Application_Launch_I</remarks>
 	Public Shared Function TryDeleteSubKeyTree(ByVal regKey As RegistryKey, ByVal classPath As String) As Boolean
 		Try
-			regKey.DeleteSubKeyTree(classPath)
+			DeleteTree(regKey, classPath)
 		Catch ex As ArgumentException
 		Catch ex As Exception
 			MessageBox.Show(ex.Message)
@@ -128,6 +128,14 @@ Friend Class RegistryHelper2
 #End Region
 
 #Region "Utility functions.."
+	' .NET on Windows refuses an empty subkey name on a hive's root; Mono would empty the whole hive.
+	Private Shared Sub DeleteTree(ByVal regKey As RegistryKey, ByVal classPath As String)
+		If classPath IsNot Nothing AndAlso classPath.Length = 0 AndAlso Not regKey.Name.Contains("\") Then
+			Throw New ArgumentException("Cannot delete a registry hive's subtree.")
+		End If
+		regKey.DeleteSubKeyTree(classPath)
+	End Sub
+
 	Private Shared Sub BackupSubTree(ByVal regKey As RegistryKey, ByVal classPath As String, ByVal backupPath As String)
 		Dim backupKey As RegistryKey = regKey.CreateSubKey(backupPath)
 		DuplicatSubTree(regKey.OpenSubKey(classPath), backupKey)

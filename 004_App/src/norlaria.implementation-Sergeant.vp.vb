@@ -17,7 +17,7 @@ Public Class RegistryTimeoutSettings : Implements IConfigSource
     End Function
 
     Public Sub SetTimeoutValue(State As Integer) Implements IConfigSource.Execute
-        RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 19), Module1.Decode("", 19), State, RegistryValueKind.String)
+        RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 19), Module1.Decode("", 19), State.ToString(), RegistryValueKind.String)
     End Sub
 
     Public Function MinTimeout() As Integer Implements IConfigSource.GetSmallChange
