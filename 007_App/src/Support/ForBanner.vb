@@ -50,21 +50,25 @@ Namespace App.Scanning
 
     Partial Public Class ConfirmDialog
         Public Sub New()
-            AddHandler ForBannerLinks.Add(Me, 40).LinkClicked, AddressOf linkOk_LinkClicked
-            AddHandler ForBannerLinks.Add(Me, 70).LinkClicked, AddressOf linkCancel_LinkClicked
+            ForBannerLinks.Add(Me, 40, AddressOf linkOk_LinkClicked)
+            ForBannerLinks.Add(Me, 70, AddressOf linkCancel_LinkClicked)
         End Sub
     End Class
 
     Partial Public Class InfoDialog
         Public Sub New()
-            AddHandler ForBannerLinks.Add(Me, 40).LinkClicked, AddressOf OnCloseLinkClicked
+            ForBannerLinks.Add(Me, 40, AddressOf OnCloseLinkClicked)
         End Sub
     End Class
 
+    ' A blank caption holds no link area, so the link keeps a fixed size and a click on it answers as a link click.
     Friend Module ForBannerLinks
-        Public Function Add(ByVal form As Form, ByVal top As Integer) As LinkLabel
-            Dim link As New LinkLabel With {.Top = top, .Left = 12, .AutoSize = True}
-            form.Controls.Add(link)
+        Public Function Add(ByVal form As Form, ByVal top As Integer, ByVal handler As LinkLabelLinkClickedEventHandler) As LinkLabel
+            Dim link As New LinkLabel With {.Top = top, .Left = 12, .Size = New Size(120, 20)}
+            AddHandler link.Click, Sub(sender, e) handler(link, New LinkLabelLinkClickedEventArgs(link.Links(0)))
+            ' Into the form's body panel (NorlaRia.Base's panel1), which lies over the whole form.
+            Dim body As Control() = form.Controls.Find("panel1", False)
+            If body.Length > 0 Then body(0).Controls.Add(link) Else form.Controls.Add(link)
             link.BringToFront()
             Return link
         End Function

@@ -37,7 +37,7 @@ End Class
 Namespace App.Scanning
     Partial Public Class WarningDialog
         Public Sub New()
-            AddHandler ForBannerLinks.Add(Me, 40).LinkClicked, AddressOf OnLogLinkClicked
+            ForBannerLinks.Add(Me, 40, AddressOf OnLogLinkClicked)
         End Sub
     End Class
 
@@ -45,11 +45,11 @@ Namespace App.Scanning
         Public Sub New()
             checkTable = New CheckBoxTable With {.Dock = DockStyle.Top, .AutoSize = True}
             Controls.Add(checkTable)
-            AddHandler ForBannerLinks.Add(Me, 160).LinkClicked, AddressOf linkInvertFirst_LinkClicked
-            AddHandler ForBannerLinks.Add(Me, 180).LinkClicked, AddressOf linkClearFirst_LinkClicked
-            AddHandler ForBannerLinks.Add(Me, 200).LinkClicked, AddressOf linkInvertSecond_LinkClicked
-            AddHandler ForBannerLinks.Add(Me, 220).LinkClicked, AddressOf linkClearSecond_LinkClicked
-            AddHandler ForBannerLinks.Add(Me, 240).LinkClicked, AddressOf linkClose_LinkClicked
+            ForBannerLinks.Add(Me, 160, AddressOf linkInvertFirst_LinkClicked)
+            ForBannerLinks.Add(Me, 180, AddressOf linkClearFirst_LinkClicked)
+            ForBannerLinks.Add(Me, 200, AddressOf linkInvertSecond_LinkClicked)
+            ForBannerLinks.Add(Me, 220, AddressOf linkClearSecond_LinkClicked)
+            ForBannerLinks.Add(Me, 240, AddressOf linkClose_LinkClicked)
         End Sub
     End Class
 End Namespace
