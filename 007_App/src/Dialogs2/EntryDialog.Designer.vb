@@ -48,7 +48,8 @@ Namespace Dialogs2
             '
             'linkLabel
             '
-            Me.linkLabel.AutoSize = True
+            ' Its caption is hidden (blank): sized to fit, it would be 0 wide, and Mono then draws none of the dialog.
+            Me.linkLabel.AutoSize = False
             Me.linkLabel.Location = New System.Drawing.Point(156, 149)
             Me.linkLabel.Name = ResourceText.LinkLabelName()
             Me.linkLabel.Size = New System.Drawing.Size(113, 13)

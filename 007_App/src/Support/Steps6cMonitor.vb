@@ -201,14 +201,14 @@ Public NotInheritable Class ComponentRegistry
 End Class
 
 ''' <summary>
-''' The trial notice's answer (LinkStatusPanel): the user enters the licence id and key, which LicenseManager
-''' checks (its Invalidated event refreshes the panel). The prompts are hidden strings (blank); no entry, no check.
+''' The trial notice's answer (LinkStatusPanel): the activation dialog, where the user enters the licence id and key,
+''' which LicenseManager checks (its Invalidated event refreshes the panel).
 ''' </summary>
 Public NotInheritable Class SessionState2
     Public Shared Sub a()
-        Dim id As String = Interaction.InputBox(String.Empty)
-        Dim key As String = Interaction.InputBox(String.Empty)
-        If key.Length > 0 Then LicenseManager.TryActivate(id, key)
+        Using dialog As New Dialogs2.EntryDialog()
+            dialog.ShowDialog()
+        End Using
     End Sub
 End Class
 
