@@ -140,6 +140,7 @@ global using bf = OptionsPanel2;
 global using fe = OptionsPanel4;
 global using gh = SettingsPanel;
 global using f2 = Presets.ScanControl;
+global using f3 = SyncForm;
 global using eu = DescriptionPanel;
 global using dr = App.Scanning.UpdateForm;
 global using h = AboutPanel;

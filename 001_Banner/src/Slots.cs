@@ -31,10 +31,6 @@ public class ft : ISelectTweaker
     public IBooleanTweaker[] Values { get; } = { new Choice(0), new Choice(1), new Choice(2) };
 }
 
-// G5P2: the drive-scan page beside the settings panel. Its class (007 SyncForm) stays out of the build: its scan session
-// (SessionManager/SessionState, PreviewPanel and nine event types) has no counterpart in the disk engine; the slot is a plain panel.
-public class f3 : StyledPanel { }
-
 // G6P5: the IE panel between the menus and the Options-tabs sections: the two IE tweaks that no section names.
 public class b1 : TweakSection
 {

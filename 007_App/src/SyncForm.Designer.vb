@@ -29,7 +29,7 @@ Partial Class SyncForm
         Me.VirusScanPercent = New System.Windows.Forms.Label
         Me.JunkScanPercent = New System.Windows.Forms.Label
         Me.ExportToCsvButton = New SettingCheckBox
-        Me.CurrentLog = New PreviewPanel
+        Me.CurrentLog = New Presets.ScanLogView
         Me.MinutesLabel = New System.Windows.Forms.Label
         Me.TotalProgressLabel = New System.Windows.Forms.LinkLabel
         Me.SuspendLayout()
@@ -271,7 +271,7 @@ Partial Class SyncForm
     Private VirusScanPercent As System.Windows.Forms.Label
     Private JunkScanPercent As System.Windows.Forms.Label
     Private ExportToCsvButton As SettingCheckBox
-    Private CurrentLog As PreviewPanel
+    Private CurrentLog As Presets.ScanLogView
     Private MinutesLabel As System.Windows.Forms.Label
     Private TotalProgressLabel As System.Windows.Forms.LinkLabel
 End Class

@@ -1,5 +1,7 @@
+Imports HDDObserver.Implementation.DF
+
 Public Class SyncForm
-    Implements IStartable
+    Implements IRunable
 
 #Region " FIELDS "
 
@@ -31,7 +33,7 @@ Public Class SyncForm
     ''' </summary>
     Private ReadOnly scanTimeUpdater As Timer
 
-    Private _currentStat As SessionManager
+    Private _currentStat As ScanEngine
 
 #End Region
 
@@ -59,10 +61,10 @@ Public Class SyncForm
         AddHandler Me.HandleCreated, AddressOf SyncForm_HandleCreated
         AddHandler TotalProgressLabel.LinkClicked, AddressOf TotalProgressLabel_LinkClicked
         TotalProgressLabel.LinkColor = Theme.t
-        CType(SessionManager.a(), SessionState).b(True)
-        CType(SessionManager.a(), SessionState).a(2)
+        ScanEngine.GetInstance().SetEnabled(True)
+        ScanEngine.GetInstance().SetPriority(2)
         ' ... initialize
-        _currentStat = SessionManager.a()
+        _currentStat = ScanEngine.GetInstance()
         ' ... setup checkbox
         ExportToCsvButton.Setting = New StoredFlag("", "", False)
         ' ... setup tooltip
@@ -85,7 +87,7 @@ Public Class SyncForm
         End If
     End Sub
 
-    Private Sub IStartable_a() Implements IStartable.a
+    Private Sub IStartable_a() Implements IRunable.StartRun
         Me.StartIfIdle()
     End Sub
 
@@ -104,40 +106,33 @@ Public Class SyncForm
         Dim strSecons As String = Format(seconds, "00")
         ScanDateLabel.Text = String.Format("Scan Time: {0}:{1}", minutes, strSecons)
 
-        ' ... display progress
-        RefreshDisplay()
+        ' ... display progress, once the engine reports one
+        If _currentStat.GetProgress() IsNot Nothing Then RefreshDisplay()
     End Sub
 
     ''' <summary>
     ''' Register the handlers of the session.
     ''' </summary>
     Private Sub RegisterScanHandlers()
-        SessionManager.a().b(New EventHandler(Of CompletedEventArgs)(AddressOf ScanCompleteHandler))
-        SessionManager.a().b(New EventHandler(Of PausedEventArgs)(AddressOf ScanPausedHandler))
-        SessionManager.a().b(New EventHandler(Of StartedEventArgs)(AddressOf ScanStartedHandler))
-        SessionManager.a().b(New EventHandler(Of DetailEventArgs)(AddressOf CurrentlyScanningHandler))
-        SessionManager.a().b(New EventHandler(Of ErrorEventArgs)(AddressOf ScanErrorHandler))
-        SessionManager.a().a(New EventHandler(AddressOf ScanFinishedHandler))
-        SessionManager.a().d(New EventHandler(Of FileEventArgs)(AddressOf FileStoredHandler))
-        SessionManager.a().b(New EventHandler(Of FileEventArgs)(AddressOf FileHandler))
-        SessionManager.a().a(New EventHandler(Of ProgressEventArgs)(AddressOf ScanProgressHandler))
-    End Sub
-
-    Private Sub FileHandler(ByVal sender As Object, ByVal e As FileEventArgs)
-        CurrentLog.d()
+        ScanEngine.GetInstance().AddDriveFinished(AddressOf ScanCompleteHandler)
+        ScanEngine.GetInstance().AddDriveStarted(AddressOf ScanStartedHandler)
+        ScanEngine.GetInstance().AddProgressChanged(AddressOf CurrentlyScanningHandler)
+        ScanEngine.GetInstance().AddFinished(AddressOf ScanFinishedHandler)
+        ScanEngine.GetInstance().AddDriveFinished(AddressOf FileStoredHandler)
+        ScanEngine.GetInstance().AddDriveFinished(AddressOf ScanProgressHandler)
     End Sub
 
     ''' <summary>
     ''' Store the time at which the drive of the file was handled.
     ''' </summary>
-    Private Shared Sub FileStoredHandler(ByVal sender As Object, ByVal e As FileEventArgs)
+    Private Shared Sub FileStoredHandler(ByVal sender As Object, ByVal e As ScanEventArgs)
         Dim key As String = ""
-        Dim driveLetter As Char = e.a.a(0)
+        Dim driveLetter As Char = e.Request.DriveName(0)
         SettingsStore.c(key & driveLetter.ToString().ToUpper() & "", Convert.ToString(DateTime.Now))
     End Sub
 
-    Private Sub ScanProgressHandler(ByVal sender As Object, ByVal e As ProgressEventArgs)
-        CurrentLog.a(e, CType(SessionManager.a(), SessionState).h)
+    Private Sub ScanProgressHandler(ByVal sender As Object, ByVal e As ScanEventArgs)
+        CurrentLog.AddEntry(e)
     End Sub
 
     ''' <summary>
@@ -147,26 +142,20 @@ Public Class SyncForm
     Private Sub ScanFinishedHandler(ByVal sender As Object, ByVal e As EventArgs)
         ScanInProgress = False
         scanTimeUpdater.Stop()
-        CurrentLog.e()
+        CurrentLog.EndRun()
         logView1.Enabled = True
         ExportToCsvButton.Enabled = True
         ResetScanUI()
     End Sub
 
-    Private Shared Sub ScanErrorHandler(ByVal sender As Object, ByVal e As ErrorEventArgs)
+    Private Sub CurrentlyScanningHandler(ByVal sender As Object, ByVal e As ScanProgressEventArgs)
+        ScanStatus.Text = String.Format("", _currentStat.GetLocation(), e.Progress.GetPosition())
     End Sub
 
-    Private Sub CurrentlyScanningHandler(ByVal sender As Object, ByVal e As DetailEventArgs)
-        ScanStatus.Text = String.Format("", e.b, e.c)
+    Private Shared Sub ScanStartedHandler(ByVal sender As Object, ByVal e As ScanEventArgs)
     End Sub
 
-    Private Shared Sub ScanStartedHandler(ByVal sender As Object, ByVal e As StartedEventArgs)
-    End Sub
-
-    Private Shared Sub ScanPausedHandler(ByVal sender As Object, ByVal e As PausedEventArgs)
-    End Sub
-
-    Private Shared Sub ScanCompleteHandler(ByVal sender As Object, ByVal e As CompletedEventArgs)
+    Private Shared Sub ScanCompleteHandler(ByVal sender As Object, ByVal e As ScanEventArgs)
     End Sub
 
     Private Sub SyncForm_HandleCreated(ByVal sender As Object, ByVal e As EventArgs)
@@ -190,22 +179,22 @@ Public Class SyncForm
     ''' Start the session for all the checked drives.
     ''' </summary>
     Private Sub StartScan()
-        CurrentLog.b()
+        CurrentLog.BeginRun()
 
-        Dim kind As ResultKind
+        Dim kind As ScanMode
         If ExportToCsvButton.Checked Then
-            kind = ResultKind.Extended
+            kind = ScanMode.Deep
         Else
-            kind = ResultKind.Normal
+            kind = ScanMode.Normal
         End If
 
-        Dim ts As New List(Of SyncResult)()
+        Dim ts As New List(Of TaskRequest)()
         If mCheckboxes Is Nothing Then
             Return
         End If
         For i As Integer = 0 To mCheckboxes.Length - 1
             If (Not mCheckboxes(i) Is Nothing) AndAlso mCheckboxes(i).Checked AndAlso (Not mDrives Is Nothing) AndAlso (Not mDrives(i) Is Nothing) Then
-                ts.Add(New SyncResult(mDrives(i).Name, kind, mDrives(i).FreeSpace / mDrives(i).TotalSize * 100.0))
+                ts.Add(New TaskRequest(mDrives(i).Name, kind, mDrives(i).FreeSpace / mDrives(i).TotalSize * 100.0))
             End If
         Next
         If ts.Count <= 0 Then
@@ -218,7 +207,7 @@ Public Class SyncForm
         ScanInProgress = True
         TotalProgressLabel.Text = "Stop Scan"
         TotalProgressLabel.LinkColor = Color.Red
-        SessionManager.a().a(ts.ToArray())
+        ScanEngine.GetInstance().Start(ts.ToArray())
         scanTimeUpdater.Start()
         logView1.Enabled = False
         ExportToCsvButton.Enabled = False
@@ -230,7 +219,7 @@ Public Class SyncForm
         TotalProgressLabel.Enabled = False
         TotalProgressLabel.LinkColor = Theme.t
         ScanInProgress = False
-        SessionManager.a().a(False)
+        ScanEngine.GetInstance().Stop(False)
     End Sub
 
 #End Region
@@ -308,7 +297,8 @@ Public Class SyncForm
 #Region "Preparing Controls to show the scan results"
 
     Private Sub RefreshDisplay()
-        Dim totalPercent As Integer = CType(_currentStat, SessionState).b * 100 \ (CType(_currentStat, SessionState).c + 1)
+        Dim state As ScanProgress = _currentStat.GetProgress()
+        Dim totalPercent As Integer = state.GetCheckedCount() * 100 \ (state.GetTotalCount() + 1)
         If totalPercent >= 100 Then
             totalPercent = 99
         End If
@@ -317,7 +307,7 @@ Public Class SyncForm
         End If
         ScanProgress.Value = totalPercent
 
-        Dim percentstep100 As Integer = (CType(_currentStat, SessionState).d - 1) * 100 \ 4 + totalPercent \ 4
+        Dim percentstep100 As Integer = (state.GetStage() - 1) * 100 \ 4 + totalPercent \ 4
         If percentstep100 < 0 Then
             percentstep100 = 0
         End If
@@ -329,28 +319,28 @@ Public Class SyncForm
         End If
 
         Dim stepText As String
-        If CType(_currentStat, SessionState).d = 7 Then
+        If state.GetStage() = 7 Then
             stepText = ""
         Else
-            Dim stepIndex As Integer = GetStepIndex(CType(_currentStat, SessionState).d)
+            Dim stepIndex As Integer = GetStepIndex(state.GetStage())
             stepText = stepIndex.ToString()
         End If
-        CurrentFileLabel.Text = String.Format("", stepText, 4, GetStepName(CType(_currentStat, SessionState).d), If(CType(_currentStat, SessionState).d <> 7, String.Concat(totalPercent, ""), ""))
+        CurrentFileLabel.Text = String.Format("", stepText, 4, GetStepName(state.GetStage()), If(state.GetStage() <> 7, String.Concat(totalPercent, ""), ""))
 
         Dim itemDescription As String
 
-        If (CType(_currentStat, SessionState).e Is Nothing) Then
+        If (_currentStat.GetLocation() Is Nothing) Then
             itemDescription = ""
         Else
-            itemDescription = If(CType(_currentStat, SessionState).e, "")
+            itemDescription = If(_currentStat.GetLocation(), "")
 
         End If
         ScanPathLabel.Text = itemDescription
         Console.WriteLine("Scandescr: " & itemDescription)
 
-        VirusScanPercent.Text = "" & CType(_currentStat, SessionState).f
+        VirusScanPercent.Text = "" & state.GetDuration()
 
-        Dim percentstep100tot As Integer = CInt(Math.Truncate(CSng(CType(_currentStat, SessionState).g) / CSng(CType(_currentStat, SessionState).h) * 100.0F))
+        Dim percentstep100tot As Integer = CInt(Math.Truncate(CSng(state.GetPosition()) / CSng(state.GetLength()) * 100.0F))
         If percentstep100tot >= 100 Then
             percentstep100tot = 99
         End If
