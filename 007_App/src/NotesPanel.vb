@@ -243,6 +243,8 @@ Public Class NotesPanel
                 lblLink.Text = currentElement.e
             End If
             lblLink.Visible = True
+            ' Mono moves no hidden anchored child with its panel: once shown, the link takes its designed place on the bottom edge.
+            lblLink.SetBounds(lblLink.Left, ClientSize.Height - lblLink.Height, ClientSize.Width - 2 * lblLink.Left, lblLink.Height)
             SetPreviousVisible(elementsShow.IndexOf(currentElement) <> 0)
             SetNextVisible(elementsShow.IndexOf(currentElement) <> elementsShow.Count - 1)
             SetMenuVisible(currentElement.g OrElse hiddenElements.Count > 0)
