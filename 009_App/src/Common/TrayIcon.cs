@@ -48,9 +48,9 @@ namespace App
             m_NotifyIcon.MouseMove += handler;
         }
 
-        public void Show(ContextMenuStrip menu)
+        public void Show()
         {
-            Ui(delegate { m_NotifyIcon.ContextMenuStrip = menu; m_NotifyIcon.Visible = true; });
+            Ui(delegate { m_NotifyIcon.Visible = true; });
         }
 
         public void Hide()

@@ -18,7 +18,7 @@ namespace App.Host
         public TrayController(ProcessMonitorTask processMonitorTask, CpuMonitorTask cpuMonitorTask)
         {
             Image icon = ResourceLoader.GetImage((string)EncodedStrings.GetStringAt1386());
-            trayIcon = new TrayIcon(null, icon);
+            trayIcon = new TrayIcon(CreateSystemTrayContextMenu(), icon);
             trayIcon.AddMouseClick(new MouseEventHandler(TrayIcon_MouseClick));
             trayIcon.AddMouseMove(new MouseEventHandler(TrayIcon_MouseMove));
 
@@ -72,10 +72,10 @@ namespace App.Host
         void CpuMonitor_Alerted(object sender, EventArgs e)
         {
             trayIcon.SetLevel(cpuMonitor.CpuLoad);
-            // The context menu is built only when the icon becomes visible, not on every alert.
+            // Only a hidden icon is shown again; its menu, built with it on the window thread, stays.
             if (!trayIcon.IsVisible())
             {
-                trayIcon.Show(CreateSystemTrayContextMenu());
+                trayIcon.Show();
             }
         }
 
@@ -83,18 +83,19 @@ namespace App.Host
         {
             try
             {
-                // With pending work the tooltip shows period, snooze and retry counts plus CPU
-                // load; otherwise CPU load is appended only while the details setting is on.
+                // With polled drives the tooltip shows the highest temperature, the two lowest health
+                // readings and CPU load; otherwise CPU load is appended only while the details setting
+                // is on.
                 if (GlobalStats.PendingCount > 0)
                 {
                     // The stored unit defaults to 1 when the setting is absent.
                     TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting((string)EncodedStrings.GetStringAt1226(), 1);
-                    string periodText = string.Concat(TimeUnitHelper.Convert(unit, GlobalStats.Period), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
+                    string periodText = string.Concat(TimeUnitHelper.Convert(unit, GlobalStats.HighestTemperature), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
                     trayIcon.SetText(string.Format(
                         (string)EncodedStrings.GetStringAt464(),
                         periodText,
-                        GlobalStats.SnoozeCount,
-                        GlobalStats.RetryCount,
+                        GlobalStats.LowestHealth,
+                        GlobalStats.LowestLife,
                         Microsoft.VisualBasic.Strings.Format(cpuMonitor.CpuLoad, (string)EncodedStrings.GetStringAt2434())));
                 }
                 else if (CSettingsHelper.GetBoolSetting((string)EncodedStrings.GetStringAt2300(), true))
