@@ -19,12 +19,13 @@ namespace App
 
     /// <summary>
     /// The status window (the polled disks and the active notifications) and the static hub
-    /// that opens the program's windows. Closing the window only hides it until the program exits.
+    /// that opens the program's windows. The user's (or the code's own) close of the window only
+    /// hides it; Exit closes it and ends the program.
     /// </summary>
     public class EventHub : Form
     {
         static EventHub s_StatusWindow;
-        static MainForm s_MainForm;
+        static App.Host.MainForm s_MainForm;
         static bool s_Exiting;
 
         public ProcessInfo[] Processes;
@@ -68,7 +69,7 @@ namespace App
 
         protected override void OnFormClosing(FormClosingEventArgs e)
         {
-            if (!s_Exiting)
+            if (!s_Exiting && e.CloseReason == CloseReason.UserClosing)
             {
                 e.Cancel = true;
                 Hide();
@@ -87,7 +88,7 @@ namespace App
             {
                 if (s_MainForm == null)
                 {
-                    s_MainForm = new MainForm();
+                    s_MainForm = new App.Host.MainForm();
                 }
                 s_MainForm.Show();
                 s_MainForm.Activate();
