@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using App.Scheduling;
-using App.Settings;
 
 namespace App.Maintenance
 {
@@ -66,11 +65,11 @@ namespace App.Maintenance
             }
 
             // The main form is shown as owner of the question; it is hidden again unless the user
-            // answers Yes and the about dialog returns OK.
+            // answers Yes and the activation is accepted.
             EventHub.ShowMainForm();
 
             if (Logger.AskQuestion((string)EncodedStrings.GetStringAt3330(), EventHub.GetMainForm()) == DialogResult.Yes
-                && new AboutForm().ShowDialog(EventHub.GetMainForm()) == DialogResult.OK)
+                && Activate())
             {
                 return;
             }
@@ -80,7 +79,16 @@ namespace App.Maintenance
 
         void ShowAboutDialog()
         {
-            new AboutForm().ShowDialog();
+            Activate();
+        }
+
+        /// <summary>
+        /// The program's activation (007's licence entry, SessionState2.a()); true once a key is accepted.
+        /// </summary>
+        static bool Activate()
+        {
+            global::SessionState2.a();
+            return AppState.IsActivated();
         }
 
         /// <summary>
