@@ -99,6 +99,10 @@ namespace App.Maintenance
             DriveInfoEntry drive = DriveInfoEntry.FromLetter(e.Request.DriveName[0]);
             drive.SetScanning(false);
             drive.Checked = true;
+            // The date that ExecuteTask reads back, so the drive waits a week for its next scan.
+            CSettingsHelper.SetSetting(
+                string.Concat((string)EncodedStrings.GetStringAt1424(), e.Request.DriveName[0].ToString().ToUpper(), (string)EncodedStrings.GetStringAt1356()),
+                DateTime.Now.ToString("o"));
             // A warning is kept per drive while its bad-sector count exceeds the configured limit;
             // otherwise that drive's warning is removed.
             if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt3062())
