@@ -7,9 +7,9 @@ namespace App
     public static class GlobalStats
     {
         public static int PendingCount;
-        public static int Period;
-        public static int SnoozeCount;
-        public static int RetryCount;
+        public static int HighestTemperature;
+        public static int LowestHealth;
+        public static int LowestLife;
         /// <summary>Scale applied to the power meter reading.</summary>
         public static float __nffd560d182369b08a8b3ed35 = 1f;
         public static float Power;

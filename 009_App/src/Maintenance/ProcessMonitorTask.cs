@@ -73,18 +73,19 @@ namespace App.Maintenance
             {
                 availableHDs.IsTemperatureInFahrenheit = false;
                 availableHDs.Refresh();
-                GlobalStats.Period = 0;
-                GlobalStats.SnoozeCount = 101;
-                GlobalStats.RetryCount = 101;
+                GlobalStats.HighestTemperature = 0;
+                GlobalStats.LowestHealth = 101;
+                GlobalStats.LowestLife = 101;
 
                 int activeHDsCount = 0;
                 bool FlushToGUI = false;
                 for (int c = 0; c < availableHDs.HddCount; c++)
                 {
                     availableHDs.SelectHdd(c);
-                    List<string> notifications = new List<string> { availableHDs.Reliability.ToString(), availableHDs.Performance.ToString() };
+                    // The wrapper keeps no notices per drive: two empty ones, the second filled below.
+                    List<string> notifications = new List<string> { string.Empty, string.Empty };
                     string Model = availableHDs.HddName;
-                    string SerialNumber = availableHDs.Capacity;
+                    string SerialNumber = availableHDs.SerialNumber;
                     if (availableHDs.SupportsSmart(c))
                     {
                         int Life = CSettingsHelper.GetIntSetting(availableHDs.HddName + (string)EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
@@ -92,8 +93,12 @@ namespace App.Maintenance
                         int _Type = availableHDs.WorkTime;
                         int _Temperature = availableHDs.TemperatureCelsius;
                         List<string> _Notifications = notifications;
+                        // Despite their names these two are the drive's health readings in percent (the
+                        // checks warn below a limit, the lowest is kept): the wrapper's Reliability and
+                        // Performance. Its one temperature, TemperatureCelsius, is _Temperature above.
                         float _CurrentTemperature = availableHDs.Reliability;
                         float _HighestTemperature = availableHDs.Performance;
+                        // The wrapper has no separate device key: the serial number identifies the drive.
                         string _SerialNumber = availableHDs.SerialNumber;
                         if (availableHDs.Performance < 80)
                         {
@@ -101,6 +106,7 @@ namespace App.Maintenance
                             _Notifications[1] = string.Format("Q-term degrade in {0} % found", Life, random.Next(10));
                         }
                         List<global::HDDLib.DetailedSmartInfo> _attributes = availableHDs.detailedSmartInfo;
+                        // The volume letters on the drive, matched with the drives' letters in ScanMatches.
                         sbyte[] _smartAttributes = availableHDs.DriveLetters.ToArray();
                         char[] _currentProblemCodes = new char[_smartAttributes.Length];
                         int _indx = 0;
@@ -137,9 +143,9 @@ namespace App.Maintenance
 
                         TaskScheduler.GetInstance().Post(TaskState.Life, curNode);
 
-                        if (GlobalStats.SnoozeCount > _CurrentTemperature) GlobalStats.SnoozeCount = (int)_CurrentTemperature;
-                        if (GlobalStats.RetryCount > _HighestTemperature) GlobalStats.RetryCount = (int)_HighestTemperature;
-                        if (GlobalStats.Period < _Temperature) GlobalStats.Period = _Temperature;
+                        if (GlobalStats.LowestHealth > _CurrentTemperature) GlobalStats.LowestHealth = (int)_CurrentTemperature;
+                        if (GlobalStats.LowestLife > _HighestTemperature) GlobalStats.LowestLife = (int)_HighestTemperature;
+                        if (GlobalStats.HighestTemperature < _Temperature) GlobalStats.HighestTemperature = _Temperature;
                     }
                 }
                 if (newvalcount != activeHDsCount || FlushToGUI)
@@ -154,10 +160,10 @@ namespace App.Maintenance
 
                 Notificator(activeHDsCount);
 
-                if (GlobalStats.SnoozeCount == 101)
+                if (GlobalStats.LowestHealth == 101)
                 {
-                    GlobalStats.SnoozeCount = 0;
-                    GlobalStats.RetryCount = 0;
+                    GlobalStats.LowestHealth = 0;
+                    GlobalStats.LowestLife = 0;
                 }
             }
         }
