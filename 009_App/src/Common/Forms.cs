@@ -32,7 +32,7 @@ namespace App
             CheckBox autoRun = new CheckBox();
             autoRun.Text = "Start with Windows";
             autoRun.AutoSize = true;
-            autoRun.Checked = true;
+            autoRun.Checked = RegistryManager.IsAutoRun();
             autoRun.CheckedChanged += delegate { RegistryManager.SetAutoRun(autoRun.Checked); };
             Controls.Add(autoRun);
         }

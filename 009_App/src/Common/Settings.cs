@@ -54,12 +54,26 @@ namespace App
     {
         const string RunKey = @"Software\Microsoft\Windows\CurrentVersion\Run";
 
+        static string ValueName
+        {
+            get { return System.IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath); }
+        }
+
+        /// <summary>Whether this program has its value in the user's Run key.</summary>
+        public static bool IsAutoRun()
+        {
+            using (RegistryKey key = Registry.CurrentUser.OpenSubKey(RunKey))
+            {
+                return key != null && key.GetValue(ValueName) != null;
+            }
+        }
+
         /// <summary>Adds or removes this program in the user's Run key.</summary>
         public static void SetAutoRun(bool enabled)
         {
             using (RegistryKey key = Registry.CurrentUser.CreateSubKey(RunKey))
             {
-                string name = System.IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath);
+                string name = ValueName;
                 if (enabled)
                 {
                     key.SetValue(name, "\"" + Application.ExecutablePath + "\"");
