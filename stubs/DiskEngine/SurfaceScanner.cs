@@ -1,6 +1,7 @@
 // Stand-in for the native surface-scan and defrag engine behind HDDObserver.Implementation.DF
-// (the engine itself is not in the repository). It walks the drive's files: stage 1 lists them,
-// stages 2 to 6 each read a fifth of them up to their length, stage 7 marks the drive done.
+// (the engine itself is not in the repository). It walks the drive's regular files, following no
+// links: stage 1 lists them, stages 2 to 6 each read a fifth of them up to their length, stage 7
+// marks the drive done.
 // It reports what it counted: files, bytes read and files that failed to read.
 using System;
 using System.Collections.Generic;
@@ -26,6 +27,13 @@ namespace HDDObserver.Implementation.DF
 		internal static int Scan(ScanProgress progress, Func<bool> stopped, Action report)
 		{
 			List<FileInfo> files = new List<FileInfo>();
+			// File systems mounted on the drive's folders (/proc, /sys, /dev under "/") are not the
+			// drive's files: Windows marks such folders as reparse points, Linux lists them here.
+			HashSet<string> mounts = new HashSet<string>();
+			if (File.Exists("/proc/mounts"))
+			{
+				foreach (string line in File.ReadAllLines("/proc/mounts")) mounts.Add(line.Split(' ')[1]);
+			}
 			Stack<DirectoryInfo> folders = new Stack<DirectoryInfo>();
 			folders.Push(new DirectoryInfo(progress.GetDriveName()));
 			progress.stage = 1;
@@ -37,10 +45,13 @@ namespace HDDObserver.Implementation.DF
 				{
 					foreach (DirectoryInfo sub in folder.GetDirectories())
 					{
-						if ((sub.Attributes & FileAttributes.ReparsePoint) == 0) folders.Push(sub);
+						if ((sub.Attributes & FileAttributes.ReparsePoint) == 0 && !mounts.Contains(sub.FullName)) folders.Push(sub);
 					}
 					foreach (FileInfo file in folder.GetFiles())
 					{
+						// Only regular files are read: links (reparse points) are not followed, and pipes,
+						// sockets and devices, which have no length, are never opened.
+						if ((file.Attributes & FileAttributes.ReparsePoint) != 0 || file.Length == 0) continue;
 						files.Add(file);
 						progress.length += (ulong)file.Length;
 					}
@@ -68,7 +79,7 @@ namespace HDDObserver.Implementation.DF
 						{
 							long left = files[i].Length;
 							int read;
-							while (left > 0 && (read = stream.Read(buffer, 0, (int)Math.Min(buffer.Length, left))) > 0)
+							while (left > 0 && !stopped() && (read = stream.Read(buffer, 0, (int)Math.Min(buffer.Length, left))) > 0)
 							{
 								left -= read;
 								progress.position += (ulong)read;
