@@ -1,7 +1,9 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Threading;
+using System.Windows.Forms;
 using App;
 using App.Maintenance;
 using App.Scheduling;
@@ -68,13 +70,67 @@ public class TrayMonitorTests
         }
         finally
         {
-            // The blank key is shared by every hidden setting: leave it as it was for the other tests.
-            using (var key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@"Software\" + NorlaRia.Base.CONSTS.COMPANY_NAME + @"\" + NorlaRia.Base.CONSTS.PROGRAM_NAME, true))
-            {
-                key.DeleteValue("", false);
-                key.DeleteValue(".Enabled", false);
-            }
+            // The blank key is shared by every hidden setting: clear it for the other tests (closing a
+            // second handle on the settings key would break the store's own one under Mono).
+            CSettingsHelper.SetSetting("", "");
+            CSettingsHelper.SetSetting(".Enabled", "False");
         }
         Assert.Contains(seen, n => n.Id == drive && n.Kind == NotificationKind.Warning);
+    }
+
+    [Fact]
+    public void ExitFromTheMenuClosesTheStatusWindowWhichAPlainCloseOnlyHides()
+    {
+        App.EventHub window = new App.EventHub(new ProcessInfo[0]);
+        window.Show();
+        window.Close();
+        Assert.False(window.IsDisposed || window.Visible);
+        App.EventHub.GetMenuItems().Last().PerformClick();
+        // Application.Exit closes every window unless one cancels, which would abort the exit.
+        Assert.True(window.IsDisposed);
+    }
+
+    [Fact]
+    public void ADriveScannedOnceIsNotScannedAgainWithinTheWeek()
+    {
+        DriveInfoEntry.LoadAll();
+        string drive = DriveInfoEntry.GetAll()[0].GetName();
+        // The scan's switch and the date's key are hidden strings: ".Enabled" and the drive's letter.
+        CSettingsHelper.SetSetting(".Enabled", "True");
+        bool started = false;
+        try
+        {
+            // The engine tells the task that asked for the scan that the drive is done.
+            typeof(DiskMonitorTask).GetMethod("ScanEngine_DriveFinished", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(new DiskMonitorTask(), new object[] { null, new ScanEventArgs(new TaskRequest(drive, ScanMode.Quick, 0.1, 50)) });
+            // A new task (as after a restart) starts no scan of it.
+            DiskMonitorTask task = new DiskMonitorTask();
+            EventHandler<ScanEventArgs> onStart = (sender, e) => { started = true; task.Cancel(); };
+            ScanEngine.GetInstance().AddDriveStarted(onStart);
+            task.ExecuteTask();
+            ScanEngine.GetInstance().RemoveDriveStarted(onStart);
+        }
+        finally
+        {
+            CSettingsHelper.SetSetting(".Enabled", "False");
+            CSettingsHelper.SetSetting(drive.Substring(0, 1).ToUpper(), "");
+        }
+        Assert.False(started);
+    }
+
+    [Fact]
+    public void EachPolledDriveHasTheSerialTemperatureAndHealthTheDeviceReports()
+    {
+        HDDLib.DeviceSimulation.ReportsSmart = true;
+        ProcessMonitorTask task = new ProcessMonitorTask();
+        task.ExecuteTask();
+        ProcessInfo disk = task.GetProcesses()[0];
+        using (HDDLib.HDDMonitorWrapper device = new HDDLib.HDDMonitorWrapper())
+        {
+            device.Refresh();
+            Assert.Equal(device.SerialNumber, disk.__n2f74d62c5e51079f4e0db990);
+            Assert.Equal(device.TemperatureCelsius, disk.__na63266a0f924b8eb2b433776);
+            Assert.Equal(device.Reliability, disk.__n6e0a3739682be074f93c7a26);
+        }
     }
 }
