@@ -27,6 +27,7 @@ namespace App
         static EventHub s_StatusWindow;
         static App.Host.MainForm s_MainForm;
         static bool s_Exiting;
+        static bool s_ExitChosen;
 
         public ProcessInfo[] Processes;
         readonly ListView m_List = new ListView();
@@ -114,6 +115,11 @@ namespace App
                 if (modal)
                 {
                     form.ShowDialog();
+                    // Exit chosen while the dialog was open ended only the dialog's loop under Mono.
+                    if (s_ExitChosen)
+                    {
+                        Application.Exit();
+                    }
                 }
                 else
                 {
@@ -142,7 +148,7 @@ namespace App
                 new ToolStripMenuItem("Status", null, delegate { ShowStatusWindow(); }),
                 new ToolStripMenuItem("Drives", null, delegate { OpenForm(typeof(DriveDetailsForm), false); }),
                 new ToolStripMenuItem("Settings", null, delegate { OpenForm(typeof(SettingsForm), true); }),
-                new ToolStripMenuItem("Exit", null, delegate { Application.Exit(); }),
+                new ToolStripMenuItem("Exit", null, delegate { s_ExitChosen = true; Application.Exit(); }),
             };
         }
 
