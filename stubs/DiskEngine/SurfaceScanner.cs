@@ -1,7 +1,7 @@
 // Stand-in for the native surface-scan and defrag engine behind HDDObserver.Implementation.DF
 // (the engine itself is not in the repository). It walks the drive's regular files, following no
-// links: stage 1 lists them, stages 2 to 6 each read a fifth of them up to their length, stage 7
-// marks the drive done.
+// links and staying on the drive's file system: stage 1 lists them, stages 2 to 6 each read a
+// fifth of them up to their length, stage 7 marks the drive done.
 // It reports what it counted: files, bytes read and files that failed to read.
 using System;
 using System.Collections.Generic;
