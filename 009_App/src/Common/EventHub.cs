@@ -19,13 +19,15 @@ namespace App
 
     /// <summary>
     /// The status window (the polled disks and the active notifications) and the static hub
-    /// that opens the program's windows. Closing the window only hides it until the program exits.
+    /// that opens the program's windows. The user's (or the code's own) close of the window only
+    /// hides it; Exit closes it and ends the program.
     /// </summary>
     public class EventHub : Form
     {
         static EventHub s_StatusWindow;
-        static MainForm s_MainForm;
+        static App.Host.MainForm s_MainForm;
         static bool s_Exiting;
+        static bool s_ExitChosen;
 
         public ProcessInfo[] Processes;
         readonly ListView m_List = new ListView();
@@ -68,7 +70,7 @@ namespace App
 
         protected override void OnFormClosing(FormClosingEventArgs e)
         {
-            if (!s_Exiting)
+            if (!s_Exiting && e.CloseReason == CloseReason.UserClosing)
             {
                 e.Cancel = true;
                 Hide();
@@ -87,7 +89,7 @@ namespace App
             {
                 if (s_MainForm == null)
                 {
-                    s_MainForm = new MainForm();
+                    s_MainForm = new App.Host.MainForm();
                 }
                 s_MainForm.Show();
                 s_MainForm.Activate();
@@ -113,6 +115,11 @@ namespace App
                 if (modal)
                 {
                     form.ShowDialog();
+                    // Exit chosen while the dialog was open ended only the dialog's loop under Mono.
+                    if (s_ExitChosen)
+                    {
+                        Application.Exit();
+                    }
                 }
                 else
                 {
@@ -141,7 +148,7 @@ namespace App
                 new ToolStripMenuItem("Status", null, delegate { ShowStatusWindow(); }),
                 new ToolStripMenuItem("Drives", null, delegate { OpenForm(typeof(DriveDetailsForm), false); }),
                 new ToolStripMenuItem("Settings", null, delegate { OpenForm(typeof(SettingsForm), true); }),
-                new ToolStripMenuItem("Exit", null, delegate { Application.Exit(); }),
+                new ToolStripMenuItem("Exit", null, delegate { s_ExitChosen = true; Application.Exit(); }),
             };
         }
 
