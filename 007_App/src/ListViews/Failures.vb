@@ -69,6 +69,11 @@ Namespace ListViews
                 tipLabel.Text = Z.ResourceText.WorkTerminated()
                 ' Finally still runs after Exit Sub, so Done is raised for aborted scans too.
                 Exit Sub
+            Catch ex As Exception
+                ' Any other failure ends this scan only: it is logged and the scan is reported as
+                ' ended, as an abort is.
+                ErrorLogger.Log(ex)
+                tipLabel.Text = Z.ResourceText.WorkTerminated()
             Finally
                 WorkerRegistry.Unregister(Me)
                 workerThread = Nothing
