@@ -12,8 +12,8 @@ Public Class Steps6dTests
             Dim box = AllControls(panel).OfType(Of SettingCheckBox)().First(Function(b) TypeOf b.Setting Is ActiveSetting)
             For Each wanted In {Not box.Checked, box.Checked}
                 box.Checked = wanted
-                ' The key and value names are hidden (blank): the 0/1 flag is the default value of the local-machine hive.
-                Assert.Equal(If(wanted, 1, 0), CInt(Registry.LocalMachine.GetValue("")))
+                ' The key name is hidden (blank): the 0/1 flag is a value of the local-machine hive, named after the setting's class.
+                Assert.Equal(If(wanted, 1, 0), CInt(Registry.LocalMachine.GetValue("ActiveSetting")))
                 Assert.Equal(wanted, New ActiveSetting().Value)
             Next
         End Using

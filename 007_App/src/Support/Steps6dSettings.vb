@@ -1,8 +1,12 @@
 ' Step 6b (tweak and option panels): the settings and actions that the panels create. Their key and value names are hidden
-' in the original files, so they stay String.Empty here; each works on the registry helper of its siblings (RegistryAccessBase).
+' in the original files, so they stay String.Empty here, but for the on/off flags and the buffer sizes, which are named after
+' their class or member so that each keeps its own value; each works on the registry helper of its siblings (RegistryAccessBase).
 Imports Microsoft.Win32
 
-''' <summary>The four buffer sizes of the tuning panel (SettingsPanel): DWORD values under a key of RegistryAccessBase.RootKey, -1 when unset.</summary>
+''' <summary>
+''' The four buffer sizes of the tuning panel (SettingsPanel): DWORD values under a key of RegistryAccessBase.RootKey, -1 when
+''' unset, each under its member's name.
+''' </summary>
 Public Class RegistryValueStore
     Inherits RegistryAccessBase
 
@@ -19,32 +23,35 @@ Public Class RegistryValueStore
     End Sub
 
     Public Function GetPrimaryValue() As Integer
-        Return ReadValue(String.Empty)
+        Return ReadValue("PrimaryValue")
     End Function
     Public Function GetSecondaryValue() As Integer
-        Return ReadValue(String.Empty)
+        Return ReadValue("SecondaryValue")
     End Function
     Public Function GetTertiaryValue() As Integer
-        Return ReadValue(String.Empty)
+        Return ReadValue("TertiaryValue")
     End Function
     Public Function GetStoredValue() As Integer
-        Return ReadValue(String.Empty)
+        Return ReadValue("StoredValue")
     End Function
     Public Sub SetPrimaryValue(ByVal value As Integer)
-        WriteValue(String.Empty, value)
+        WriteValue("PrimaryValue", value)
     End Sub
     Public Sub SetSecondaryValue(ByVal value As Integer)
-        WriteValue(String.Empty, value)
+        WriteValue("SecondaryValue", value)
     End Sub
     Public Sub SetTertiaryValue(ByVal value As Integer)
-        WriteValue(String.Empty, value)
+        WriteValue("TertiaryValue", value)
     End Sub
     Public Sub SetStoredValue(ByVal value As Integer)
-        WriteValue(String.Empty, value)
+        WriteValue("StoredValue", value)
     End Sub
 End Class
 
-''' <summary>An on/off tweak: a 0/1 value in the local-machine hive, as LocalMachineSettings and its siblings keep theirs.</summary>
+''' <summary>
+''' An on/off tweak: a 0/1 value in the local-machine hive, as LocalMachineSettings and its siblings keep theirs; each tweak's
+''' value is named after its class.
+''' </summary>
 Public Class MachineFlag
     Inherits RegistryAccessBase
     Implements IBooleanTweaker
@@ -65,11 +72,11 @@ Public Class MachineFlag
     Public Property Value() As Boolean Implements IBooleanTweaker.Value
         Get
             RootKey = Hive
-            Return Store.ReadFlag(False, String.Empty, String.Empty)
+            Return Store.ReadFlag(False, String.Empty, Me.GetType().Name)
         End Get
         Set(ByVal value As Boolean)
             RootKey = Hive
-            Store.WriteFlag(True, String.Empty, String.Empty, value)
+            Store.WriteFlag(True, String.Empty, Me.GetType().Name, value)
         End Set
     End Property
 End Class
