@@ -1,5 +1,5 @@
 Namespace RegistryScan
-Public Class HelpDialog
+Partial Public Class HelpDialog
 
     ''' <summary>
     ''' Closes only after HelpLauncher.Open returns; if that call throws, the dialog stays open.

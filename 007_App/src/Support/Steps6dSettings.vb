@@ -210,3 +210,10 @@ Public Class ShowDonateAction : Inherits TextLinkAction : End Class
 Public Class ShowForumAction : Inherits TextLinkAction : End Class
 Public Class ShowContactAction : Inherits TextLinkAction : End Class
 Public Class ShowHomepageAction : Inherits TextLinkAction : End Class
+
+''' <summary>Opens the program's help: the target of the help link (ShowHelpAction), which is hidden.</summary>
+Public Module HelpLauncher
+    Public Sub Open()
+        Call New ShowHelpAction().Launch()
+    End Sub
+End Module
