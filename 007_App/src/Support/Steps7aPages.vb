@@ -80,7 +80,8 @@ Namespace ListViews
 
     ''' <summary>
     ''' One row of a scan page: its check box, its scanner, the status label the scanner writes to, a
-    ''' link with the number of findings and a link that deletes this row's checked findings.
+    ''' link with the number of findings that lists them (FileListForm) and a link that deletes this
+    ''' row's checked findings.
     ''' </summary>
     Public Class CheckItem(Of T As {System.EventArgs, ICheckItemArgs})
         Private ReadOnly box As Controls.ItemCheckBox
@@ -100,6 +101,7 @@ Namespace ListViews
             AddHandler scanner.FoundOrRemoved, AddressOf OnFound
             AddHandler scanner.Done, AddressOf OnDone
             AddHandler actionLink.Click, Sub() CleanSelected()
+            AddHandler infoLink.Click, Sub() ShowFindings()
         End Sub
 
         Public Sub AddCleanStartHandler(ByVal handler As EventHandler(Of T))
@@ -134,14 +136,41 @@ Namespace ListViews
             scanner.StartScanning()
         End Sub
 
-        ''' <summary>Deletes the row's checked findings on the remover's thread.</summary>
+        ''' <summary>Deletes the row's checked findings on the remover's thread; an unticked row keeps them.</summary>
         Public Sub CleanSelected()
-            If IsInProgress() OrElse GetDeleteCount() = 0 Then Return
+            If Not box.Checked OrElse IsInProgress() OrElse GetDeleteCount() = 0 Then Return
             remover = New Removal.CheckedItemRemover(Of T)(found)
             AddHandler remover.FoundOrRemoved, AddressOf OnFound
             AddHandler remover.Done, AddressOf OnDone
             remover.StartScanning()
         End Sub
+
+        ''' <summary>
+        ''' Lists the row's findings with their check boxes; closing the list writes each box back to
+        ''' its finding, so an unticked finding is kept by the clean.
+        ''' </summary>
+        Public Sub ShowFindings()
+            If IsInProgress() Then Return
+            Using form As New FileListForm()
+                Dim registryRows As Boolean = GetType(T) Is GetType(Removal.RegistryItemFoundEventArgs)
+                ' A column with a Tag sorts by number: the size.
+                form.AddColumns(Array.ConvertAll(If(registryRows, {"Key", "Value", "Data", "Problem"}, {"Path", "Size", "Type", "Date"}), _
+                                                 Function(text) New ColumnHeader() With {.Text = text, .Width = 170, .Tag = If(text = "Size", text, Nothing)}))
+                SyncLock found
+                    For Each item As T In found
+                        form.AddItem(New ListViewItem(RowTexts(item)) With {.Tag = item, .Checked = item.IsChecked})
+                    Next
+                End SyncLock
+                form.ShowDialog(box.FindForm())
+            End Using
+        End Sub
+
+        Private Shared Function RowTexts(ByVal item As Object) As String()
+            Dim registryItem = TryCast(item, Removal.RegistryItemFoundEventArgs)
+            If registryItem IsNot Nothing Then Return {registryItem.RootName & "\" & registryItem.KeyPath, registryItem.ValueName, registryItem.Data, registryItem.Description}
+            Dim file = DirectCast(item, TrashElementUIComponent)
+            Return {file.Path, file.SizeText, file.Type, file.FileDate}
+        End Function
 
         Public Sub CancelClear()
             scanner.StopScanning()
@@ -157,6 +186,7 @@ Namespace ListViews
             OnUi(Sub()
                      infoLink.Text = GetDeleteCount().ToString()
                      infoLink.Enabled = GetDeleteCount() > 0
+                     actionLink.Enabled = GetDeleteCount() > 0
                      RaiseEvent CleanStart(Me, e)
                  End Sub)
         End Sub
