@@ -35,7 +35,7 @@ Public Partial Class SplashForm
         instance = New SplashForm
 
         Dim thread As New System.Threading.Thread(AddressOf ShowDialogThread)
-        thread.Start()
+        thread.Start(instance)
 
         SetMessage(openText)
     End Sub
@@ -53,16 +53,16 @@ Public Partial Class SplashForm
         SetMessage(openText)
 
         Dim thread As New System.Threading.Thread(AddressOf ShowDialogThread)
-        thread.Start()
+        thread.Start(instance)
     End Sub
 
     '''<summary>
     ''' Zeigt die SplashForm an
     ''' </summary>
-    Private Shared Sub ShowDialogThread()
+    Private Shared Sub ShowDialogThread(ByVal form As Object)
         ' ownerForm must be set through SetOwner before ShowSplash, or the dialog opens without an
-        ' owner.
-        instance.ShowDialog(ownerForm)
+        ' owner. The form is handed over, as CloseSplash may clear instance before this runs.
+        DirectCast(form, SplashForm).ShowDialog(ownerForm)
     End Sub
 
     '''<summary>
@@ -71,11 +71,19 @@ Public Partial Class SplashForm
     Public Shared Sub CloseSplash()
         ' allowClose must be set before Close, otherwise FormClosing cancels the close. Calling
         ' this again after instance is cleared does nothing.
-        If instance IsNot Nothing Then
-            instance.allowClose = True
-            instance.Close()
-            instance = Nothing
-        End If
+        Dim form As SplashForm = instance
+        instance = Nothing
+        If form IsNot Nothing Then form.CloseWhenShown()
+    End Sub
+
+    ''' <summary>
+    ''' Closes the form on its dialog thread; a form that is not shown yet closes as soon as it is.
+    ''' </summary>
+    Private Sub CloseWhenShown()
+        SyncLock Me
+            allowClose = True
+            If isShown Then BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Close))
+        End SyncLock
     End Sub
 
 
@@ -107,6 +115,13 @@ Public Partial Class SplashForm
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SplashForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+        SyncLock Me
+            isShown = True
+            If allowClose Then
+                Close()
+                Return
+            End If
+        End SyncLock
         ' The work runs on its own thread, so the dialog thread keeps pumping messages while it
         ' runs.
         If work IsNot Nothing Then
@@ -141,7 +156,7 @@ Public Partial Class SplashForm
 
     Private work As System.Windows.Forms.MethodInvoker
     Private afterWork As System.Windows.Forms.MethodInvoker
-    Private allowClose As Boolean
+    Private allowClose, isShown As Boolean
 #End Region
 
 #Region "Icon"
