@@ -105,10 +105,10 @@ Partial Public Class SettingsPanel
     ''' </summary>
     Public Sub SaveSettings()
         m_buffer.SetSecondaryValue(CInt(Fix(m_ipTable.Value)))
-        m_buffer.SetStoredValue(CInt(Fix(m_htmlRegTable.Value)))
-        m_buffer.SetPrimaryValue(CInt(Fix(m_htmlTagTable.Value)))
+        m_buffer.SetPrimaryValue(CInt(Fix(m_htmlRegTable.Value)))
+        m_buffer.SetTertiaryValue(CInt(Fix(m_htmlTagTable.Value)))
         If m_HZSmartCheck.Checked Then
-            m_buffer.SetTertiaryValue(CInt(Fix(m_HZSmart.Value)))
+            m_buffer.SetStoredValue(CInt(Fix(m_HZSmart.Value)))
         End If
     End Sub
 

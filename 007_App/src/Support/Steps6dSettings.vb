@@ -90,8 +90,8 @@ End Class
 
 ''' <summary>A choice of numbers shown as links (LinkListPanel2), kept like RegistrySetting; its range is not in the files, so 0 or 1.</summary>
 Public Class HiddenInterval : Inherits RegistrySetting
-    Public Sub New()
-        MyBase.New(String.Empty, String.Empty, String.Empty, 0, 0, 1, 1)
+    Public Sub New(ByVal key As String)
+        MyBase.New(key, String.Empty, String.Empty, 0, 1, 0, 1)
     End Sub
 End Class
 
@@ -186,9 +186,21 @@ Public Class ScaleBinding : Inherits UserFlag : End Class
 Public Class ButtonHandler : Inherits UserFlag : End Class
 Public Class ButtonHandler2 : Inherits UserFlag : End Class
 Public Class CheckHandlerAction : Inherits UserFlag : End Class
-Public Class PanelLinkAction : Inherits HiddenInterval : End Class
-Public Class PanelLinkAction2 : Inherits HiddenInterval : End Class
-Public Class PanelLinkAction3 : Inherits HiddenInterval : End Class
+Public Class PanelLinkAction : Inherits HiddenInterval
+    Public Sub New()
+        MyBase.New("PanelLinkAction")
+    End Sub
+End Class
+Public Class PanelLinkAction2 : Inherits HiddenInterval
+    Public Sub New()
+        MyBase.New("PanelLinkAction2")
+    End Sub
+End Class
+Public Class PanelLinkAction3 : Inherits HiddenInterval
+    Public Sub New()
+        MyBase.New("PanelLinkAction3")
+    End Sub
+End Class
 
 ' Link groups (CategoryLinkPanel) of OptionsControl, DescriptionPanel and SourcePickerPanel: their items are not in the files.
 Friend Class DefaultStyle : Inherits ItemGroup : End Class
