@@ -1,4 +1,4 @@
-// Step 7b: the base and the missing designer halves of the RegistryCleaner dialogs (their captions are hidden, so blank),
+// The base and the missing designer halves of the RegistryCleaner dialogs (their captions are hidden, so blank),
 // and the dialogs' hidden string table.
 using System.ComponentModel;
 using System.Windows.Forms;

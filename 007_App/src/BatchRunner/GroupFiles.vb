@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Microsoft.Win32
 
-' Step 7b: the group files that the batch page lists and applies, its page base, its list (on the item list) and its job queue.
+' The group files that the batch page lists and applies, its page base, its list (on the item list) and its job queue.
 ' A group file is read as a registry file (.reg): key lines in brackets, then "name"="text" or "name"=dword:hex values.
 
 ''' <summary>The folder of the group files.</summary>

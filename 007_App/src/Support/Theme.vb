@@ -46,7 +46,7 @@ Public Module Theme
     Public ReadOnly Property Version As String = String.Empty
     Public ReadOnly Property Build As String = String.Empty
     Public ReadOnly Property Edition As String = String.Empty
-    ' Step 6c (disk monitor, its settings form).
+    ' The disk monitor and its settings form.
     Public ReadOnly Form As Color = AppInfo.PanelColor
     Public ReadOnly Text As Color = AppInfo.TextColor
     Public ReadOnly Link As Color = AppInfo.LinkTextColor
@@ -54,7 +54,7 @@ Public Module Theme
     Public ReadOnly FormBackground As Color = AppInfo.PanelColor
     Public ReadOnly ControlText As Color = AppInfo.TextColor
     Public StatusText As String = String.Empty
-    ' Step 6b (tweak and option panels).
+    ' The tweak and option panels.
     Public ReadOnly StyleBackground1 As Color = AppInfo.PanelColor
     Public ReadOnly StyleTextColor1 As Color = AppInfo.TextColor
     Public ReadOnly Property FirstValue As String = String.Empty

@@ -2,7 +2,7 @@ using System.Windows.Forms;
 using RegistryCleaner;
 using Xunit;
 
-// Step 7b: the C# dialogs of 007.
+// The C# dialogs of 007.
 public class DialogTests
 {
     // The exit dialog closed any other way than by its Exit link counts as cancelled.

@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-' Step 7b: what RegistryFlagStore stands on: the shared registry accessor, its contract and the hidden key names.
+' What RegistryFlagStore stands on: the shared registry accessor, its contract and the hidden key names.
 
 ''' <summary>An on/off flag under a registry key.</summary>
 Public Interface IRegistryValueStore

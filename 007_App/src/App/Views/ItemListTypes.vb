@@ -1,4 +1,4 @@
-' Step 7b: the disk entries and the rows that ItemListForm lists.
+' The disk entries and the rows that ItemListForm lists.
 
 ''' <summary>A disk of the information list: id, caption, value and the details shown on hover.</summary>
 Public Class DiskEntry

@@ -1,4 +1,4 @@
-' Step 6b (tweak and option panels): the settings and actions that the panels create. Their key and value names are hidden
+' Tweak and option panels: the settings and actions that the panels create. Their key and value names are hidden
 ' in the original files, so they stay String.Empty here, but for the on/off flags and the buffer sizes, which are named after
 ' their class or member so that each keeps its own value; each works on the registry helper of its siblings (RegistryAccessBase).
 Imports Microsoft.Win32

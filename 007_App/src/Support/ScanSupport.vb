@@ -3,7 +3,7 @@ Imports System.Threading
 Imports Microsoft.Win32
 <Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tools.Tests")>
 
-' Step 7a: the parts of the registry and junk-file scanners that nothing in the repository holds:
+' The parts of the registry and junk-file scanners that nothing in the repository holds:
 ' the found-item classes whose Delete() does the removal, the scanner contracts, the path checks
 ' and the exclusion list.
 

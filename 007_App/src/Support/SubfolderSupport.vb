@@ -1,6 +1,6 @@
 Imports NorlaRia.Base
 
-' Step 7b: shared helpers of the 007 sub-folders (scheduler, setting models, dialogs).
+' Shared helpers of the 007 sub-folders (scheduler, setting models, dialogs).
 
 ''' <summary>
 ''' The form base the tool pages and dialogs inherit under three names (this one, NorlaRia.Basic.UC and the

@@ -1,4 +1,4 @@
-' Step 7a: the hidden strings of the scan pages. Their text is hidden, so every getter gives String.Empty.
+' The hidden strings of the scan pages. Their text is hidden, so every getter gives String.Empty.
 Partial Public Class ResourceText
     Public Shared Function ApplicationsKeyPrefix() As String
         Return String.Empty

@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-Public Class Steps6dTests
+Public Class TweakPanelTests
 
     Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) New Control() {c}.Concat(AllControls(c)))

@@ -6,7 +6,7 @@ Imports HDDObserver.Implementation.DF
 ' The disk-scan and defrag pages share the one engine front end: their tests must not run at the same time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-Public Class Steps7aDefragTests
+Public Class DefragPageTests
 
     ' The defrag page (c1) runs its ticked folder-backed drive through the engine front end and is ready again at the finish.
     <Fact>

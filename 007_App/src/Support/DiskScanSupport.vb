@@ -1,4 +1,4 @@
-' Step 7a: what the disk-scan page Presets.ScanControl (catalog f2) uses and nothing in the repository holds.
+' What the disk-scan page Presets.ScanControl (catalog f2) uses and nothing in the repository holds.
 ' Its engine is the disk engine front end HDDObserver.Implementation.DF (008_HDDLib/DF/DiskEngine.csproj).
 Imports HDDObserver.Implementation.DF
 

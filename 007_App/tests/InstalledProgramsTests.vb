@@ -1,16 +1,16 @@
 Imports System.IO
 Imports Microsoft.Win32
 
-' Step 6a: the installed-programs manager and its leftover scan.
-Public Class Steps6aTests
+' The installed-programs manager and its leftover scan.
+Public Class InstalledProgramsTests
 
     ' LauncherForm loads its list through ProgramScanner (on Mono the form itself can't be built:
     ' Environment.SystemDirectory is blank). The value names are hidden (blank), so every entry
     ' fails inside its own Try and the list stays empty.
     <Fact>
     Public Sub InstalledProgramsListReadsTheUninstallKeys()
-        Dim name = "Steps6aEntry" & Guid.NewGuid().ToString("N")
-        Registry.LocalMachine.CreateSubKey(name).SetValue("", "Steps6a App")
+        Dim name = "InstalledEntry" & Guid.NewGuid().ToString("N")
+        Registry.LocalMachine.CreateSubKey(name).SetValue("", "Installed App")
         Try
             Dim list As New ListView(), images As New ImageList()
             Call New ProgramScanner().LoadProgramList(list, images, images)
@@ -24,7 +24,7 @@ Public Class Steps6aTests
     ' status-line P/Invoke to shlwapi is missing and throws); Apply deletes a found key tree.
     <Fact>
     Public Sub LeftoverScanFindsAndDeletesTheKey()
-        Dim keyName = "Steps6aLeftover" & Guid.NewGuid().ToString("N")
+        Dim keyName = "LeftoverEntry" & Guid.NewGuid().ToString("N")
         Registry.CurrentUser.CreateSubKey("Software\" & keyName & "\Sub").Close()
         ScanForm.Resources = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(LauncherForm)), LauncherForm)
         If True Then

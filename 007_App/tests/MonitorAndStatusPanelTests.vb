@@ -1,4 +1,4 @@
-Public Class Steps6cTests
+Public Class MonitorAndStatusPanelTests
 
     Private Shared Function Find(Of T As Control)(ByVal parent As Control) As List(Of T)
         Dim found As New List(Of T)

@@ -50,19 +50,19 @@ Namespace App.Scanning
 
     Partial Public Class ConfirmDialog
         Public Sub New()
-            ForBannerLinks.Add(Me, 40, AddressOf linkOk_LinkClicked)
-            ForBannerLinks.Add(Me, 70, AddressOf linkCancel_LinkClicked)
+            DialogLinks.Add(Me, 40, AddressOf linkOk_LinkClicked)
+            DialogLinks.Add(Me, 70, AddressOf linkCancel_LinkClicked)
         End Sub
     End Class
 
     Partial Public Class InfoDialog
         Public Sub New()
-            ForBannerLinks.Add(Me, 40, AddressOf OnCloseLinkClicked)
+            DialogLinks.Add(Me, 40, AddressOf OnCloseLinkClicked)
         End Sub
     End Class
 
     ' A blank caption holds no link area, so the link keeps a fixed size and a click on it answers as a link click.
-    Friend Module ForBannerLinks
+    Friend Module DialogLinks
         Public Function Add(ByVal form As Form, ByVal top As Integer, ByVal handler As LinkLabelLinkClickedEventHandler) As LinkLabel
             Dim link As New LinkLabel With {.Top = top, .Left = 12, .Size = New Size(120, 20)}
             AddHandler link.Click, Sub(sender, e) handler(link, New LinkLabelLinkClickedEventArgs(link.Links(0)))

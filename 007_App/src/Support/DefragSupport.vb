@@ -1,4 +1,4 @@
-' Step 7a: what the defrag page App.Benchmark.BenchmarkForm (catalog c1) uses and nothing in the repository holds.
+' What the defrag page App.Benchmark.BenchmarkForm (catalog c1) uses and nothing in the repository holds.
 ' Its engine is the disk engine front end HDDObserver.Implementation.DF (ScanEngine), as for the disk-scan page.
 Imports HDDObserver.Implementation.DF
 

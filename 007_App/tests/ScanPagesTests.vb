@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 Imports Microsoft.Win32
 
-Public Class Steps7aTests
+Public Class ScanPagesTests
 
     ' Runs a scanner (or the remover) on its own thread and returns what it raised.
     Private Shared Function Run(Of T As EventArgs)(ByVal scanner As ListViews.ScannerBase(Of T)) As List(Of T)
@@ -31,40 +31,40 @@ Public Class Steps7aTests
 
     <Fact>
     Public Sub RegistryScanFindsAnOrphanedValueAndTheCleanupDeletesIt()
-        Registry.CurrentUser.SetValue("Steps7aOrphan", "/no/such/dir/steps7a.exe")
-        Dim found = Run(New Scanning.RegistryDecodingScanner()).Where(Function(i) i.ValueName = "Steps7aOrphan").ToList()
+        Registry.CurrentUser.SetValue("ScanOrphan", "/no/such/dir/orphan.exe")
+        Dim found = Run(New Scanning.RegistryDecodingScanner()).Where(Function(i) i.ValueName = "ScanOrphan").ToList()
         Assert.Single(found)
         Run(New Removal.CheckedItemRemover(Of Removal.RegistryItemFoundEventArgs)(found))
-        Assert.Null(Registry.CurrentUser.GetValue("Steps7aOrphan"))
+        Assert.Null(Registry.CurrentUser.GetValue("ScanOrphan"))
     End Sub
 
     <Fact>
     Public Sub CleanupKeepsAnUncheckedItem()
-        Registry.CurrentUser.SetValue("Steps7aKept", "/no/such/dir/kept.exe")
-        Dim found = Run(New Scanning.RegistryDecodingScanner()).Where(Function(i) i.ValueName = "Steps7aKept").ToList()
+        Registry.CurrentUser.SetValue("ScanKept", "/no/such/dir/kept.exe")
+        Dim found = Run(New Scanning.RegistryDecodingScanner()).Where(Function(i) i.ValueName = "ScanKept").ToList()
         found(0).IsChecked = False
         Run(New Removal.CheckedItemRemover(Of Removal.RegistryItemFoundEventArgs)(found))
-        Assert.NotNull(Registry.CurrentUser.GetValue("Steps7aKept"))
-        Registry.CurrentUser.DeleteValue("Steps7aKept")
+        Assert.NotNull(Registry.CurrentUser.GetValue("ScanKept"))
+        Registry.CurrentUser.DeleteValue("ScanKept")
     End Sub
 
     ' Mono's registry keeps key names in lower case.
     <Fact>
     Public Sub AKeyInTheExclusionListIsNotReported()
-        Registry.CurrentUser.CreateSubKey("steps7aempty").Close()
-        Registry.CurrentUser.CreateSubKey("steps7aignored").Close()
+        Registry.CurrentUser.CreateSubKey("scanempty").Close()
+        Registry.CurrentUser.CreateSubKey("scanignored").Close()
         PairListStore.Load()
-        PairListStore.AddPair(ResourceText.CurrentUserName(), "steps7aignored")
+        PairListStore.AddPair(ResourceText.CurrentUserName(), "scanignored")
         Dim keys = Run(New Scanning.RegistryKeyScanner()).Select(Function(i) i.KeyPath).ToList()
-        Registry.CurrentUser.DeleteSubKey("steps7aempty")
-        Registry.CurrentUser.DeleteSubKey("steps7aignored")
-        Assert.Contains("steps7aempty", keys)
-        Assert.DoesNotContain("steps7aignored", keys)
+        Registry.CurrentUser.DeleteSubKey("scanempty")
+        Registry.CurrentUser.DeleteSubKey("scanignored")
+        Assert.Contains("scanempty", keys)
+        Assert.DoesNotContain("scanignored", keys)
     End Sub
 
     <Fact>
     Public Sub JunkScanFindsATempFileAndTheCleanupDeletesIt()
-        Dim junk As String = Path.Combine(Path.GetTempPath(), "steps7a_junk.tmp")
+        Dim junk As String = Path.Combine(Path.GetTempPath(), "scan_junk.tmp")
         File.WriteAllText(junk, "x")
         Dim found = Run(New TempFolderScan()).Where(Function(i) i.Path = junk).ToList()
         Assert.Single(found)

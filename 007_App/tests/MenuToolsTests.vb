@@ -1,7 +1,7 @@
 Imports System.IO
 
-' Step 6a: MenuForm's tiles and the process manager (in the build once App.Settings.AboutForm is).
-Public Class Steps6aProcessTests
+' MenuForm's tiles and the process manager (in the build once App.Settings.AboutForm is).
+Public Class MenuToolsTests
 
     ' Runs action while a timer closes the topmost open form each tick; returns the type names closed.
     Private Shared Function CloseModals(ByVal action As Action) As List(Of String)

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports HDDObserver.Implementation.DF
 
-Public Class Steps7aDiskTests
+Public Class DiskScanPageTests
 
     ' The disk-scan page (f2) scans a folder-backed drive through the engine front end and is idle again at the finish.
     <Fact>

@@ -1,8 +1,8 @@
 Imports Microsoft.Win32
 Imports NorlaRia.Interfaces
 
-' Step 7a: a registry toggle of the main window's catalog (slot ep) writes its flag and reads it back.
-Public Class Steps7aRegistryTests
+' A registry toggle of the main window's catalog (slot ep) writes its flag and reads it back.
+Public Class RegistryScanToggleTests
 
     <Fact>
     Public Sub MachineToggleWritesAndReadsBackItsFlag()

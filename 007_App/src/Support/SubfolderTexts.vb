@@ -1,4 +1,4 @@
-''' <summary>Step 7b: the text-table entries that the scheduler, setting models and dialogs read. The program's
+''' <summary>The text-table entries that the scheduler, setting models and dialogs read. The program's
 ''' strings are hidden, so each gives String.Empty.</summary>
 Partial Public Class ResourceText
     Public Shared Function AccentOptionsDescription() As String

@@ -1,5 +1,5 @@
-' Steps rest: the update page with no server address (the program carries no ZalrozoDTUpdateable url).
-Public Class StepsRestTests
+' The update page with no server address (the program carries no ZalrozoDTUpdateable url).
+Public Class UpdatePageTests
 
     <Fact>
     Public Sub UpdatePageWithNoServerAddressOpensWithNoUpdates()

@@ -1,4 +1,4 @@
-' Step 6c: the caption frame of the root dialogs (EntryListForm, InfoForm, OptionsForm, AboutDialog) and page requests.
+' The caption frame of the root dialogs (EntryListForm, InfoForm, OptionsForm, AboutDialog) and page requests.
 
 ''' <summary>
 ''' The dialogs' designers reach the caption frame of NorlaRia.Base's form under three more naming sets

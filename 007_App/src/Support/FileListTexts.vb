@@ -1,4 +1,4 @@
-' Steps rest: the hidden strings of the file list. Their text is hidden, so every getter gives String.Empty.
+' The hidden strings of the file list. Their text is hidden, so every getter gives String.Empty.
 Partial Public Class ResourceText
     Public Shared Function hl() As String
         Return String.Empty

@@ -4,9 +4,9 @@ Imports System.Threading
 Imports LicenceServer
 Imports Microsoft.Win32
 
-' Step 7b: the registration form against the refusing licence-server stand-in; the weekly scheduler; the batch page;
+' The registration form against the refusing licence-server stand-in; the weekly scheduler; the batch page;
 ' the list of unselected items.
-Public Class Steps7bTests
+Public Class SubfolderPagesTests
 
     Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal text As String)
         DirectCast(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), Control).Text = text
@@ -81,8 +81,8 @@ Public Class Steps7bTests
     <Fact>
     Public Sub BatchPageAppliesACheckedGroup()
         GroupEnvironment.Initialize()
-        Dim groupFile As String = Path.Combine(GroupEnvironment.Folder, "step7b.reg")
-        File.WriteAllLines(groupFile, {"[HKEY_CURRENT_USER\Software\Step7bTest]", """Mode""=dword:00000003"})
+        Dim groupFile As String = Path.Combine(GroupEnvironment.Folder, "batchgroup.reg")
+        File.WriteAllLines(groupFile, {"[HKEY_CURRENT_USER\Software\BatchGroupTest]", """Mode""=dword:00000003"})
         Messages.WO(String.Format(Z.ResourceText.FileSpecific(), 0), "True")
         Try
             Using page As New BatchRunner.BatchRunControl()
@@ -94,10 +94,10 @@ Public Class Steps7bTests
                 Loop
                 Assert.True(exitButton.Enabled)
             End Using
-            Assert.Equal(3, Registry.GetValue("HKEY_CURRENT_USER\Software\Step7bTest", "Mode", Nothing))
+            Assert.Equal(3, Registry.GetValue("HKEY_CURRENT_USER\Software\BatchGroupTest", "Mode", Nothing))
         Finally
             File.Delete(groupFile)
-            Registry.CurrentUser.DeleteSubKeyTree("Software\Step7bTest", False)
+            Registry.CurrentUser.DeleteSubKeyTree("Software\BatchGroupTest", False)
         End Try
     End Sub
 
@@ -106,10 +106,10 @@ Public Class Steps7bTests
     Public Sub UnselectedItemsAreReadBackFromTheirFile()
         Directory.CreateDirectory(Theme.o)
         Dim items = NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.Instance
-        items.SetItemSelected(GetType(Steps7bTests), "a", True)
+        items.SetItemSelected(GetType(SubfolderPagesTests), "a", True)
         NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.SaveToFile()
         GetType(NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems).GetField("_instance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
-        Assert.True(NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.Instance.IsItemSelected(GetType(Steps7bTests), "a"))
+        Assert.True(NorlaRia.UIComponents.TweakComponents.DailyTools.Base.UnselectedItems.Instance.IsItemSelected(GetType(SubfolderPagesTests), "a"))
     End Sub
 
 End Class

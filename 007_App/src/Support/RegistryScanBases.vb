@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-' Step 7a: what the RegistryScan toggles stand on. Their registry base is the shared RegistryAccessor under the names
+' What the RegistryScan toggles stand on. Their registry base is the shared RegistryAccessor under the names
 ' they use, and they are 006's IBooleanTweaker, through their own members.
 
 ''' <summary>The shared registry accessor (RegistryAccessor) under the names the RegistryScan toggles use. It is their

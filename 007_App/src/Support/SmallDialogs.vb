@@ -1,4 +1,4 @@
-' Steps rest: the missing halves of small App.Scanning / App.Settings dialogs (the links their handlers answer; captions
+' The missing halves of small App.Scanning / App.Settings dialogs (the links their handlers answer; captions
 ' are hidden, so blank), the log viewer and the two-group check box table.
 
 ''' <summary>Opens the program's log file.</summary>
@@ -37,7 +37,7 @@ End Class
 Namespace App.Scanning
     Partial Public Class WarningDialog
         Public Sub New()
-            ForBannerLinks.Add(Me, 40, AddressOf OnLogLinkClicked)
+            DialogLinks.Add(Me, 40, AddressOf OnLogLinkClicked)
         End Sub
     End Class
 
@@ -45,11 +45,11 @@ Namespace App.Scanning
         Public Sub New()
             checkTable = New CheckBoxTable With {.Dock = DockStyle.Top, .AutoSize = True}
             Controls.Add(checkTable)
-            ForBannerLinks.Add(Me, 160, AddressOf linkInvertFirst_LinkClicked)
-            ForBannerLinks.Add(Me, 180, AddressOf linkClearFirst_LinkClicked)
-            ForBannerLinks.Add(Me, 200, AddressOf linkInvertSecond_LinkClicked)
-            ForBannerLinks.Add(Me, 220, AddressOf linkClearSecond_LinkClicked)
-            ForBannerLinks.Add(Me, 240, AddressOf linkClose_LinkClicked)
+            DialogLinks.Add(Me, 160, AddressOf linkInvertFirst_LinkClicked)
+            DialogLinks.Add(Me, 180, AddressOf linkClearFirst_LinkClicked)
+            DialogLinks.Add(Me, 200, AddressOf linkInvertSecond_LinkClicked)
+            DialogLinks.Add(Me, 220, AddressOf linkClearSecond_LinkClicked)
+            DialogLinks.Add(Me, 240, AddressOf linkClose_LinkClicked)
         End Sub
     End Class
 End Namespace

@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-Public Class Steps6bTests
+Public Class RegistryCleanerAndTrialTests
 
     Private Shared Function ScanPage(ByVal page As SettingsPage) As PageBinding(Of RegistryRemovalItem)
         ' The page runs its checked jobs; the third (RegistryScanner5) reports HKCR keys that hold nothing.

@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Reflection
 Imports System.Security.Principal
 
-' Steps rest: what the update page (App.Scanning.UpdateForm) uses and nothing holds: its page base, link label and list,
+' What the update page (App.Scanning.UpdateForm) uses and nothing holds: its page base, link label and list,
 ' the update server address, the catalog, the items that download and install, the log window, the admin check,
 ' the blocked notice and the install-on-exit step.
 ' The server address is the url of the program's ZalrozoDTUpdateable attribute (006); with none, the catalog is empty.
