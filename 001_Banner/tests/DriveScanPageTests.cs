@@ -37,6 +37,7 @@ public class DriveScanPageTests
 
             typeof(r007::SyncForm).GetField("mDrives", flags).SetValue(page, new[] { new r007::DriveEntry(root, "", 1000, "") });
             typeof(r007::SyncForm).GetMethod("InitDriveCheckboxes", flags).Invoke(page, null);
+            ((r007::SettingCheckBox[])typeof(r007::SyncForm).GetField("mCheckboxes", flags).GetValue(page))[0].Checked = true;
             var done = new ManualResetEvent(false);
             System.EventHandler finished = (s, e) => done.Set();
             ScanEngine.GetInstance().AddFinished(finished);

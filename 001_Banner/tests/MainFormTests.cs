@@ -4,6 +4,9 @@ using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
 
+// The test classes share one message loop's controls and the registry: they run one after another.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 public class MainFormTests
 {
     static T Field<T>(MainForm form, string name) => (T)typeof(MainForm).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form);

@@ -91,15 +91,27 @@ Partial Public NotInheritable Class LinkStatusPanel
     ''' </summary>
     Private Sub BlinkControl(ByVal state As Object)
         For i As Int32 = 0 To 14
-            llSmartView.LinkColor = Drawing.Color.Red
-            llPanic.LinkColor = Drawing.Color.Red
+            SetLinkColor(Drawing.Color.Red)
             Threading.Thread.Sleep(500)
-            llSmartView.LinkColor = Theme.y
-            llPanic.LinkColor = Theme.y
+            SetLinkColor(Theme.y)
             Threading.Thread.Sleep(500)
         Next
-        llSmartView.LinkColor = System.Drawing.Color.Red
-        llPanic.LinkColor = System.Drawing.Color.Red
+        SetLinkColor(System.Drawing.Color.Red)
+    End Sub
+
+    ' The blinking runs on a pool thread; the links are recoloured on the panel's own thread (Mono's text
+    ' measuring is not safe from two threads), and not at all once the panel is gone.
+    Private Sub SetLinkColor(ByVal color As Drawing.Color)
+        Try
+            If IsDisposed OrElse Not IsHandleCreated Then Return
+            If InvokeRequired Then
+                Invoke(New Action(Of Drawing.Color)(AddressOf SetLinkColor), color)
+            Else
+                llSmartView.LinkColor = color
+                llPanic.LinkColor = color
+            End If
+        Catch ex As Exception When TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is InvalidOperationException
+        End Try
     End Sub
 #Region "Гиперссылка «Внимание»"
     Private Sub llPanic_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

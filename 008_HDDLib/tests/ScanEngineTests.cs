@@ -5,6 +5,8 @@ using System.Threading;
 using HDDObserver.Implementation.DF;
 using Xunit;
 
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 public class ScanEngineTests
 {
 	static string MakeDrive(int files)

@@ -4,6 +4,7 @@ Imports System.IO
 ' (/etc/mono/registry) unless MONO_REGISTRY_PATH names another. This test framework points it into the
 ' test run's HOME before any test opens those hives, so the tests touch a throwaway registry only.
 <Assembly: TestFramework("MachineRegistryInHome", "NorlaRia.RegistryTweaks.Tests")>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class MachineRegistryInHome
     Inherits Xunit.Sdk.XunitTestFramework

@@ -7,7 +7,7 @@ Namespace App.Benchmark
    Public Class BenchmarkForm
       Implements __n7902699be42c8a8e46fbbb45.ICheckItemSource
 
-      Private tasks As Global.Controls.ItemCheckBox()
+      Private tasks As Global.Controls.ItemCheckBox() = {}
       Private _isRunning As Boolean
       Private _timer As System.Windows.Forms.Timer
       Private _startTime As DateTime
@@ -45,7 +45,7 @@ Namespace App.Benchmark
 
 #Region " --- Properties ---"
       ''' <summary>
-      ''' Needs tasks to be built by initListView. For Each over Nothing would throw.
+      ''' The drive rows' boxes; none until initListView builds them (a scan of another page can end first).
       ''' </summary>
       Private WriteOnly Property TasksEnabled() As Boolean
          Set(ByVal Value As Boolean)
@@ -151,7 +151,7 @@ Namespace App.Benchmark
       End Sub
 
       ''' <summary>
-      ''' Drive rows are built here, not in the constructor, so tasks stays Nothing until the handle
+      ''' Drive rows are built here, not in the constructor, so tasks stays empty until the handle
       ''' exists. They are built once: the handle can be created again (Mono does so as the page is shown).
       ''' </summary>
       Private Sub BenchmarkForm_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
