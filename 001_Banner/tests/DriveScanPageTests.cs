@@ -9,6 +9,9 @@ using Xunit;
 
 public class DriveScanPageTests
 {
+    // As Program.Main does before it makes the main window: the data folder exists.
+    static DriveScanPageTests() { System.IO.Directory.CreateDirectory(AppInfo.t); }
+
     // Page f3 (group 5, page 2, behind the lock), built and shown as MainForm shows a page: it lists the drives, and a
     // ticked folder-backed drive is scanned through the disk engine to its result row.
     [Fact]

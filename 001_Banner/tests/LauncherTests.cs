@@ -10,6 +10,9 @@ using Xunit;
 // 003's one-shot launchers, clicked on the catalog's pages (group 3: the admin tools and the recent-list cleaners).
 public class LauncherTests
 {
+    // As Program.Main does before it makes the main window: the data folder exists.
+    static LauncherTests() { System.IO.Directory.CreateDirectory(AppInfo.t); }
+
     const string RunMRU = @"Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU";
     const string TypedURLs = @"Software\Microsoft\Internet Explorer\TypedURLs";
 

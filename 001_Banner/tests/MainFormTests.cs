@@ -9,6 +9,9 @@ using Xunit;
 
 public class MainFormTests
 {
+    // As Program.Main does before it makes the main window: the data folder exists.
+    static MainFormTests() { System.IO.Directory.CreateDirectory(AppInfo.t); }
+
     static T Field<T>(MainForm form, string name) => (T)typeof(MainForm).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form);
 
     static r007::LinkSelectorPanel[] Groups(MainForm form) => Field<r007::ItemStackPanel>(form, "navigationTree").GetItems().Cast<r007::LinkSelectorPanel>().ToArray();
