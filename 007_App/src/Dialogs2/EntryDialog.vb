@@ -14,8 +14,6 @@ Namespace Dialogs2
         ''' <summary></summary>
         Public Sub New()
             Me.InitializeComponent()
-            ' The fields sit on the form itself, under the base form's body panel: the panel goes behind them.
-            Me.pnlBody.SendToBack()
             Me.linkLabel.LinkColor = AppColors.LinkColor
             Dim ToolTip1 As New ToolTip
             ' The tooltip shows the same AppColors.AdvertiserInfo value that a click passes to

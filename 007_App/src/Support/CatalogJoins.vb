@@ -66,9 +66,7 @@ Namespace App.Scanning
         Public Function Add(ByVal form As Form, ByVal top As Integer, ByVal handler As LinkLabelLinkClickedEventHandler) As LinkLabel
             Dim link As New LinkLabel With {.Top = top, .Left = 12, .Size = New Size(120, 20)}
             AddHandler link.Click, Sub(sender, e) handler(link, New LinkLabelLinkClickedEventArgs(link.Links(0)))
-            ' Into the form's body panel (NorlaRia.Base's panel1), which lies over the whole form.
-            Dim body As Control() = form.Controls.Find("panel1", False)
-            If body.Length > 0 Then body(0).Controls.Add(link) Else form.Controls.Add(link)
+            form.Controls.Add(link)
             link.BringToFront()
             Return link
         End Function

@@ -16,6 +16,12 @@ Public Class BaseForm
     Public Sub SetTitle(ByVal title As String)
         Me.Text = title
     End Sub
+
+    ' NorlaRia.Base's body panel fills the form: the controls that a dialog puts on the form itself lie over it.
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        panel1.SendToBack()
+        MyBase.OnLoad(e)
+    End Sub
 End Class
 
 Namespace NorlaRia.Basic.UC
