@@ -65,9 +65,7 @@ namespace App.Maintenance
             foreach (DriveInfoEntry drive in m_Drives)
             {
                 char driveLetter = drive.GetName()[0];
-                DateTime lastCheck = CSettingsHelper.GetDateTimeSetting(
-                    string.Concat((string)EncodedStrings.GetStringAt1424(), driveLetter.ToString().ToUpper(), (string)EncodedStrings.GetStringAt1356()),
-                    DateTime.MinValue);
+                DateTime lastCheck = CSettingsHelper.GetDateTimeSetting(LastCheckSetting(driveLetter), DateTime.MinValue);
                 TimeSpan elapsed = DateTime.Now - lastCheck;
                 if (elapsed.Days > MaxDaysWithoutCheck)
                 {
@@ -93,6 +91,12 @@ namespace App.Maintenance
             ScanEngine.GetInstance().RemoveDriveFinished(new EventHandler<ScanEventArgs>(ScanEngine_DriveFinished));
         }
 
+        /// <summary>The setting that holds a drive's last surface-scan date.</summary>
+        static string LastCheckSetting(char driveLetter)
+        {
+            return string.Concat((string)EncodedStrings.GetStringAt1424(), driveLetter.ToString().ToUpper(), (string)EncodedStrings.GetStringAt1356());
+        }
+
         void ScanEngine_DriveFinished(object sender, ScanEventArgs e)
         {
             // Drives are looked up by the first character of their name.
@@ -100,9 +104,7 @@ namespace App.Maintenance
             drive.SetScanning(false);
             drive.Checked = true;
             // The date that ExecuteTask reads back, so the drive waits a week for its next scan.
-            CSettingsHelper.SetSetting(
-                string.Concat((string)EncodedStrings.GetStringAt1424(), e.Request.DriveName[0].ToString().ToUpper(), (string)EncodedStrings.GetStringAt1356()),
-                DateTime.Now.ToString("o"));
+            CSettingsHelper.SetSetting(LastCheckSetting(e.Request.DriveName[0]), DateTime.Now.ToString("o"));
             // A warning is kept per drive while its bad-sector count exceeds the configured limit;
             // otherwise that drive's warning is removed.
             if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt3062())
