@@ -119,6 +119,33 @@ public class TrayMonitorTests
     }
 
     [Fact]
+    public void ARunWithNoDriveDueLeavesTheNextRunFreeToScanADriveDueByThen()
+    {
+        DriveInfoEntry.LoadAll();
+        string letter = DriveInfoEntry.GetAll()[0].GetName().Substring(0, 1).ToUpper();
+        CSettingsHelper.SetSetting(".Enabled", "True");
+        bool started = false;
+        DiskMonitorTask task = new DiskMonitorTask();
+        EventHandler<ScanEventArgs> onStart = (sender, e) => { started = true; task.Cancel(); };
+        try
+        {
+            // Checked now: the first run finds no drive due.
+            CSettingsHelper.SetSetting(letter, DateTime.Now.ToString("o"));
+            task.ExecuteTask();
+            CSettingsHelper.SetSetting(letter, DateTime.Now.AddDays(-8).ToString("o"));
+            ScanEngine.GetInstance().AddDriveStarted(onStart);
+            task.ExecuteTask();
+        }
+        finally
+        {
+            ScanEngine.GetInstance().RemoveDriveStarted(onStart);
+            CSettingsHelper.SetSetting(".Enabled", "False");
+            CSettingsHelper.SetSetting(letter, "");
+        }
+        Assert.True(started);
+    }
+
+    [Fact]
     public void EachPolledDriveHasTheSerialTemperatureAndHealthTheDeviceReports()
     {
         HDDLib.DeviceSimulation.ReportsSmart = true;

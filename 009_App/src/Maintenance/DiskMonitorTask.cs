@@ -84,6 +84,8 @@ namespace App.Maintenance
                 }
                 Logger.WriteLine((string)EncodedStrings.GetStringAt1004());
             }
+            // With no drive due no scan clears the flag; left set, it would skip every later run.
+            m_bRunning = false;
 
             ScanEngine.GetInstance().RemoveFinished(new EventHandler(ScanEngine_Finished));
             ScanEngine.GetInstance().RemoveProgressChanged(new EventHandler<ScanProgressEventArgs>(ScanEngine_ProgressChanged));
