@@ -50,8 +50,9 @@ namespace App
 
         public void ShowForm()
         {
-            RefreshList();
+            // Filled once shown: under Mono a list changed while hidden stays unpainted when shown.
             Show();
+            RefreshList();
             Activate();
         }
 

@@ -131,7 +131,9 @@ namespace App.Host
 
             progressForm = new EventHub(processes);
             progressForm.Location = new Point(-1000000, -1000000);
-            progressForm.ShowInTaskbar = false;
+            // Manual, or the first show puts the form at the default place; ShowInTaskbar is left
+            // alone, as under Mono a change makes a new, mapped but never painted window.
+            progressForm.StartPosition = FormStartPosition.Manual;
             progressForm.ShowForm();
             progressForm.Close();
 
@@ -140,7 +142,6 @@ namespace App.Host
             int left = (workingArea.Width - progressForm.Width) / 2;
             int top = (Screen.PrimaryScreen.WorkingArea.Height - progressForm.Height) / 2;
             progressForm.Location = new Point(left, top);
-            progressForm.ShowInTaskbar = true;
 
             // Shown visibly only the first time; the flag is then stored as false.
             if (CSettingsHelper.GetBoolSetting((string)EncodedStrings.GetStringAt646(), true))
