@@ -27,6 +27,16 @@ Public Class SystemPagesTests
         End Using
     End Sub
 
+    ' The junk-file page (el) has one row (box, count link, clean link) per drive, however often its handle is created.
+    <Fact>
+    Public Sub JunkPageShowsOneRowPerDrive()
+        Dim page As New Dialogs.ItemScanView()
+        Using host = Show(page)
+            Dim tree = CType(GetType(Dialogs.ItemScanView).GetField("itemsTree", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), Control)
+            Assert.Equal(3 * __n19581e27de7ced00ff1ce50b.__n6b86b273ff34fce19d6b804e.__n535fa30d7e25dd8a49f15367().Length, tree.Controls.Count)
+        End Using
+    End Sub
+
     ' The monitor settings dialog offers the interval's choices (30 to 360 by 30) and stores the one clicked.
     <Fact>
     Public Sub MonitorSettingsOfferTheIntervalsAndStoreTheChosenOne()

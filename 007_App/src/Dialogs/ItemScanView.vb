@@ -11,7 +11,8 @@ Partial Public Class ItemScanView
         InitializeComponent()
         AddHandler settingsButton.Click, AddressOf SettingsButton_Click
         ' Items load when the handle is created, so checkBoxes is Nothing until then and
-        ' GetCheckBoxes returns Nothing before that.
+        ' GetCheckBoxes returns Nothing before that. They load once: the handle can be created
+        ' again (Mono does so as the page is shown).
         AddHandler Me.HandleCreated, AddressOf ItemScanView_HandleCreated
         h(Global.N.IconSource.sX(Global.Z.ResourceText.ei()))
         scheduleCheckBox.SetKeyPrefix(Global.Z.ResourceText.ej())
@@ -22,6 +23,7 @@ Partial Public Class ItemScanView
         dialog.ShowDialog()
     End Sub
     Private Sub ItemScanView_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveHandler Me.HandleCreated, AddressOf ItemScanView_HandleCreated
         sourceItems = __n19581e27de7ced00ff1ce50b.__n6b86b273ff34fce19d6b804e.__n535fa30d7e25dd8a49f15367()
         LoadItems()
         checkBoxes = New List(Of Global.ListViews.CheckItem(Of Global.TrashElementUIComponent))
