@@ -35,7 +35,6 @@ Partial Class FileListForm
         '
         'Label1
         '
-        Label1.AutoSize = True
         Label1.Location = New System.Drawing.Point(12, 5)
         Label1.Name = ResourceText.gx()
         Label1.Size = New System.Drawing.Size(65, 13)
