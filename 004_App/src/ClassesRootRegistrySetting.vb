@@ -23,6 +23,7 @@ Public Class ClassesRootRegistrySetting
         Set(ByVal value As Boolean)
             If value = False Then
                 RegistryHelper2.TryDeleteSubKeyTree(Registry.ClassesRoot, "Folder\shell\empty")
+                RegistryHelper2.TryDeleteSubKeyTree(Registry.ClassesRoot, "Directory\shell\empty")
             Else
                 RegistryHelper2.WriteValue(Registry.ClassesRoot, "Folder\shell\Empty", "", "&Empty", RegistryValueKind.String)
                 RegistryHelper2.WriteValue(Registry.ClassesRoot, "Folder\shell\Empty\command", Module1.Decode("", 8), "", RegistryValueKind.String)

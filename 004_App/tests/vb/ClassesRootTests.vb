@@ -19,6 +19,14 @@ Public Class ClassesRootTests
     End Sub
 
     <Fact>
+    Public Sub EmptyVerbUntickedLeavesNoVerbOnFoldersOrDirectories()
+        CType(New ClassesRootRegistrySetting(), IBooleanTweaker).Value = True
+        CType(New ClassesRootRegistrySetting(), IBooleanTweaker).Value = False
+        Assert.Null(Registry.ClassesRoot.OpenSubKey("Folder\shell\Empty"))
+        Assert.Null(Registry.ClassesRoot.OpenSubKey("Directory\shell\Empty"))
+    End Sub
+
+    <Fact>
     Public Sub RegistryIntervalStoresTheChosenValueAsText()
         Dim setting As IIntervalSelecter = New RegistryTimeoutSettings()
         setting.Value = 6000
