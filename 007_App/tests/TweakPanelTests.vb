@@ -19,4 +19,16 @@ Public Class TweakPanelTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TuningSizeReadsBackWhicheverHiveAFlagUsedLast()
+        Using panel As New SettingsPanel()
+            CType(panel.Controls.Find("m_ipTable", True)(0), NumericUpDown).Value = 1234
+            Dim optionRead = New TrayHandler().Value
+            panel.SaveSettings()
+        End Using
+        Using panel As New SettingsPanel()
+            Assert.Equal(1234D, CType(panel.Controls.Find("m_ipTable", True)(0), NumericUpDown).Value)
+        End Using
+    End Sub
+
 End Class

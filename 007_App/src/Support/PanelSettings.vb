@@ -4,20 +4,20 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' The four buffer sizes of the tuning panel (SettingsPanel): DWORD values under a key of RegistryAccessBase.RootKey, -1 when
-''' unset, each under its member's name.
+''' The four buffer sizes of the tuning panel (SettingsPanel): DWORD values under a key of the current user's hive, -1 when
+''' unset, each under its member's name. Not under the shared RegistryAccessBase.RootKey, which each flag points at its own hive.
 ''' </summary>
 Public Class RegistryValueStore
     Inherits RegistryAccessBase
 
     Private Function ReadValue(ByVal name As String) As Integer
-        Using key As RegistryKey = RootKey.OpenSubKey(String.Empty)
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(String.Empty)
             Return If(key Is Nothing, -1, CInt(If(key.GetValue(name), -1)))
         End Using
     End Function
 
     Private Sub WriteValue(ByVal name As String, ByVal value As Integer)
-        Using key As RegistryKey = RootKey.CreateSubKey(String.Empty)
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(String.Empty)
             key.SetValue(name, value, RegistryValueKind.DWord)
         End Using
     End Sub
