@@ -43,7 +43,7 @@ Partial Class LinkStatusPanel
         Me.llPanic.TabIndex = 1
         Me.llPanic.TabStop = True
         Me.llPanic.Text = "Внимание"
-        Me.llPanic.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.llPanic.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.llPanic.Visible = False
         AddHandler Me.llPanic.LinkClicked, AddressOf llPanic_LinkClicked
         '
