@@ -249,7 +249,7 @@ Namespace Entries
 
         Public Sub New(ByVal name As String)
             Me.name = name
-            drive = New IO.DriveInfo(IO.Path.GetPathRoot(name))
+            drive = New IO.DriveInfo(name)
         End Sub
 
         Public Function GetName() As String
