@@ -260,6 +260,8 @@ public sealed class MainForm : BaseForm
 
     private void OnClosed(object sender, EventArgs e)
     {
+        // The pages' registered saves (the tuning page's buffer sizes) run once, as the window closes.
+        CallbackRegistry.InvokeCommands();
         SettingsStore.c<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 6), base.Size.Width);
         SettingsStore.c<int>(Module.Decode("hqWhMyeBzh2zuhYvA3W1fQ==", 6), base.Size.Height);
         Registry.ClassesRoot.Close();

@@ -92,6 +92,22 @@ public class MainFormTests
             Assert.Equal(501, second.Height);
     }
 
+    static NumericUpDown TuningSize(MainForm form) => (NumericUpDown)typeof(r007::SettingsPanel).GetField("m_ipTable", BindingFlags.NonPublic | BindingFlags.Instance)
+        .GetValue(Groups(form).SelectMany(g => g.GetItems()).Where(p => p.Result != null).SelectMany(p => p.Result.GetItems()).OfType<r007::SettingsPanel>().First());
+
+    [Fact]
+    public void TuningSizeIsKeptBetweenTwoRuns()
+    {
+        using (var first = new MainForm(new SplashForm()))
+        {
+            first.Show();
+            TuningSize(first).Value = 1234;
+            first.Close();
+        }
+        using (var second = new MainForm(new SplashForm()))
+            Assert.Equal(1234, TuningSize(second).Value);
+    }
+
     static void Call(MainForm form, string name) => typeof(MainForm).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form, new object[] { null, System.EventArgs.Empty });
 
     // Answers each exit dialog as it opens and records which ones opened.
