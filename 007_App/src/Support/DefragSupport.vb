@@ -23,6 +23,11 @@ Namespace o
         Private ReadOnly cells As New Dictionary(Of Point, Control)
         Private selectionBack, selectionFore, cellBack As Color
 
+        ' The cells sit in the columns the designer adds: the list shows them as details.
+        Public Sub New()
+            Me.View = System.Windows.Forms.View.Details
+        End Sub
+
         Public Sub Vi(ByVal value As Color)
             selectionBack = value
         End Sub
