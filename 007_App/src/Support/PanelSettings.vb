@@ -1,6 +1,6 @@
 ' Tweak and option panels: the settings and actions that the panels create. Their key and value names are hidden
 ' in the original files, so they stay String.Empty here, but for the on/off flags and the buffer sizes, which are named after
-' their class or member so that each keeps its own value; each works on the registry helper of its siblings (RegistryAccessBase).
+' their class or member so that each keeps its own value; the flags work on the registry helper of their siblings (RegistryAccessBase).
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -8,7 +8,6 @@ Imports Microsoft.Win32
 ''' unset, each under its member's name. Not under the shared RegistryAccessBase.RootKey, which each flag points at its own hive.
 ''' </summary>
 Public Class RegistryValueStore
-    Inherits RegistryAccessBase
 
     Private Function ReadValue(ByVal name As String) As Integer
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(String.Empty)
