@@ -80,7 +80,7 @@ Partial Class SettingsPanel
         Me.m_ipTable.Name = "m_ipTable"
         Me.m_ipTable.Size = New System.Drawing.Size(120, 20)
         Me.m_ipTable.TabIndex = 7
-        Me.m_ipTable.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.m_ipTable.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.m_ipTable.Value = New Decimal(New Integer() {1500, 0, 0, 0})
         '
         'm_htmlRegTable
@@ -93,7 +93,7 @@ Partial Class SettingsPanel
         Me.m_htmlRegTable.Name = "m_htmlRegTable"
         Me.m_htmlRegTable.Size = New System.Drawing.Size(120, 20)
         Me.m_htmlRegTable.TabIndex = 8
-        Me.m_htmlRegTable.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.m_htmlRegTable.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.m_htmlRegTable.Value = New Decimal(New Integer() {32, 0, 0, 0})
         '
         'm_addrLabel
@@ -135,7 +135,7 @@ Partial Class SettingsPanel
         Me.m_htmlTagTable.Name = "m_htmlTagTable"
         Me.m_htmlTagTable.Size = New System.Drawing.Size(120, 20)
         Me.m_htmlTagTable.TabIndex = 11
-        Me.m_htmlTagTable.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.m_htmlTagTable.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.m_htmlTagTable.Value = New Decimal(New Integer() {1000, 0, 0, 0})
         '
         'm_pagesPanel
@@ -265,7 +265,7 @@ Partial Class SettingsPanel
         Me.m_HZSmart.Name = "m_HZSmart"
         Me.m_HZSmart.Size = New System.Drawing.Size(120, 20)
         Me.m_HZSmart.TabIndex = 13
-        Me.m_HZSmart.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.m_HZSmart.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.m_HZSmart.Value = New Decimal(New Integer() {32, 0, 0, 0})
         '
         'SettingsPanel

@@ -37,6 +37,32 @@ Public Class SystemPagesTests
         End Using
     End Sub
 
+    ' A start with no row ticked only shows the "nothing selected" box; the next start, with a row ticked, scans it.
+    <Fact>
+    Public Sub AStartWithNothingTickedLeavesTheNextStartToScan()
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim page As New Dialogs.ItemScanView()
+        Using host = Show(page), closer As New Timer() With {.Interval = 300, .Enabled = True}
+            Dim boxes = CType(GetType(Dialogs.ItemScanView).GetField("checkBoxes", flags).GetValue(page), List(Of ListViews.CheckItem(Of TrashElementUIComponent))).Select(Function(row) row.GetData()).ToList()
+            Dim start = CType(GetType(Dialogs.ItemScanView).GetMethod("GetStartScan", flags).Invoke(page, Nothing), Control)
+            Dim click = Sub() GetType(Control).GetMethod("OnClick", flags).Invoke(start, {EventArgs.Empty})
+            Dim shown As Integer = 0
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.OfType(Of NorlaRia.Base.MessageForm)().ToList()
+                                            shown += 1
+                                            box.Close()
+                                        Next
+                                    End Sub
+            boxes.ForEach(Sub(box) box.Checked = False)
+            click()
+            Assert.Equal(1, shown)
+            boxes(0).Checked = True
+            click()
+            Assert.False(boxes(0).Enabled)
+            click()
+        End Using
+    End Sub
+
     ' The monitor settings dialog offers the interval's choices (30 to 360 by 30) and stores the one clicked.
     <Fact>
     Public Sub MonitorSettingsOfferTheIntervalsAndStoreTheChosenOne()

@@ -69,7 +69,8 @@ Public Class RegistryHelper
     ' A missing value reads as Nothing.
     Public Class StringValueHelper
         Public Shared Function ReadStringValue(ByVal key As String, ByVal value As String) As String
-            Return Convert.ToString(Read(key, value), Globalization.CultureInfo.InvariantCulture)
+            Dim data As Object = Read(key, value)
+            Return If(data Is Nothing, Nothing, Convert.ToString(data, Globalization.CultureInfo.InvariantCulture))
         End Function
 
         Public Shared Sub SetStringValue(ByVal key As String, ByVal value As String, ByVal text As String)

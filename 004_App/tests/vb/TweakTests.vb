@@ -22,8 +22,10 @@ Public Class TweakTests
     End Sub
 
     <Fact>
-    Public Sub IntervalSettingStoresMouseSensitivityAsText()
+    Public Sub IntervalSettingReadsAMissingSensitivityAsZeroAndStoresItAsText()
         Dim setting As IIntervalSelecter = New CurrentUserSettings()
+        Registry.CurrentUser.CreateSubKey("Control Panel\Mouse").DeleteValue("MouseSensitivity", False)
+        Assert.Equal(0, setting.Value)
         setting.Value = 4000
         Assert.Equal("4000", Registry.CurrentUser.OpenSubKey("Control Panel\Mouse").GetValue("MouseSensitivity"))
         Assert.Equal(4000, setting.Value)

@@ -42,8 +42,8 @@ Namespace ListViews
             Next
         End Sub
         ''' <summary>
-        ''' Toggles between starting and stopping. The flag flips after the action, so it reflects
-        ''' the state just entered.
+        ''' Toggles between starting and stopping. The flag is set after the action, so it reflects
+        ''' the state just entered; a start with nothing ticked starts nothing and leaves it false.
         ''' </summary>
         Private Sub BtnRunCleaning_Click(ByVal sender As Object, ByVal e As System.EventArgs)
             If Me.IsNowClearing Then
@@ -51,7 +51,7 @@ Namespace ListViews
             Else
                 Me.StartScan()
             End If
-            Me.IsNowClearing = Not Me.IsNowClearing
+            Me.IsNowClearing = Not Me.IsNowClearing AndAlso Me.IsAnyItemChecked()
         End Sub
         Private Sub RadarCleanedStart(ByVal sender As Object, ByVal e As T)
             RadarsList.RunCleaning(Me.CleanAllLinkUpdate())
@@ -157,7 +157,7 @@ Namespace ListViews
             'Запускаем просмотр
             If Me.IsNowClearing = False Then
                 Me.StartScan()
-                Me.IsNowClearing = True
+                Me.IsNowClearing = Me.IsAnyItemChecked()
             End If
             Me.IsNowHoldFinish = finish
         End Sub
