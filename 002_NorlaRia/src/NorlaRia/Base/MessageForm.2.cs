@@ -223,6 +223,7 @@ namespace NorlaRia.Base
         {
             MessageForm mes = new MessageForm();
             mes.messageLabel.Text = text;
+            mes.exception = new Exception(text);
             mes.Text = "Error";
             mes.reportLink.Visible = true;
             // Errors and warnings are logged before the dialog blocks, so the entry is written

@@ -189,6 +189,7 @@ public class MessageForm : BorderlessForm
 	{
 		MessageForm form = new MessageForm();
 		form.messageLabel.Text = message;
+		form.exception = new Exception(message);
 		form.Text = Module.Transform("協怉勧儿冧伫勍嘎劳", 8);
 		form.reportLink.Visible = true;
 		WriteLog(message);
