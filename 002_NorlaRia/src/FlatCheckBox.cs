@@ -137,7 +137,8 @@ public class FlatCheckBox: CheckBox {
 			return new Bitmap(14, 14);
 		}
 		try {
-			bitmap = new Bitmap(stream);
+			using(Bitmap source = new Bitmap(stream))
+				bitmap = new Bitmap(source);
 		} finally {
 			if(stream != null) {
 				stream.Dispose();

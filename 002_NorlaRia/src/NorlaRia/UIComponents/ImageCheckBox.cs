@@ -170,7 +170,8 @@ namespace NorlaRia.UIComponents
         {
             // If the resource is missing the stream is null and the Bitmap constructor throws.
             using (Stream stream = Assembly.GetAssembly(typeof(ImageCheckBox)).GetManifestResourceStream(IMAGES_PATH + name))
-                return new Bitmap(stream);
+            using (Bitmap source = new Bitmap(stream))
+                return new Bitmap(source);
         }
 
     }
