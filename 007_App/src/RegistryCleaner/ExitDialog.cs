@@ -12,11 +12,11 @@ namespace RegistryCleaner
         }
 
         /// <summary>
-        /// Setting Cancel on load means that closing the dialog any other way counts as cancel.
+        /// Closing the dialog any other way counts as cancel, since a modal form closed by the user returns Cancel.
         /// </summary>
         private void ExitDialog_Load(object sender, EventArgs e)
         {
-            base.DialogResult = DialogResult.Cancel;
+            base.DialogResult = DialogResult.None;
         }
 
         private void ExitLink_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
