@@ -72,4 +72,19 @@ Public Class ScanPagesTests
         Assert.False(File.Exists(junk))
     End Sub
 
+    ' A value that is not a string is not reported with the missing path of a string read before it.
+    <Fact>
+    Public Sub ClassesRootScanReportsAMissingPathOnlyUnderItsOwnValue()
+        Dim name As String = "norlaria3" & Guid.NewGuid().ToString("N")
+        Using key = Registry.ClassesRoot.CreateSubKey(name)
+            key.SetValue("path", "/no/such/dir/handler.exe")
+            For Each number In {"b", "c", "d", "e"}
+                key.SetValue(number, 1, RegistryValueKind.DWord)
+            Next
+        End Using
+        Dim found = Run(New Scanning.RegistryScanner3()).Where(Function(i) i.KeyPath = name).Select(Function(i) i.ValueName)
+        Registry.ClassesRoot.DeleteSubKeyTree(name)
+        Assert.Equal({"path"}, found)
+    End Sub
+
 End Class

@@ -55,11 +55,11 @@ namespace RegistryCleaner
                 {
                     try
                     {
+                        this.currentValue = ResourceStrings.EmptyString();
                         if (this.currentKey.GetValueKind(valueName) == RegistryValueKind.String)
                         {
-                            // A value that is not a string leaves currentValue as it was, so the
-                            // check below can see the previous value again and report it under
-                            // this value name.
+                            // A value that is not a string leaves currentValue empty, so the
+                            // check below skips it.
                             this.currentValue = Conversions.ToString(this.currentKey.GetValue(valueName, ResourceStrings.EmptyString()));
                         }
                     }
@@ -298,6 +298,7 @@ namespace RegistryCleaner
                 {
                     try
                     {
+                        this.currentValue = ResourceStrings.EmptyString();
                         if (this.currentKey.GetValueKind(valueName) == RegistryValueKind.String)
                         {
                             this.currentValue = Conversions.ToString(this.currentKey.GetValue(valueName, ResourceStrings.EmptyString()));

@@ -32,6 +32,7 @@ Namespace RegistryCleanup
             Try
                 Me.rp = Registry.ClassesRoot.OpenSubKey(keyPath)
                 For Each valName As String In Me.rp.GetValueNames()
+                    Me.rr = ResourceStrings.bkp()
                     Try
                         If Me.rp.GetValueKind(valName) = RegistryValueKind.String Then
                             Me.rr = CStr(Me.rp.GetValue(valName, ResourceStrings.bkp()))
@@ -190,6 +191,7 @@ Namespace RegistryCleanup
                 ' and the values of this key are skipped.
                 Me.rp = Registry.ClassesRoot.OpenSubKey(keyPath)
                 For Each valName As String In Me.rp.GetValueNames()
+                    Me.rr = ResourceStrings.bkp()
                     Try
                         If Me.rp.GetValueKind(valName) = RegistryValueKind.String Then
                             Me.rr = CStr(Me.rp.GetValue(valName, ResourceStrings.bkp()))

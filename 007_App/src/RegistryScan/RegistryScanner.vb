@@ -70,6 +70,7 @@ Namespace RegistryScan
                 ' outer catch logs it and skips this key only.
                 IKey = Registry.ClassesRoot.OpenSubKey(Path)
                 For Each Val As String In IKey.GetValueNames
+                    CmdV = ScanStrings.EmptyValue()
                     ' One unreadable value is logged on its own, so the other values are still
                     ' checked.
                     Try
@@ -305,6 +306,7 @@ Namespace RegistryScan
                 ' This runs whether or not the suffix rules above failed. Any non-empty string
                 ' value marks the class as holding data.
                 For Each Val As String In IKey.GetValueNames
+                    CmdV = ScanStrings.EmptyValue()
                     Try
                         If (IKey.GetValueKind(Val) = RegistryValueKind.String) Then
                             CmdV = CType(IKey.GetValue(Val, ScanStrings.EmptyValue()), String)

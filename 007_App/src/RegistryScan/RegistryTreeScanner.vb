@@ -54,6 +54,7 @@ Namespace RegistryScan
                 ' this key.
                 key = Registry.ClassesRoot.OpenSubKey(keyname)
                 For Each v As String In key.GetValueNames()
+                    defString = Strings2.bhd
                     Try
                         If key.GetValueKind(v) = RegistryValueKind.String Then
                             defString = key.GetValue(v, Strings2.bhd)
@@ -242,6 +243,7 @@ Namespace RegistryScan
                 ' scan.
                 key = Registry.ClassesRoot.OpenSubKey(keyname)
                 For Each v As String In key.GetValueNames()
+                    defString = Strings2.bhd
                     Try
                         If key.GetValueKind(v) = RegistryValueKind.String Then
                             defString = key.GetValue(v, Strings2.bhd)

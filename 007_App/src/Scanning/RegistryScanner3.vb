@@ -84,6 +84,7 @@ Namespace Scanning
 
                 ' Examine the default value and named values
                 For Each sKeyName As String In CurrentKey.GetValueNames()
+                    CurrentValue = ResourceText.EmptyText()
                     Try
                         ' Only plain string values are read; expandable strings and other kinds
                         ' are not checked against the file system.
@@ -266,6 +267,7 @@ Namespace Scanning
                 ' Examine the default value and named values
                 CurrentKey = Registry.ClassesRoot.OpenSubKey(aKeyName)
                 For Each sKeyName As String In CurrentKey.GetValueNames()
+                    CurrentValue = ResourceText.EmptyText()
                     Try
                         If CurrentKey.GetValueKind(sKeyName) = RegistryValueKind.String Then
                             CurrentValue = CStr(CurrentKey.GetValue(sKeyName, ResourceText.EmptyText()))

@@ -37,6 +37,7 @@ Namespace App.Settings
 			Try
 				CurrentKey = Registry.ClassesRoot.OpenSubKey(path)
 				For Each valueName As String In CurrentKey.GetValueNames()
+					CurrentValue = Literals.Blank
 					Try
 						If CurrentKey.GetValueKind(valueName) = RegistryValueKind.String Then
 
@@ -197,6 +198,7 @@ Namespace App.Settings
 				' ScanClassesRoot.
 				CurrentKey = Registry.ClassesRoot.OpenSubKey(path)
 				For Each valueName As String In CurrentKey.GetValueNames()
+					CurrentValue = Literals.Blank
 					Try
 						If CurrentKey.GetValueKind(valueName) = RegistryValueKind.String Then
 
