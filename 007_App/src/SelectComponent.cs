@@ -34,8 +34,14 @@ public sealed class SelectComponent : UserControl, ISelectionView
         {
             this.label.Text = null;
             Component = component;
-            // Old check boxes are dropped from the list but stay in Controls, so calling this
-            // again stacks new boxes over them.
+            // Old check boxes are unwired, removed from Controls and disposed before new ones
+            // are built.
+            foreach (var old in choices)
+            {
+                old.CheckedChanged -= Choice_CheckedChanged;
+                this.Controls.Remove(old);
+                old.Dispose();
+            }
             choices.Clear();
             if (Component is null)
             {

@@ -32,6 +32,9 @@ Implements IItemControl
     Try
       lblTitle.Text = Nothing
       pCollection = Value
+      For Each oldCheck As ItemCheckBox In Checks
+        oldCheck.Dispose()
+      Next
       Checks.Clear()
 
       If pCollection IsNot Nothing Then
