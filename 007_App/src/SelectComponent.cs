@@ -80,7 +80,7 @@ public sealed class SelectComponent : UserControl, ISelectionView
         try
         {
             needChoice = true;
-            ((DefragMode)((Control)sender).Tag).a(true);
+            ((DefragMode)((Control)sender).Tag).a(((ModeCheckBox)sender).Checked);
             GetSelected();
         }
         catch (Exception ex)

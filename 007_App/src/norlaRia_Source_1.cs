@@ -26,8 +26,14 @@ public sealed class OptionSelectPanel : UserControl, IOptionSelectView
                         captionLabel.Text = null;
 
                         source = selectionSource;
-                        // Only the list is cleared; buttons from an earlier source stay in
-                        // Controls, so a second call adds a new column on top of the old one.
+                        // Buttons from an earlier source are unhooked and removed from Controls
+                        // before the list is cleared.
+                        foreach (OptionRadioButton oldButton in radioButtons)
+                        {
+                                oldButton.CheckedChanged -= exRadioButton_CheckedChanged;
+                                Controls.Remove(oldButton);
+                                oldButton.Dispose();
+                        }
                         radioButtons.Clear();
 
                         // A null source leaves an empty panel with a blank caption and keeps the
@@ -73,7 +79,7 @@ public sealed class OptionSelectPanel : UserControl, IOptionSelectView
                 try
                 {
                         isChanged = true;
-                        ((DefragOption)((Control)sender).Tag).SetSelectedVal(true);
+                        ((DefragOption)((Control)sender).Tag).SetSelectedVal(((OptionRadioButton)sender).Checked);
 
                         // The return value is dropped here, so this only refreshes captions;
                         // selectedOption keeps the value found in SetSource.

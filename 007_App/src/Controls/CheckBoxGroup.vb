@@ -70,7 +70,7 @@ Implements IItemControl
       pControlWasChanged = True
 
       ' The control is marked as changed even if this write fails.
-      DirectCast(DirectCast(sender, Control).Tag, OptionBase).Value = True
+      DirectCast(DirectCast(sender, Control).Tag, OptionBase).Value = DirectCast(sender, ItemCheckBox).Checked
       GetCheckBoxEnabled()
     Catch ex As Exception
       ErrorReporter.WriteLog(ex)
