@@ -24,7 +24,11 @@ namespace HDDLib
 		// Methods
 		private unsafe void DeleteMonitor()
 		{
-			HDDLib.Module1.delete(this.monitor);
+			if (this.monitor != null)
+			{
+				HDDLib.Module1.delete(this.monitor);
+				this.monitor = null;
+			}
 		}
 
 		// Properties
