@@ -28,7 +28,7 @@ namespace App.Maintenance
         {
             try
             {
-                pcounter = new System.Diagnostics.PerformanceCounter("Power Meter", "Active Power", "_Total", true);
+                pcounter = new System.Diagnostics.PerformanceCounter("Processor", "% Idle Time", "_Total", true);
             }
             catch
             {
