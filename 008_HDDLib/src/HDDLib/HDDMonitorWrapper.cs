@@ -37,19 +37,9 @@ namespace HDDLib
 			[return: MarshalAs(UnmanagedType.U1)]
 			get
 			{
-				int i;
 				// The first int of the native monitor holds the unit flag, where 1 means
 				// Fahrenheit.
-				if (*(((int*) this.Monitor)) == 1)
-				{
-					i = 1;
-				}
-				else
-				{
-					i = 0;
-				}
-				bool flag = Convert.ToBoolean((int) i);
-				return flag;
+				return *(((int*) this.Monitor)) == 1;
 			}
 			[param: MarshalAs(UnmanagedType.U1)]
 			set
@@ -72,8 +62,7 @@ namespace HDDLib
 			get
 			{
 				// Reads an unaligned float at byte offset 9 of the native monitor.
-				float f = *(((float*) (((byte*) this.Monitor) + 9)));
-				return f;
+				return *(((float*) (((byte*) this.Monitor) + 9)));
 			}
 		}
 
@@ -81,8 +70,7 @@ namespace HDDLib
 		{
 			get
 			{
-				float f = *(((float*) (((byte*) this.Monitor) + 13)));
-				return f;
+				return *(((float*) (((byte*) this.Monitor) + 13)));
 			}
 		}
 
@@ -105,22 +93,18 @@ namespace HDDLib
 		[return: MarshalAs(UnmanagedType.U1)]
 		public unsafe bool SupportsSmart(int hdd)
 		{
-			bool result = Module1.mp(this.Monitor, (int) hdd);
-			return result;
+			return Module1.mp(this.Monitor, hdd);
 		}
 
 		public unsafe string HddName
 		{
 			get
 			{
-				string s = null;
-				s = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x101)));
-				string str2;
+				string s = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x101)));
 				// Keeps only the text after the first tab; with no tab, IndexOf gives -1 and the
 				// whole string is kept.
 				int index = s.IndexOf("\t") + 1;
-				str2 = s.Substring(index);
-				return str2;
+				return s.Substring(index);
 			}
 		}
 
@@ -128,8 +112,7 @@ namespace HDDLib
 		{
 			get
 			{
-				string str = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x109)));
-				return str;
+				return new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x109)));
 			}
 		}
 
@@ -137,8 +120,7 @@ namespace HDDLib
 		{
 			get
 			{
-				int i = *(((int*) (((byte*) this.Monitor) + 0x10d)));
-				return i;
+				return *(((int*) (((byte*) this.Monitor) + 0x10d)));
 			}
 		}
 
@@ -146,8 +128,7 @@ namespace HDDLib
 		{
 			get
 			{
-				string s = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x111)));
-				return s;
+				return new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x111)));
 			}
 		}
 
@@ -155,8 +136,7 @@ namespace HDDLib
 		{
 			get
 			{
-				string str = new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x115))).Trim();
-				return str;
+				return new string(Module1.mv((ATL.aj*) (((byte*) this.Monitor) + 0x115))).Trim();
 			}
 		}
 
@@ -164,8 +144,7 @@ namespace HDDLib
 		{
 			get
 			{
-				int i = *(((int*) (((byte*) this.Monitor) + 0x105)));
-				return i;
+				return *(((int*) (((byte*) this.Monitor) + 0x105)));
 			}
 		}
 
@@ -173,19 +152,16 @@ namespace HDDLib
 		{
 			get
 			{
+				List<sbyte> list = new List<sbyte>();
 				int index = 0;
-				List<sbyte> list = null;
-				list = new List<sbyte>();
-				index = 0;
 				// Letters are read byte by byte from offset 0x11 until the first zero byte, so an
 				// empty list means no letters are recorded.
 				while (*((sbyte*) (((byte*) this.Monitor) + 0x11 + index)) != '\0')
 				{
-					list.Add((sbyte) *((sbyte*) (((byte*) this.Monitor) + 0x11 + index)));
+					list.Add(*((sbyte*) (((byte*) this.Monitor) + 0x11 + index)));
 					index++;
 				}
-				List<sbyte> list2 = list;
-				return list2;
+				return list;
 			}
 		}
 
@@ -193,8 +169,7 @@ namespace HDDLib
 		{
 			get
 			{
-				HDDLib.HDDMonitor* hddPtr = (HDDLib.HDDMonitor*) this.monitor;
-				return hddPtr;
+				return (HDDLib.HDDMonitor*) this.monitor;
 			}
 		}
 
