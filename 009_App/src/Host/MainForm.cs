@@ -34,7 +34,7 @@ namespace App.Host
             // MainForm
             // 
             this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
-            this.Text = (string)EncodedStrings.GetStringAt770();
+            this.Text = EncodedStrings.GetStringAt770();
         }
     }
 }

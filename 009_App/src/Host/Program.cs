@@ -25,7 +25,7 @@ namespace App.Host
                 #region Skins
                 DevExpress.Skins.SkinManager.EnableFormSkinsIfNotVista();
                 #endregion
-                Logger.WriteLine((string)EncodedStrings.GetStringAt568());
+                Logger.WriteLine(EncodedStrings.GetStringAt568());
 
                 // We try to initialize our scanner
                 bool bInitializationFailed = false;
@@ -39,7 +39,7 @@ namespace App.Host
                 {
                     bInitializationFailed = true;
                     Logger.HandleException(initException, false);
-                    Logger.WriteLine((string)EncodedStrings.GetStringAt202());
+                    Logger.WriteLine(EncodedStrings.GetStringAt202());
                 }
 
                 if (!bInitializationFailed)
@@ -57,7 +57,7 @@ namespace App.Host
                     {
                         // Application pData could NOT be created. Eeeek :( 
                         // We tried our best but we must not continue...
-                        Logger.ShowError(String.Format((string)EncodedStrings.GetStringAt1836(), AppInfo.DataFolder));
+                        Logger.ShowError(String.Format(EncodedStrings.GetStringAt1836(), AppInfo.DataFolder));
                         return;
                     }
 
@@ -68,7 +68,7 @@ namespace App.Host
 
                     // Auto-run is only set while this flag is true; the tray controller clears the
                     // same flag after the first showing.
-                    if (CSettingsHelper.GetBoolSetting((string)EncodedStrings.GetStringAt646(), true))
+                    if (CSettingsHelper.GetBoolSetting(EncodedStrings.GetStringAt646(), true))
                     {
                         RegistryManager.SetAutoRun(true);
                     }
@@ -97,7 +97,7 @@ namespace App.Host
                     WindowManager.CloseAll();
                     // Lets messages from the closed windows be handled before the last log line.
                     System.Windows.Forms.Application.DoEvents();
-                    Logger.WriteLine((string)EncodedStrings.GetStringAt142());
+                    Logger.WriteLine(EncodedStrings.GetStringAt142());
                 }
             }
             catch (ApplicationException appException)
@@ -112,7 +112,7 @@ namespace App.Host
 
         static void Runner_ExceptionEvent(object sender, ExceptionEventArgs e)
         {
-            Logger.HandleException((string)EncodedStrings.GetStringAt2922(), e.GetException());
+            Logger.HandleException(EncodedStrings.GetStringAt2922(), e.GetException());
         }
 
         static void RestoreMainWindow(object sender, EventArgs e)

@@ -17,7 +17,7 @@ namespace App.Host
         /// </summary>
         public TrayController(ProcessMonitorTask processMonitorTask, CpuMonitorTask cpuMonitorTask)
         {
-            Image icon = ResourceLoader.GetImage((string)EncodedStrings.GetStringAt1386());
+            Image icon = ResourceLoader.GetImage(EncodedStrings.GetStringAt1386());
             trayIcon = new TrayIcon(CreateSystemTrayContextMenu(), icon);
             trayIcon.AddMouseClick(new MouseEventHandler(TrayIcon_MouseClick));
             trayIcon.AddMouseMove(new MouseEventHandler(TrayIcon_MouseMove));
@@ -89,21 +89,21 @@ namespace App.Host
                 if (GlobalStats.PendingCount > 0)
                 {
                     // The stored unit defaults to 1 when the setting is absent.
-                    TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting((string)EncodedStrings.GetStringAt1226(), 1);
+                    TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting(EncodedStrings.GetStringAt1226(), 1);
                     string periodText = string.Concat(TimeUnitHelper.Convert(unit, GlobalStats.HighestTemperature), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
                     trayIcon.SetText(string.Format(
-                        (string)EncodedStrings.GetStringAt464(),
+                        EncodedStrings.GetStringAt464(),
                         periodText,
                         GlobalStats.LowestHealth,
                         GlobalStats.LowestLife,
-                        Microsoft.VisualBasic.Strings.Format(cpuMonitor.CpuLoad, (string)EncodedStrings.GetStringAt2434())));
+                        Microsoft.VisualBasic.Strings.Format(cpuMonitor.CpuLoad, EncodedStrings.GetStringAt2434())));
                 }
-                else if (CSettingsHelper.GetBoolSetting((string)EncodedStrings.GetStringAt2300(), true))
+                else if (CSettingsHelper.GetBoolSetting(EncodedStrings.GetStringAt2300(), true))
                 {
                     trayIcon.SetText(string.Format(
-                        (string)EncodedStrings.GetStringAt1742(),
+                        EncodedStrings.GetStringAt1742(),
                         AppInfo.StatusText,
-                        Microsoft.VisualBasic.Strings.Format(cpuMonitor.CpuLoad, (string)EncodedStrings.GetStringAt2434())));
+                        Microsoft.VisualBasic.Strings.Format(cpuMonitor.CpuLoad, EncodedStrings.GetStringAt2434())));
                 }
                 else
                 {
@@ -144,9 +144,9 @@ namespace App.Host
             progressForm.Location = new Point(left, top);
 
             // Shown visibly only the first time; the flag is then stored as false.
-            if (CSettingsHelper.GetBoolSetting((string)EncodedStrings.GetStringAt646(), true))
+            if (CSettingsHelper.GetBoolSetting(EncodedStrings.GetStringAt646(), true))
             {
-                CSettingsHelper.SetSetting((string)EncodedStrings.GetStringAt646(), false.ToString());
+                CSettingsHelper.SetSetting(EncodedStrings.GetStringAt646(), false.ToString());
                 progressForm.ShowForm();
             }
         }
@@ -154,7 +154,7 @@ namespace App.Host
         static ContextMenuStrip CreateSystemTrayContextMenu()
         {
             ContextMenuStrip systemTrayContextMenu = new ContextMenuStrip();
-            systemTrayContextMenu.Items.Add(new ToolStripMenuItem((string)EncodedStrings.GetStringAt1630(), null, new EventHandler(DisableDetailsMenuItem_Click)));
+            systemTrayContextMenu.Items.Add(new ToolStripMenuItem(EncodedStrings.GetStringAt1630(), null, new EventHandler(DisableDetailsMenuItem_Click)));
             systemTrayContextMenu.Items.AddRange(EventHub.GetMenuItems());
             return systemTrayContextMenu;
         }
@@ -164,7 +164,7 @@ namespace App.Host
         /// </summary>
         static void DisableDetailsMenuItem_Click(object sender, EventArgs e)
         {
-            CSettingsHelper.SetSetting((string)EncodedStrings.GetStringAt2300(), false.ToString());
+            CSettingsHelper.SetSetting(EncodedStrings.GetStringAt2300(), false.ToString());
             TaskScheduler.GetInstance().Post(new TaskNotice(TaskState.SettingsChanged));
         }
 

@@ -19,7 +19,7 @@ namespace App.Maintenance
         {
             get
             {
-                return (string)EncodedStrings.GetStringAt590();
+                return EncodedStrings.GetStringAt590();
             }
         }
 
@@ -27,7 +27,7 @@ namespace App.Maintenance
         {
             get
             {
-                return CSettingsHelper.GetIntSetting(string.Concat(Name, (string)EncodedStrings.GetStringAt3482()), 3600);
+                return CSettingsHelper.GetIntSetting(string.Concat(Name, EncodedStrings.GetStringAt3482()), 3600);
             }
         }
 
@@ -37,7 +37,7 @@ namespace App.Maintenance
         /// </summary>
         public void ExecuteTask()
         {
-            if (!ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt3062()))
+            if (!ConfigReader.IsEnabled(EncodedStrings.GetStringAt3062()))
             {
                 return;
             }
@@ -50,7 +50,7 @@ namespace App.Maintenance
                 return;
             }
 
-            Logger.WriteLine((string)EncodedStrings.GetStringAt2238());
+            Logger.WriteLine(EncodedStrings.GetStringAt2238());
             m_bRunning = true;
 
             // Handlers are attached per run and detached at the end so repeated runs do not stack
@@ -82,7 +82,7 @@ namespace App.Maintenance
                     UpdateProgress(ScanEngine.GetInstance().GetProgress());
                     System.Threading.Thread.Sleep(1000);
                 }
-                Logger.WriteLine((string)EncodedStrings.GetStringAt1004());
+                Logger.WriteLine(EncodedStrings.GetStringAt1004());
             }
             // With no drive due no scan clears the flag; left set, it would skip every later run.
             m_bRunning = false;
@@ -96,7 +96,7 @@ namespace App.Maintenance
         /// <summary>The setting that holds a drive's last surface-scan date.</summary>
         static string LastCheckSetting(char driveLetter)
         {
-            return string.Concat((string)EncodedStrings.GetStringAt1424(), driveLetter.ToString().ToUpper(), (string)EncodedStrings.GetStringAt1356());
+            return string.Concat(EncodedStrings.GetStringAt1424(), driveLetter.ToString().ToUpper(), EncodedStrings.GetStringAt1356());
         }
 
         void ScanEngine_DriveFinished(object sender, ScanEventArgs e)
@@ -109,19 +109,19 @@ namespace App.Maintenance
             CSettingsHelper.SetSetting(LastCheckSetting(e.Request.DriveName[0]), DateTime.Now.ToString("o"));
             // A warning is kept per drive while its bad-sector count exceeds the configured limit;
             // otherwise that drive's warning is removed.
-            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt3062())
-                && drive.GetBadSectorCount() > ConfigReader.GetValue((string)EncodedStrings.GetStringAt3062()))
+            if (ConfigReader.IsEnabled(EncodedStrings.GetStringAt3062())
+                && drive.GetBadSectorCount() > ConfigReader.GetValue(EncodedStrings.GetStringAt3062()))
             {
                 Notifier.Show(new Notification(
-                    string.Concat(drive.GetName(), (string)EncodedStrings.GetStringAt26()),
+                    string.Concat(drive.GetName(), EncodedStrings.GetStringAt26()),
                     NotificationKind.Warning,
-                    (string)EncodedStrings.GetStringAt3000(),
-                    string.Format((string)EncodedStrings.GetStringAt2332(), drive.GetName(), drive.GetBadSectorCount()),
-                    (string)EncodedStrings.GetStringAt968(),
+                    EncodedStrings.GetStringAt3000(),
+                    string.Format(EncodedStrings.GetStringAt2332(), drive.GetName(), drive.GetBadSectorCount()),
+                    EncodedStrings.GetStringAt968(),
                     new MethodInvoker(ShowDriveDetails)));
                 return;
             }
-            Notifier.Remove(string.Concat(drive.GetName(), (string)EncodedStrings.GetStringAt26()));
+            Notifier.Remove(string.Concat(drive.GetName(), EncodedStrings.GetStringAt26()));
         }
 
         void ShowDriveDetails()
@@ -168,7 +168,7 @@ namespace App.Maintenance
                     DriveInfoEntry drive = DriveInfoEntry.FromLetter(driveName[0]);
                     drive.SetStagePercent(stagePercent);
                     drive.SetProgressPercent(percent);
-                    Logger.WriteLine(string.Format((string)EncodedStrings.GetStringAt322(), percent, stagePercent), true);
+                    Logger.WriteLine(string.Format(EncodedStrings.GetStringAt322(), percent, stagePercent), true);
                 }
             }
         }

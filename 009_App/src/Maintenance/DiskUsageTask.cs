@@ -92,11 +92,11 @@ namespace App.Maintenance
 
                 if (sizeTotal >= ConfigReader.GetValue("GUI.OldBackupSum.LimitMB"))
                 {
-                    Notifier.Show(new Notification((string)EncodedStrings.GetStringAt156(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2970(), String.Format((string)EncodedStrings.GetStringAt2478(), sizeTotal), (string)EncodedStrings.GetStringAt2882(), new MethodInvoker(OpenSettings)));
+                    Notifier.Show(new Notification(EncodedStrings.GetStringAt156(), NotificationKind.Info, EncodedStrings.GetStringAt2970(), String.Format(EncodedStrings.GetStringAt2478(), sizeTotal), EncodedStrings.GetStringAt2882(), new MethodInvoker(OpenSettings)));
                 }
                 else
                 {
-                    Notifier.Remove((string)EncodedStrings.GetStringAt156());
+                    Notifier.Remove(EncodedStrings.GetStringAt156());
                 }
 
                 TaskScheduler.GetInstance().Post(new TaskNotice(TaskState.DiskUsage));
@@ -110,7 +110,7 @@ namespace App.Maintenance
         {
             try
             {
-                if (!RootDir.Exists) return ((long)0);
+                if (!RootDir.Exists) return 0;
 
                 long size = 0;
 
@@ -133,7 +133,7 @@ namespace App.Maintenance
                 Logger.HandleException(e, false);
             }
 
-            return (0);
+            return 0;
         }
 
         static void OpenSettings()

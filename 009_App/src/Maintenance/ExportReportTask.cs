@@ -21,7 +21,7 @@ namespace App.Maintenance
             // under.
             if (AppState.IsActivated())
             {
-                Notifier.Remove((string)EncodedStrings.GetStringAt2192());
+                Notifier.Remove(EncodedStrings.GetStringAt2192());
             }
         }
 
@@ -29,7 +29,7 @@ namespace App.Maintenance
         {
             get
             {
-                return (string)EncodedStrings.GetStringAt1680();
+                return EncodedStrings.GetStringAt1680();
             }
         }
 
@@ -54,11 +54,11 @@ namespace App.Maintenance
             if (!AppState.IsExpired() && AppState.Mode == ActivationMode.Notify)
             {
                 Notifier.Show(new Notification(
-                    (string)EncodedStrings.GetStringAt2192(),
+                    EncodedStrings.GetStringAt2192(),
                     NotificationKind.Info,
-                    (string)EncodedStrings.GetStringAt1376(),
+                    EncodedStrings.GetStringAt1376(),
                     string.Concat(EncodedStrings.GetStringAt1258(), AppState.GetRemainingDays(), EncodedStrings.GetStringAt780()),
-                    (string)EncodedStrings.GetStringAt10(),
+                    EncodedStrings.GetStringAt10(),
                     new MethodInvoker(ShowAboutDialog),
                     false));
                 return;
@@ -68,7 +68,7 @@ namespace App.Maintenance
             // answers Yes and the activation is accepted.
             EventHub.ShowMainForm();
 
-            if (Logger.AskQuestion((string)EncodedStrings.GetStringAt3330(), EventHub.GetMainForm()) == DialogResult.Yes
+            if (Logger.AskQuestion(EncodedStrings.GetStringAt3330(), EventHub.GetMainForm()) == DialogResult.Yes
                 && Activate())
             {
                 return;

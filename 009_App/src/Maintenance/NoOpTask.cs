@@ -11,7 +11,7 @@ namespace App.Maintenance
         {
             get
             {
-                return (string)EncodedStrings.GetStringAt1610();
+                return EncodedStrings.GetStringAt1610();
             }
         }
 

@@ -88,7 +88,7 @@ namespace App.Maintenance
                     string SerialNumber = availableHDs.SerialNumber;
                     if (availableHDs.SupportsSmart(c))
                     {
-                        int Life = CSettingsHelper.GetIntSetting(availableHDs.HddName + (string)EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
+                        int Life = CSettingsHelper.GetIntSetting(availableHDs.HddName + EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
                         activeHDsCount++;
                         int _Type = availableHDs.WorkTime;
                         int _Temperature = availableHDs.TemperatureCelsius;
@@ -170,7 +170,7 @@ namespace App.Maintenance
 
         static void UpdateEntryAge(ProcessInfo node)
         {
-            if (node.aY().Contains((string)EncodedStrings.GetStringAt62()) || node.aY().Contains((string)EncodedStrings.GetStringAt0()))
+            if (node.aY().Contains(EncodedStrings.GetStringAt62()) || node.aY().Contains(EncodedStrings.GetStringAt0()))
             {
                 node.__naaf57ee8c549ef3df8a07abf = node.__naaf57ee8c549ef3df8a07abf / 60;
             }
@@ -184,43 +184,43 @@ namespace App.Maintenance
         {
             if (activeHDsCount == 0)
             {
-                Notifier.Show(new Notification((string)EncodedStrings.GetStringAt3442(), NotificationKind.Info, (string)EncodedStrings.GetStringAt2696(), string.Format((string)EncodedStrings.GetStringAt1958(), new object[0])));
+                Notifier.Show(new Notification(EncodedStrings.GetStringAt3442(), NotificationKind.Info, EncodedStrings.GetStringAt2696(), string.Format(EncodedStrings.GetStringAt1958(), new object[0])));
             }
             else
             {
-                Notifier.Remove((string)EncodedStrings.GetStringAt3442());
+                Notifier.Remove(EncodedStrings.GetStringAt3442());
             }
         }
 
         static void RunChecks(ProcessInfo node)
         {
-            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt700()) && node.__nf704f817e6e537247204989c < ConfigReader.GetValue((string)EncodedStrings.GetStringAt700()))
+            if (ConfigReader.IsEnabled(EncodedStrings.GetStringAt700()) && node.__nf704f817e6e537247204989c < ConfigReader.GetValue(EncodedStrings.GetStringAt700()))
             {
-                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt108(), string.Format((string)EncodedStrings.GetStringAt3110(), node.__nffd560d182369b08a8b3ed35, (int)node.__nf704f817e6e537247204989c), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt412(), NotificationKind.Warning, EncodedStrings.GetStringAt108(), string.Format(EncodedStrings.GetStringAt3110(), node.__nffd560d182369b08a8b3ed35, (int)node.__nf704f817e6e537247204989c), EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
             {
-                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt412());
+                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt412());
             }
 
-            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt1302()) && node.__na63266a0f924b8eb2b433776 > ConfigReader.GetValue((string)EncodedStrings.GetStringAt1302()))
+            if (ConfigReader.IsEnabled(EncodedStrings.GetStringAt1302()) && node.__na63266a0f924b8eb2b433776 > ConfigReader.GetValue(EncodedStrings.GetStringAt1302()))
             {
-                TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting((string)EncodedStrings.GetStringAt1226(), 1);
+                TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting(EncodedStrings.GetStringAt1226(), 1);
                 string temperature = string.Concat(TimeUnitHelper.Convert(unit, (double)node.__na63266a0f924b8eb2b433776), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
-                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt430(), string.Format((string)EncodedStrings.GetStringAt3242(), node.__nffd560d182369b08a8b3ed35, temperature), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt682(), NotificationKind.Warning, EncodedStrings.GetStringAt430(), string.Format(EncodedStrings.GetStringAt3242(), node.__nffd560d182369b08a8b3ed35, temperature), EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
             {
-                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
+                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt682());
             }
 
-            if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt1708()) && node.__n6e0a3739682be074f93c7a26 < ConfigReader.GetValue((string)EncodedStrings.GetStringAt1708()))
+            if (ConfigReader.IsEnabled(EncodedStrings.GetStringAt1708()) && node.__n6e0a3739682be074f93c7a26 < ConfigReader.GetValue(EncodedStrings.GetStringAt1708()))
             {
-                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt1332(), string.Format((string)EncodedStrings.GetStringAt886(), node.__nffd560d182369b08a8b3ed35, (int)node.__n6e0a3739682be074f93c7a26), (string)EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
+                Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt1552(), NotificationKind.Warning, EncodedStrings.GetStringAt1332(), string.Format(EncodedStrings.GetStringAt886(), node.__nffd560d182369b08a8b3ed35, (int)node.__n6e0a3739682be074f93c7a26), EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
             {
-                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt1552());
+                Notifier.Remove(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt1552());
             }
         }
 
@@ -244,13 +244,13 @@ namespace App.Maintenance
             }
             foreach (DriveInfoEntry drive in drives)
             {
-                if (ConfigReader.IsEnabled((string)EncodedStrings.GetStringAt3202()) && drive.__n710a07506a1d869d3d9515cd() < ConfigReader.GetValue((string)EncodedStrings.GetStringAt3202()))
+                if (ConfigReader.IsEnabled(EncodedStrings.GetStringAt3202()) && drive.__n710a07506a1d869d3d9515cd() < ConfigReader.GetValue(EncodedStrings.GetStringAt3202()))
                 {
-                    Notifier.Show(new Notification(drive.GetName() + (string)EncodedStrings.GetStringAt2068(), NotificationKind.Warning, (string)EncodedStrings.GetStringAt2036(), string.Format((string)EncodedStrings.GetStringAt1454(), drive.GetName(), drive.__n3f975b265c44ff3e771cf359()), (string)EncodedStrings.GetStringAt72(), new MethodInvoker(OpenSettings)));
+                    Notifier.Show(new Notification(drive.GetName() + EncodedStrings.GetStringAt2068(), NotificationKind.Warning, EncodedStrings.GetStringAt2036(), string.Format(EncodedStrings.GetStringAt1454(), drive.GetName(), drive.__n3f975b265c44ff3e771cf359()), EncodedStrings.GetStringAt72(), new MethodInvoker(OpenSettings)));
                 }
                 else
                 {
-                    Notifier.Remove(drive.GetName() + (string)EncodedStrings.GetStringAt2068());
+                    Notifier.Remove(drive.GetName() + EncodedStrings.GetStringAt2068());
                 }
             }
         }
@@ -302,7 +302,7 @@ namespace App.Maintenance
             if (curNode == null) return;
             if (e.__nffd560d182369b08a8b3ed35 == TaskState.TempHi)
             {
-                Notifier.Remove(curNode.__nffd560d182369b08a8b3ed35 + (string)EncodedStrings.GetStringAt682());
+                Notifier.Remove(curNode.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt682());
             }
             RunChecks(curNode);
         }

@@ -12,7 +12,7 @@ namespace App.Maintenance
         {
             get
             {
-                return (string)EncodedStrings.GetStringAt2764();
+                return EncodedStrings.GetStringAt2764();
             }
         }
 
