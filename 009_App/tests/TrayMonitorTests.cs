@@ -34,7 +34,7 @@ public class TrayMonitorTests
         runner.Start();
         // The first log line sets up the program's folders and may take a moment; then it runs every 0.1 s.
         Assert.True(SpinWait.SpinUntil(() => task.Runs >= 3, 10000));
-        runner.Stop2();
+        runner.Stop();
         int runs = task.Runs;
         Thread.Sleep(300);
         Assert.Equal(runs, task.Runs);

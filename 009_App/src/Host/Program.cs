@@ -90,7 +90,7 @@ namespace App.Host
                     Application.Run();
                     // The runner stops before settings are saved so no task writes to them during
                     // the save.
-                    runner.Stop2();
+                    runner.Stop();
                     // Save settings before ending application
                     SettingsStore.Save();
                     // Cleanup as torn down the application

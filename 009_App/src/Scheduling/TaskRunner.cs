@@ -39,7 +39,7 @@ namespace App.Scheduling
         /// <summary>
         /// Ends the schedule, then stops the stoppable tasks and cancels the running ones.
         /// </summary>
-        public void Stop2()
+        public void Stop()
         {
             m_Running = false;
             if (m_Thread != null)
