@@ -61,7 +61,7 @@ namespace App
             m_List.Items.Clear();
             foreach (ProcessInfo disk in Processes ?? new ProcessInfo[0])
             {
-                m_List.Items.Add(new ListViewItem(new string[] { disk.aY(), disk.__n2f74d62c5e51079f4e0db990, disk.__na63266a0f924b8eb2b433776.ToString(), disk.__n6e0a3739682be074f93c7a26.ToString() }));
+                m_List.Items.Add(new ListViewItem(new string[] { disk.GetModel(), disk.__n2f74d62c5e51079f4e0db990, disk.__na63266a0f924b8eb2b433776.ToString(), disk.__n6e0a3739682be074f93c7a26.ToString() }));
             }
             foreach (Notification notification in Notifier.GetAll())
             {
@@ -130,7 +130,7 @@ namespace App
         }
 
         /// <summary>Shows the status window with the named disk selected.</summary>
-        public static void mY(string name)
+        public static void ShowDisk(string name)
         {
             Ui(delegate
             {

@@ -7,7 +7,7 @@ namespace App
     /// <summary>
     /// One polled disk: model, serial, active flag, work time, temperature, notices, the two
     /// health readings, its S.M.A.R.T. attributes, problem codes (drive letters), time of the
-    /// reading and device key; <see cref="a1"/> holds the volumes on it.
+    /// reading and device key; <see cref="GetVolumes"/> holds the volumes on it.
     /// </summary>
     public class ProcessInfo
     {
@@ -42,12 +42,12 @@ namespace App
         }
 
         /// <summary>The model name.</summary>
-        public string aY()
+        public string GetModel()
         {
             return __nffd560d182369b08a8b3ed35;
         }
 
-        public List<DriveInfoEntry> a1()
+        public List<DriveInfoEntry> GetVolumes()
         {
             return m_Drives;
         }

@@ -170,7 +170,7 @@ namespace App.Maintenance
 
         static void UpdateEntryAge(ProcessInfo node)
         {
-            if (node.aY().Contains(EncodedStrings.GetStringAt62()) || node.aY().Contains(EncodedStrings.GetStringAt0()))
+            if (node.GetModel().Contains(EncodedStrings.GetStringAt62()) || node.GetModel().Contains(EncodedStrings.GetStringAt0()))
             {
                 node.__naaf57ee8c549ef3df8a07abf = node.__naaf57ee8c549ef3df8a07abf / 60;
             }
@@ -227,19 +227,19 @@ namespace App.Maintenance
         static void OpenEntry(object[] args)
         {
             string name = (string)args[0];
-            EventHub.mY(name);
+            EventHub.ShowDisk(name);
         }
 
         static void ScanMatches(ProcessInfo node)
         {
             DriveInfoEntry[] drives = DriveInfoEntry.GetAll();
-            node.a1().Clear();
+            node.GetVolumes().Clear();
             foreach (char code in node.__n2ca9c93bf343008cf37f13a5)
             {
                 foreach (DriveInfoEntry drive in drives)
                 {
                     if (drive.GetName()[0] == code)
-                        node.a1().Add(drive);
+                        node.GetVolumes().Add(drive);
                 }
             }
             foreach (DriveInfoEntry drive in drives)
