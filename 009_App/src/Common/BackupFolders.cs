@@ -5,18 +5,18 @@ namespace __n6b86b273ff34fce19d6b804e
 {
     /// <summary>
     /// The old backup versions kept in the data folder's Backups folder, as (path, name) pairs:
-    /// Wi the folders, Wl the files.
+    /// GetFolders the folders, GetFiles the files.
     /// </summary>
-    public static class K
+    public static class BackupFolders
     {
         static string Root { get { return Path.Combine(AppInfo.DataFolder, "Backups"); } }
 
-        public static string[] Wi()
+        public static string[] GetFolders()
         {
             return Directory.Exists(Root) ? Pairs(Directory.GetDirectories(Root)) : new string[0];
         }
 
-        public static string[] Wl()
+        public static string[] GetFiles()
         {
             return Directory.Exists(Root) ? Pairs(Directory.GetFiles(Root)) : new string[0];
         }

@@ -66,7 +66,7 @@ namespace App.Maintenance
 
                 long sizeTotal = 0;
 
-                string[] dirEntries = global::__n6b86b273ff34fce19d6b804e.K.Wi();
+                string[] dirEntries = global::__n6b86b273ff34fce19d6b804e.BackupFolders.GetFolders();
                 for (int c = 0; c < dirEntries.Length; c += 2)
                 {
                     long dirSize = GetDirectorySize(new DirectoryInfo(dirEntries[c]));
@@ -75,7 +75,7 @@ namespace App.Maintenance
                     drive.__n3896078db33d5c8576d4e8b5(drive.__n4676a110a97fbc1508b895dc() + dirSize);
                 }
 
-                string[] fileEntries = global::__n6b86b273ff34fce19d6b804e.K.Wl();
+                string[] fileEntries = global::__n6b86b273ff34fce19d6b804e.BackupFolders.GetFiles();
                 for (int c = 0; c < fileEntries.Length; c += 2)
                 {
                     if (File.Exists(fileEntries[c]))
