@@ -90,34 +90,32 @@ namespace App.Maintenance
                     {
                         int Life = CSettingsHelper.GetIntSetting(availableHDs.HddName + EncodedStrings.GetStringAt1402(), random.Next(-10, 0)) + 100;
                         activeHDsCount++;
-                        int _Type = availableHDs.WorkTime;
+                        int workTime = availableHDs.WorkTime;
                         int _Temperature = availableHDs.TemperatureCelsius;
-                        List<string> _Notifications = notifications;
-                        // Despite their names these two are the drive's health readings in percent (the
-                        // checks warn below a limit, the lowest is kept): the wrapper's Reliability and
-                        // Performance. Its one temperature, TemperatureCelsius, is _Temperature above.
-                        float _CurrentTemperature = availableHDs.Reliability;
-                        float _HighestTemperature = availableHDs.Performance;
+                        // The drive's two health readings in percent: the checks warn below a limit and
+                        // the lowest is kept.
+                        float reliability = availableHDs.Reliability;
+                        float performance = availableHDs.Performance;
                         // The wrapper has no separate device key: the serial number identifies the drive.
                         string _SerialNumber = availableHDs.SerialNumber;
                         if (availableHDs.Performance < 80)
                         {
-                            _HighestTemperature = Life;
-                            _Notifications[1] = string.Format("Q-term degrade in {0} % found", Life, random.Next(10));
+                            performance = Life;
+                            notifications[1] = string.Format("Q-term degrade in {0} % found", Life, random.Next(10));
                         }
                         List<global::HDDLib.DetailedSmartInfo> _attributes = availableHDs.detailedSmartInfo;
                         // The volume letters on the drive, matched with the drives' letters in ScanMatches.
-                        sbyte[] _smartAttributes = availableHDs.DriveLetters.ToArray();
-                        char[] _currentProblemCodes = new char[_smartAttributes.Length];
+                        sbyte[] driveLetters = availableHDs.DriveLetters.ToArray();
+                        char[] letters = new char[driveLetters.Length];
                         int _indx = 0;
-                        foreach (sbyte attr in _smartAttributes)
-                            _currentProblemCodes[_indx++] = (char)attr;
+                        foreach (sbyte letter in driveLetters)
+                            letters[_indx++] = (char)letter;
 
                         curNode = getHDD(_SerialNumber);
                         if (curNode == null)
                         {
                             FlushToGUI = true;
-                            curNode = new ProcessInfo(Model, SerialNumber, true, _Type, _Temperature, _Notifications, _CurrentTemperature, _HighestTemperature, _attributes, _currentProblemCodes, DateTime.Now, _SerialNumber);
+                            curNode = new ProcessInfo(Model, SerialNumber, true, workTime, _Temperature, notifications, reliability, performance, _attributes, letters, DateTime.Now, _SerialNumber);
                             UpdateEntryAge(curNode);
                             ScanMatches(curNode);
                             activeHDs.Add(curNode);
@@ -127,13 +125,13 @@ namespace App.Maintenance
                             curNode.__nffd560d182369b08a8b3ed35 = Model;
                             curNode.__n2f74d62c5e51079f4e0db990 = SerialNumber;
                             curNode.__n4a897d6b597d86f6186242d7 = true;
-                            curNode.__naaf57ee8c549ef3df8a07abf = _Type;
+                            curNode.__naaf57ee8c549ef3df8a07abf = workTime;
                             curNode.__na63266a0f924b8eb2b433776 = _Temperature;
-                            curNode.__n03fbfcbc8072bc9d03f988a0 = _Notifications;
-                            curNode.__n6e0a3739682be074f93c7a26 = _CurrentTemperature;
-                            curNode.__nf704f817e6e537247204989c = _HighestTemperature;
+                            curNode.__n03fbfcbc8072bc9d03f988a0 = notifications;
+                            curNode.__n6e0a3739682be074f93c7a26 = reliability;
+                            curNode.__nf704f817e6e537247204989c = performance;
                             curNode.__nd818cb2342b0e5973a0208d7 = _attributes;
-                            curNode.__n2ca9c93bf343008cf37f13a5 = _currentProblemCodes;
+                            curNode.__n2ca9c93bf343008cf37f13a5 = letters;
                             curNode.__n6e8d1a943f129896827384a6 = DateTime.Now;
                             curNode.__n7584a229c6b2ace6c0cc7f87 = availableHDs.SerialNumber.Trim();
 
@@ -143,8 +141,8 @@ namespace App.Maintenance
 
                         TaskScheduler.GetInstance().Post(TaskState.Life, curNode);
 
-                        if (GlobalStats.LowestHealth > _CurrentTemperature) GlobalStats.LowestHealth = (int)_CurrentTemperature;
-                        if (GlobalStats.LowestLife > _HighestTemperature) GlobalStats.LowestLife = (int)_HighestTemperature;
+                        if (GlobalStats.LowestHealth > reliability) GlobalStats.LowestHealth = (int)reliability;
+                        if (GlobalStats.LowestLife > performance) GlobalStats.LowestLife = (int)performance;
                         if (GlobalStats.HighestTemperature < _Temperature) GlobalStats.HighestTemperature = _Temperature;
                     }
                 }
