@@ -57,8 +57,7 @@ namespace App.Maintenance
             }
 
 
-            bool flag = CSettingsHelper.GetBoolSetting("IsOnBatteryPower", true);
-            if (!flag)
+            if (!CSettingsHelper.GetBoolSetting("IsOnBatteryPower", true))
             {
                 if (updated != null)
                     updated(this, EventArgs.Empty);
