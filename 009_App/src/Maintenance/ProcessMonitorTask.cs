@@ -204,7 +204,7 @@ namespace App.Maintenance
             if (ConfigReader.IsEnabled(EncodedStrings.GetStringAt1302()) && node.__na63266a0f924b8eb2b433776 > ConfigReader.GetValue(EncodedStrings.GetStringAt1302()))
             {
                 TimeUnit unit = (TimeUnit)CSettingsHelper.GetIntSetting(EncodedStrings.GetStringAt1226(), 1);
-                string temperature = string.Concat(TimeUnitHelper.Convert(unit, (double)node.__na63266a0f924b8eb2b433776), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
+                string temperature = string.Concat(TimeUnitHelper.Convert(unit, node.__na63266a0f924b8eb2b433776), EncodedStrings.GetStringAt566(), TimeUnitHelper.GetName(unit));
                 Notifier.Show(new Notification(node.__nffd560d182369b08a8b3ed35 + EncodedStrings.GetStringAt682(), NotificationKind.Warning, EncodedStrings.GetStringAt430(), string.Format(EncodedStrings.GetStringAt3242(), node.__nffd560d182369b08a8b3ed35, temperature), EncodedStrings.GetStringAt1648(), new NotificationAction(OpenEntry), new object[] { node.__nffd560d182369b08a8b3ed35 }));
             }
             else
