@@ -43,7 +43,7 @@ public sealed class MainForm : BaseForm
         {
             base.helpButton.Visible = false;
         }
-        StartupRegistrar.b(AppInfo.t);
+        StartupRegistrar.Register(AppInfo.t);
         this.sidePanel.LoadNotes(AppInfo.DataFolderPath());
         ((StyledPanel)this.sidePanel).SetForeColor(AppInfo.ak);
         this.sidePanel.BackColor = AppInfo.AccentColor;
@@ -56,7 +56,7 @@ public sealed class MainForm : BaseForm
         this.navigationTree.ItemSelected += new EventHandler<ItemSelectionEventArgs>(this.OnItemSelected);
         this.navigationTree.SetActive(true);
         this.navigationTree._showWatermark = false;
-        WindowManager.a(this);
+        WindowManager.SetMainWindow(this);
         this.ApplySessionState();
         ShellEvents.b(new EventHandler(this.OnShellEvent));
         this.SetupTrayIcon();
@@ -79,7 +79,7 @@ public sealed class MainForm : BaseForm
 
     private void RunWorker()
     {
-        WorkerService.a();
+        WorkerService.Run();
     }
 
     private void OnPanelRestoreRequested(object sender, EventArgs e)
@@ -150,7 +150,7 @@ public sealed class MainForm : BaseForm
     private void OnShown(object sender, EventArgs e)
     {
         base.Activate();
-        ScreenUpdater.d();
+        ScreenUpdater.RefreshOpenForms();
         ShellEvents.q();
         this.statusLabel.StartBackgroundWatch();
         this.Refresh();
@@ -272,7 +272,7 @@ public sealed class MainForm : BaseForm
         UnselectedItems.SaveToFile();
         this.sidePanel.SaveNotes(AppInfo.DataFolderPath());
         this.trayIcon.Visible = false;
-        StartupRegistrar.a(AppInfo.t);
+        StartupRegistrar.Unregister(AppInfo.t);
         try { MainForm.SHChangeNotify(0x8000000u, 0u, IntPtr.Zero, IntPtr.Zero); } catch (DllNotFoundException) { }
     }
 

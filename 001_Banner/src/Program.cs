@@ -19,9 +19,9 @@ class Program
                 bool createdNew;
                 string osWarning = null;
                 SplashForm splash;
-                Bootstrapper.b(Module.Decode("", StringKey));
+                Bootstrapper.SetName(Module.Decode("", StringKey));
                 SettingsStore.a(Module.Decode("", StringKey), Module.Decode("", StringKey), new Guid(Module.Decode("", StringKey).PadRight(32, '0')));
-                Localizer.a(AppInfo.Suffix, String.Empty);
+                Localizer.SetProductAndLanguage(AppInfo.Suffix, String.Empty);
                 ResourceLoader.a(System.Reflection.Assembly.GetAssembly(typeof(AppInfo)), "ZalviniaSysAdmin.resources.", "INT.resources.");
                 Mutex localMutex;
                 using (localMutex = new Mutex(true, string.Format(Module.Decode("", StringKey), "TSSDT55"), out createdNew))
@@ -37,18 +37,18 @@ class Program
                     if (AppInfo.d && (Environment.OSVersion.Version.Major != 6 || Environment.OSVersion.Version.Minor != 0))
                     {
                         osWarning = Module.Decode("", StringKey);
-                        if (SystemChecks.c() || SystemChecks.d())
+                        if (SystemChecks.IsXP() || SystemChecks.IsWindows2000Or2003())
                         {
                             osWarning = Module.Decode("", StringKey);
                         }
-                        if (SystemChecks.b())
+                        if (SystemChecks.IsWindows7OrLater())
                         {
                             osWarning = Module.Decode("", StringKey);
                         }
 
                         if (SettingsStore.d<bool>(Module.Decode("", StringKey), true))
                         {
-                            UpdatePromptForm promptForm = new UpdatePromptForm(string.Format(Module.Decode("", StringKey), SystemChecks.a(), osWarning));
+                            UpdatePromptForm promptForm = new UpdatePromptForm(string.Format(Module.Decode("", StringKey), SystemChecks.GetVersionString(), osWarning));
                             if (promptForm.ShowDialog() == DialogResult.Cancel)
                             {
                                 return;
@@ -63,7 +63,7 @@ class Program
 
                         if (!Directory.Exists(AppInfo.t)) Directory.CreateDirectory(AppInfo.t);
                         ErrorLogger.d(Module.Decode("", StringKey));
-                        VistaOnlyAttribute.IsOnVista = SystemChecks.e();
+                        VistaOnlyAttribute.IsOnVista = SystemChecks.IsVista();
                         splash.Start();
                         Application.DoEvents();
                         if (File.Exists(AppInfo.b()) && (new FileInfo(AppInfo.b()).Length > 5242880L)) File.Delete(AppInfo.b());

@@ -32,7 +32,7 @@ public static class Bootstrapper
 {
     public static string Name;
 
-    public static void b(string name) { Name = name; }
+    public static void SetName(string name) { Name = name; }
 
     public static void ShowError(string text) { ErrorLogger.b(text); }
 }
@@ -42,7 +42,7 @@ public static class Localizer
 {
     public static string Product, Language;
 
-    public static void a(string product, string language) { Product = product; Language = language; }
+    public static void SetProductAndLanguage(string product, string language) { Product = product; Language = language; }
 }
 
 /// <summary>The OS checks: its name, Vista (6.0), later (6.1+), XP (5.1) and 2000/2003 (5.0, 5.2).</summary>
@@ -50,11 +50,11 @@ public static class SystemChecks
 {
     private static Version V { get { return Environment.OSVersion.Version; } }
 
-    public static string a() { return Environment.OSVersion.VersionString; }
-    public static bool b() { return V.Major > 6 || (V.Major == 6 && V.Minor >= 1); }
-    public static bool c() { return V.Major == 5 && V.Minor == 1; }
-    public static bool d() { return V.Major == 5 && V.Minor != 1; }
-    public static bool e() { return V.Major == 6 && V.Minor == 0; }
+    public static string GetVersionString() { return Environment.OSVersion.VersionString; }
+    public static bool IsWindows7OrLater() { return V.Major > 6 || (V.Major == 6 && V.Minor >= 1); }
+    public static bool IsXP() { return V.Major == 5 && V.Minor == 1; }
+    public static bool IsWindows2000Or2003() { return V.Major == 5 && V.Minor != 1; }
+    public static bool IsVista() { return V.Major == 6 && V.Minor == 0; }
 }
 
 /// <summary>The main window, for the parts that need an owner.</summary>
@@ -62,31 +62,31 @@ public static class WindowManager
 {
     public static Form MainWindow;
 
-    public static void a(Form form) { MainWindow = form; }
+    public static void SetMainWindow(Form form) { MainWindow = form; }
 }
 
 /// <summary>Repaints every open window after the main window shows.</summary>
 public static class ScreenUpdater
 {
-    public static void d()
+    public static void RefreshOpenForms()
     {
         foreach (Form form in Application.OpenForms) form.Refresh();
     }
 }
 
-/// <summary>Called with the data folder when the main window opens (b) and closes (a); what it registers is held nowhere and
+/// <summary>Called with the data folder when the main window opens (Register) and closes (Unregister); what it registers is held nowhere and
 /// nothing reads it back, so the calls do nothing.</summary>
 public static class StartupRegistrar
 {
-    public static void b(string folder) { }
+    public static void Register(string folder) { }
 
-    public static void a(string folder) { }
+    public static void Unregister(string folder) { }
 }
 
 /// <summary>The main window's background job; the job itself is held nowhere and nothing waits for it.</summary>
 public static class WorkerService
 {
-    public static void a() { }
+    public static void Run() { }
 }
 
 /// <summary>The splash's progress bar: it runs as a marquee until the first value is set.</summary>

@@ -225,7 +225,7 @@ internal static class TweakCatalog {
         int key = 13;
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.e(), new System.Windows.Forms.Control[] {
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista(), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new hg()),
                 av.a((Interfaces.IBooleanTweaker)new ac()),
                 av.a((Interfaces.IBooleanTweaker)new dd()),
@@ -277,13 +277,13 @@ internal static class TweakCatalog {
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableAddRemovePrograms()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableAddPrograms()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableChangeRemovePrograms()),
-                av.a(new ControlPanelTweaks.DisableSupportInformation(), false, SystemChecks.e() || SystemChecks.b()),
+                av.a(new ControlPanelTweaks.DisableSupportInformation(), false, SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableWindowsComponentsWizard()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddProgramsFromCDROM()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddProgramsFromMicrosoft()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddProgramsFromNetwork())
             }),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.e() || SystemChecks.b(), new System.Windows.Forms.Control[] {
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DenyAccessToDisplay()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableAnimationSettings()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableColourScheme()),
@@ -294,12 +294,12 @@ internal static class TweakCatalog {
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayScreenSaver()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayThemes())
             }),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.e() || SystemChecks.b(), new System.Windows.Forms.Control[] {
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.VistaTurnOnOEM()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.VistaTurnOnPerfomanceCenter()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.VistaTurnOnPerfomanceProblems())
             }),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.e() || SystemChecks.b(), new System.Windows.Forms.Control[] {
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAdministrative()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideGeographicLocation()),
                 av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideSelectLanguage()),
@@ -339,7 +339,7 @@ internal static class TweakCatalog {
         int key = 6;
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.e() || SystemChecks.b(), new System.Windows.Forms.Control[] {
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new fm(), true),
                 av.a((Interfaces.IBooleanTweaker)new c2()),
                 av.a((Interfaces.IBooleanTweaker)new em()),
@@ -401,11 +401,11 @@ internal static class TweakCatalog {
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideFavourites()),
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideNetworkFolder()),
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideMyDocuments()),
-                av.a(new StartMenuTweaks.HideGames(), false, SystemChecks.e() || SystemChecks.b()),
+                av.a(new StartMenuTweaks.HideGames(), false, SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater()),
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HighlightNewPrograms()),
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.ShowAdminTools())
             }),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.e() || SystemChecks.b(), new System.Windows.Forms.Control[] {
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DontSearchCommunications()),
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.RemoveSearchComputer()),
                 av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DontSearchFiles()),
