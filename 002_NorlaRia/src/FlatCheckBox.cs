@@ -8,17 +8,17 @@ using System.Windows.Forms;
 public class FlatCheckBox: CheckBox {
 	private Color savedForeColor;
 
-	private static Image checkedHoverImage;
+	private static Image uncheckImage;
 
-	private static Image hoverImage;
+	private static Image checkImage;
 
-	private static Image indeterminateImage;
+	private static Image uncheckActiveImage;
 
-	private static Image checkedImage;
+	private static Image checkActiveImage;
 
-	private static Image disabledImage;
+	private static Image uncheckInactiveImage;
 
-	private static Image boxImage;
+	private static Image checkInactiveImage;
 	private bool isHovering = false;
 
 	public FlatCheckBox() {
@@ -62,71 +62,71 @@ public class FlatCheckBox: CheckBox {
 		if(this.Checked) {
 			if(this.Enabled) {
 				if(!this.isHovering) {
-					result = FlatCheckBox.GetHoverImage();
+					result = FlatCheckBox.GetCheckImage();
 				} else {
-					result = FlatCheckBox.GetCheckedImage();
+					result = FlatCheckBox.GetCheckActiveImage();
 				}
 			} else {
-				result = FlatCheckBox.GetBoxImage();
+				result = FlatCheckBox.GetCheckInactiveImage();
 			}
 		} else if(this.Enabled) {
 			if(!this.isHovering) {
-				result = FlatCheckBox.GetCheckedHoverImage();
+				result = FlatCheckBox.GetUncheckImage();
 			} else {
-				result = FlatCheckBox.GetIndeterminateImage();
+				result = FlatCheckBox.GetUncheckActiveImage();
 			}
 		} else {
-			result = FlatCheckBox.GetDisabledImage();
+			result = FlatCheckBox.GetUncheckInactiveImage();
 		}
 		return result;
 	}
-	public static Image GetCheckedHoverImage() {
+	public static Image GetUncheckImage() {
 
-		if(FlatCheckBox.checkedHoverImage == null) {
-			FlatCheckBox.checkedHoverImage = FlatCheckBox.LoadBitmap("gif_right_off_o2bac5.png");
+		if(FlatCheckBox.uncheckImage == null) {
+			FlatCheckBox.uncheckImage = FlatCheckBox.LoadBitmap("gif_right_off_o2bac5.png");
 		}
 
-		return FlatCheckBox.checkedHoverImage;
+		return FlatCheckBox.uncheckImage;
 	}
-	public static Image GetIndeterminateImage() {
+	public static Image GetUncheckActiveImage() {
 
-		if(FlatCheckBox.indeterminateImage == null) {
-			FlatCheckBox.indeterminateImage = FlatCheckBox.LoadBitmap("gif_right_on_a4c_o2bac5.png");
+		if(FlatCheckBox.uncheckActiveImage == null) {
+			FlatCheckBox.uncheckActiveImage = FlatCheckBox.LoadBitmap("gif_right_on_a4c_o2bac5.png");
 		}
 
-		return FlatCheckBox.indeterminateImage;
+		return FlatCheckBox.uncheckActiveImage;
 	}
-	public static Image GetDisabledImage() {
+	public static Image GetUncheckInactiveImage() {
 
-		if(FlatCheckBox.disabledImage == null) {
-			FlatCheckBox.disabledImage = FlatCheckBox.LoadBitmap("gif_right_off_a4c_577aa9.png");
+		if(FlatCheckBox.uncheckInactiveImage == null) {
+			FlatCheckBox.uncheckInactiveImage = FlatCheckBox.LoadBitmap("gif_right_off_a4c_577aa9.png");
 		}
 
-		return FlatCheckBox.disabledImage;
+		return FlatCheckBox.uncheckInactiveImage;
 	}
-	public static Image GetHoverImage() {
+	public static Image GetCheckImage() {
 
-		if(FlatCheckBox.hoverImage == null) {
-			FlatCheckBox.hoverImage = FlatCheckBox.LoadBitmap("gif_right_on_o2bac5_3a6195.png");
+		if(FlatCheckBox.checkImage == null) {
+			FlatCheckBox.checkImage = FlatCheckBox.LoadBitmap("gif_right_on_o2bac5_3a6195.png");
 		}
 
-		return FlatCheckBox.hoverImage;
+		return FlatCheckBox.checkImage;
 	}
-	public static Image GetCheckedImage() {
+	public static Image GetCheckActiveImage() {
 
-		if(FlatCheckBox.checkedImage == null) {
-			FlatCheckBox.checkedImage = FlatCheckBox.LoadBitmap("gif_right_on_a4c_577aa9.png");
+		if(FlatCheckBox.checkActiveImage == null) {
+			FlatCheckBox.checkActiveImage = FlatCheckBox.LoadBitmap("gif_right_on_a4c_577aa9.png");
 		}
 
-		return FlatCheckBox.checkedImage;
+		return FlatCheckBox.checkActiveImage;
 	}
-	public static Image GetBoxImage() {
+	public static Image GetCheckInactiveImage() {
 
-		if(FlatCheckBox.boxImage == null) {
-			FlatCheckBox.boxImage = FlatCheckBox.LoadBitmap("gif_right_off_o2bac5_3a6195.png");
+		if(FlatCheckBox.checkInactiveImage == null) {
+			FlatCheckBox.checkInactiveImage = FlatCheckBox.LoadBitmap("gif_right_off_o2bac5_3a6195.png");
 		}
 
-		return FlatCheckBox.boxImage;
+		return FlatCheckBox.checkInactiveImage;
 	}
 	private static Bitmap LoadBitmap(string resourceName) {
 
