@@ -405,7 +405,7 @@ public class BorderlessForm : Form
             return;
 
         ReleaseCapture();
-        SendMessage(Handle, 0xa1, 0x2, 0);
+        SendMessage(Handle, NorlaRia.Base.BaseForm.WM_NCLBUTTONDOWN, NorlaRia.Base.BaseForm.HT_CAPTION, 0);
     }
 #endregion
 }
