@@ -17,8 +17,7 @@ public static class Base64Serializer
       using (MemoryStream stream = new MemoryStream(Convert.FromBase64String(source)))
       {
          stream.Position = 0;
-         object value = deserializer.Deserialize(stream);
-         return value;
+         return deserializer.Deserialize(stream);
       }
    }
 }
