@@ -76,8 +76,8 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IProgramsLauncher)new gl(AppInfo.u, AppInfo.w)),
-                av.a((Interfaces.IProgramsLauncher)new ig(AppInfo.u, AppInfo.w))
+                av.a(new gl(AppInfo.u, AppInfo.w)),
+                av.a(new ig(AppInfo.u, AppInfo.w))
             }),
             new ev()
         };
@@ -101,92 +101,92 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new fo()),
-                av.a((Interfaces.IBooleanTweaker)new r004cs::FeatureTweaks.UserFlagSettingSeven()),
-                av.a((Interfaces.IBooleanTweaker)new gx()),
-                av.a((Interfaces.IBooleanTweaker)new fq()),
-                av.a((Interfaces.IBooleanTweaker)new iq()),
-                av.a((Interfaces.IBooleanTweaker)new cl()),
-                av.a((Interfaces.IBooleanTweaker)new ao())
+                av.a(new fo()),
+                av.a(new r004cs::FeatureTweaks.UserFlagSettingSeven()),
+                av.a(new gx()),
+                av.a(new fq()),
+                av.a(new iq()),
+                av.a(new cl()),
+                av.a(new ao())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new a6()),
-                av.a((Interfaces.IBooleanTweaker)new bz()),
-                av.a((Interfaces.IBooleanTweaker)new ei()),
-                av.a((Interfaces.IBooleanTweaker)new hz()),
-                av.a((Interfaces.IBooleanTweaker)new bg()),
-                av.a((Interfaces.IBooleanTweaker)new ds()),
-                av.a((Interfaces.IBooleanTweaker)new dq())
+                av.a(new a6()),
+                av.a(new bz()),
+                av.a(new ei()),
+                av.a(new hz()),
+                av.a(new bg()),
+                av.a(new ds()),
+                av.a(new dq())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IIntervalSelecter)new x()),
-                av.a((Interfaces.IIntervalSelecter)new c5()),
-                av.a((Interfaces.IIntervalSelecter)new a2()),
-                av.a((Interfaces.IIntervalSelecter)new eh())
+                av.a(new x()),
+                av.a(new c5()),
+                av.a(new a2()),
+                av.a(new eh())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new a9()),
-                av.a((Interfaces.IBooleanTweaker)new ag()),
-                av.a((Interfaces.IBooleanTweaker)new gv()),
-                av.a((Interfaces.IBooleanTweaker)new h8()),
-                av.a((Interfaces.IBooleanTweaker)new ih()),
-                av.a((Interfaces.IBooleanTweaker)new ai()),
-                av.a((Interfaces.IBooleanTweaker)new a1()),
-                av.a((Interfaces.IBooleanTweaker)new bp()),
-                av.a((Interfaces.IBooleanTweaker)new gc()),
-                av.a((Interfaces.IBooleanTweaker)new p())
+                av.a(new a9()),
+                av.a(new ag()),
+                av.a(new gv()),
+                av.a(new h8()),
+                av.a(new ih()),
+                av.a(new ai()),
+                av.a(new a1()),
+                av.a(new bp()),
+                av.a(new gc()),
+                av.a(new p())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new g0()),
-                av.a((Interfaces.IBooleanTweaker)new go()),
-                av.a((Interfaces.IBooleanTweaker)new ek()),
-                av.a((Interfaces.IBooleanTweaker)new d7())
+                av.a(new g0()),
+                av.a(new go()),
+                av.a(new ek()),
+                av.a(new d7())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new bu()),
-                av.a((Interfaces.IBooleanTweaker)new d6()),
-                av.a((Interfaces.IBooleanTweaker)new ad()),
-                av.a((Interfaces.IBooleanTweaker)new il()),
-                av.a((Interfaces.IBooleanTweaker)new aw()),
-                av.a((Interfaces.IBooleanTweaker)new fz()),
-                av.a((Interfaces.IBooleanTweaker)new b3()),
-                av.a((Interfaces.IBooleanTweaker)new ed()),
-                av.a((Interfaces.IBooleanTweaker)new gy()),
-                av.a((Interfaces.IBooleanTweaker)new a())
+                av.a(new bu()),
+                av.a(new d6()),
+                av.a(new ad()),
+                av.a(new il()),
+                av.a(new aw()),
+                av.a(new fz()),
+                av.a(new b3()),
+                av.a(new ed()),
+                av.a(new gy()),
+                av.a(new a())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new aa()),
-                av.a((Interfaces.IBooleanTweaker)new s()),
-                av.a((Interfaces.IBooleanTweaker)new dz())
+                av.a(new aa()),
+                av.a(new s()),
+                av.a(new dz())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new ch()),
-                av.a((Interfaces.IBooleanTweaker)new bs()),
-                av.a((Interfaces.IBooleanTweaker)new r004::CurrentUserDwordToggle2()),
-                av.a((Interfaces.IBooleanTweaker)new eq()),
-                av.a((Interfaces.IBooleanTweaker)new @if()),
-                av.a((Interfaces.IBooleanTweaker)new f9()),
-                av.a((Interfaces.IBooleanTweaker)new e4()),
-                av.a((Interfaces.IBooleanTweaker)new g()),
-                av.a((Interfaces.IBooleanTweaker)new cq())
+                av.a(new ch()),
+                av.a(new bs()),
+                av.a(new r004::CurrentUserDwordToggle2()),
+                av.a(new eq()),
+                av.a(new @if()),
+                av.a(new f9()),
+                av.a(new e4()),
+                av.a(new g()),
+                av.a(new cq())
             }),
             new TweakSection(Module.Decode("", key), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new id()),
-                av.a((Interfaces.IBooleanTweaker)new cr()),
-                av.a((Interfaces.IBooleanTweaker)new al()),
-                av.a((Interfaces.IBooleanTweaker)new ep()),
-                av.a((Interfaces.IBooleanTweaker)new iu()),
-                av.a((Interfaces.IBooleanTweaker)new es()),
-                av.a((Interfaces.IBooleanTweaker)new ej()),
-                av.a((Interfaces.IBooleanTweaker)new gs()),
-                av.a((Interfaces.IBooleanTweaker)new eg()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.DisableSystemRestore()),
-                av.a((Interfaces.IBooleanTweaker)new cp()),
-                av.a((Interfaces.IBooleanTweaker)new g7()),
-                av.a((Interfaces.IBooleanTweaker)new eo()),
-                av.a((Interfaces.IBooleanTweaker)new ga()),
-                av.a((Interfaces.IBooleanTweaker)new bi()),
-                av.a((Interfaces.IBooleanTweaker)new h7())
+                av.a(new id()),
+                av.a(new cr()),
+                av.a(new al()),
+                av.a(new ep()),
+                av.a(new iu()),
+                av.a(new es()),
+                av.a(new ej()),
+                av.a(new gs()),
+                av.a(new eg()),
+                av.a(new SecurityTweaks.DisableSystemRestore()),
+                av.a(new cp()),
+                av.a(new g7()),
+                av.a(new eo()),
+                av.a(new ga()),
+                av.a(new bi()),
+                av.a(new h7())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -204,11 +204,11 @@ internal static class TweakCatalog {
         int key = 13;
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetDefaultEntries())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetCoreEntries())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetProgramEntries())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetExtraEntries())),
-            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a((Interfaces.IProgramsLauncher[])e6.GetOptionalEntries()))
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a(e6.GetDefaultEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a(e6.GetCoreEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a(e6.GetProgramEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a(e6.GetExtraEntries())),
+            new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), av.a(e6.GetOptionalEntries()))
         };
         return new NavigationTree(title, panels);
     }
@@ -226,12 +226,12 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista(), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new hg()),
-                av.a((Interfaces.IBooleanTweaker)new ac()),
-                av.a((Interfaces.IBooleanTweaker)new dd()),
+                av.a(new hg()),
+                av.a(new ac()),
+                av.a(new dd()),
                 AppInfo.y,
-                av.a((Interfaces.ISelectTweaker)new hw()),
-                av.a((Interfaces.ISelectTweaker)new fc())
+                av.a(new hw()),
+                av.a(new fc())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -250,60 +250,60 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddHardware()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddRemovePrograms()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDesktop()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplay()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideGameControlers()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideInrenet()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideISCSIIndicator()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideMouseAndKeyboards()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideNetworkConnections()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideODBC()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HidePeopleNearMe()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HidePowerManagement()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideRegionalAndLanguageOptions()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideSecurityCenter()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideSoundAndAudio()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideSystemProperties()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideTabletPC()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideTelephony()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideTimeAndDate()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideWindowsEventsReporting()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideWindowsFirewall()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideWirelessLink())
+                av.a(new ControlPanelTweaks.HideAddHardware()),
+                av.a(new ControlPanelTweaks.HideAddRemovePrograms()),
+                av.a(new ControlPanelTweaks.HideDesktop()),
+                av.a(new ControlPanelTweaks.HideDisplay()),
+                av.a(new ControlPanelTweaks.HideGameControlers()),
+                av.a(new ControlPanelTweaks.HideInrenet()),
+                av.a(new ControlPanelTweaks.HideISCSIIndicator()),
+                av.a(new ControlPanelTweaks.HideMouseAndKeyboards()),
+                av.a(new ControlPanelTweaks.HideNetworkConnections()),
+                av.a(new ControlPanelTweaks.HideODBC()),
+                av.a(new ControlPanelTweaks.HidePeopleNearMe()),
+                av.a(new ControlPanelTweaks.HidePowerManagement()),
+                av.a(new ControlPanelTweaks.HideRegionalAndLanguageOptions()),
+                av.a(new ControlPanelTweaks.HideSecurityCenter()),
+                av.a(new ControlPanelTweaks.HideSoundAndAudio()),
+                av.a(new ControlPanelTweaks.HideSystemProperties()),
+                av.a(new ControlPanelTweaks.HideTabletPC()),
+                av.a(new ControlPanelTweaks.HideTelephony()),
+                av.a(new ControlPanelTweaks.HideTimeAndDate()),
+                av.a(new ControlPanelTweaks.HideWindowsEventsReporting()),
+                av.a(new ControlPanelTweaks.HideWindowsFirewall()),
+                av.a(new ControlPanelTweaks.HideWirelessLink())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableAddRemovePrograms()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableAddPrograms()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableChangeRemovePrograms()),
+                av.a(new ControlPanelTweaks.DisableAddRemovePrograms()),
+                av.a(new ControlPanelTweaks.DisableAddPrograms()),
+                av.a(new ControlPanelTweaks.DisableChangeRemovePrograms()),
                 av.a(new ControlPanelTweaks.DisableSupportInformation(), false, SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableWindowsComponentsWizard()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddProgramsFromCDROM()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddProgramsFromMicrosoft()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAddProgramsFromNetwork())
+                av.a(new ControlPanelTweaks.DisableWindowsComponentsWizard()),
+                av.a(new ControlPanelTweaks.HideAddProgramsFromCDROM()),
+                av.a(new ControlPanelTweaks.HideAddProgramsFromMicrosoft()),
+                av.a(new ControlPanelTweaks.HideAddProgramsFromNetwork())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DenyAccessToDisplay()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableAnimationSettings()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableColourScheme()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.DisableFontSize()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayAppearance()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayBackGround()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayDisplaySettings()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayScreenSaver()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideDisplayThemes())
+                av.a(new ControlPanelTweaks.DenyAccessToDisplay()),
+                av.a(new ControlPanelTweaks.DisableAnimationSettings()),
+                av.a(new ControlPanelTweaks.DisableColourScheme()),
+                av.a(new ControlPanelTweaks.DisableFontSize()),
+                av.a(new ControlPanelTweaks.HideDisplayAppearance()),
+                av.a(new ControlPanelTweaks.HideDisplayBackGround()),
+                av.a(new ControlPanelTweaks.HideDisplayDisplaySettings()),
+                av.a(new ControlPanelTweaks.HideDisplayScreenSaver()),
+                av.a(new ControlPanelTweaks.HideDisplayThemes())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.VistaTurnOnOEM()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.VistaTurnOnPerfomanceCenter()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.VistaTurnOnPerfomanceProblems())
+                av.a(new ControlPanelTweaks.VistaTurnOnOEM()),
+                av.a(new ControlPanelTweaks.VistaTurnOnPerfomanceCenter()),
+                av.a(new ControlPanelTweaks.VistaTurnOnPerfomanceProblems())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideAdministrative()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideGeographicLocation()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideSelectLanguage()),
-                av.a((Interfaces.IBooleanTweaker)new ControlPanelTweaks.HideUserLocale())
+                av.a(new ControlPanelTweaks.HideAdministrative()),
+                av.a(new ControlPanelTweaks.HideGeographicLocation()),
+                av.a(new ControlPanelTweaks.HideSelectLanguage()),
+                av.a(new ControlPanelTweaks.HideUserLocale())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -322,10 +322,10 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.ISelectTweaker)new f0())
+                av.a(new f0())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.ISelectTweaker)new bn())
+                av.a(new bn())
             })
         };
         return new NavigationTree(title, panels);
@@ -340,13 +340,13 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new fm(), true),
-                av.a((Interfaces.IBooleanTweaker)new c2()),
-                av.a((Interfaces.IBooleanTweaker)new em()),
-                av.a((Interfaces.IBooleanTweaker)new gq())
+                av.a(new fm(), true),
+                av.a(new c2()),
+                av.a(new em()),
+                av.a(new gq())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.ISelectTweaker)new ft())
+                av.a(new ft())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -357,12 +357,12 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.Disable83NameCreationOnNTFS()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.DisableNTFSLastAccessTimeStamp()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.DisableWindowsFileProtection()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.HDBootDefrag()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.HDClearPagefileOnShutdown()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.OptimizeHardDriveWhenIdle())
+                av.a(new SecurityTweaks.Disable83NameCreationOnNTFS()),
+                av.a(new SecurityTweaks.DisableNTFSLastAccessTimeStamp()),
+                av.a(new SecurityTweaks.DisableWindowsFileProtection()),
+                av.a(new SecurityTweaks.HDBootDefrag()),
+                av.a(new SecurityTweaks.HDClearPagefileOnShutdown()),
+                av.a(new SecurityTweaks.OptimizeHardDriveWhenIdle())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -377,43 +377,43 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideMuzicFolder()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideControlPanel()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.CascadeControlPanel()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideHelpPanel()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HidePrinter()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideMyComputer()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideRun()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideShutdown()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideLogoff()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.ClearRecentItemsOnExit()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DisableInteligentMenu()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DisableStartMenuBaloons()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DisableStartButtonBaloons()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DisableStartMenuSubfolders()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DisableDragAndContextMenu()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HidePictures()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.RemoveUserFolder()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.RemoveFrequentPorgams()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.RemovePinnedPorgams()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.RemoveAllPorgams()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.EnableStartMenuScroll()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideFavourites()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideNetworkFolder()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HideMyDocuments()),
+                av.a(new StartMenuTweaks.HideMuzicFolder()),
+                av.a(new StartMenuTweaks.HideControlPanel()),
+                av.a(new StartMenuTweaks.CascadeControlPanel()),
+                av.a(new StartMenuTweaks.HideHelpPanel()),
+                av.a(new StartMenuTweaks.HidePrinter()),
+                av.a(new StartMenuTweaks.HideMyComputer()),
+                av.a(new StartMenuTweaks.HideRun()),
+                av.a(new StartMenuTweaks.HideShutdown()),
+                av.a(new StartMenuTweaks.HideLogoff()),
+                av.a(new StartMenuTweaks.ClearRecentItemsOnExit()),
+                av.a(new StartMenuTweaks.DisableInteligentMenu()),
+                av.a(new StartMenuTweaks.DisableStartMenuBaloons()),
+                av.a(new StartMenuTweaks.DisableStartButtonBaloons()),
+                av.a(new StartMenuTweaks.DisableStartMenuSubfolders()),
+                av.a(new StartMenuTweaks.DisableDragAndContextMenu()),
+                av.a(new StartMenuTweaks.HidePictures()),
+                av.a(new StartMenuTweaks.RemoveUserFolder()),
+                av.a(new StartMenuTweaks.RemoveFrequentPorgams()),
+                av.a(new StartMenuTweaks.RemovePinnedPorgams()),
+                av.a(new StartMenuTweaks.RemoveAllPorgams()),
+                av.a(new StartMenuTweaks.EnableStartMenuScroll()),
+                av.a(new StartMenuTweaks.HideFavourites()),
+                av.a(new StartMenuTweaks.HideNetworkFolder()),
+                av.a(new StartMenuTweaks.HideMyDocuments()),
                 av.a(new StartMenuTweaks.HideGames(), false, SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.HighlightNewPrograms()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.ShowAdminTools())
+                av.a(new StartMenuTweaks.HighlightNewPrograms()),
+                av.a(new StartMenuTweaks.ShowAdminTools())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), SystemChecks.IsVista() || SystemChecks.IsWindows7OrLater(), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DontSearchCommunications()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.RemoveSearchComputer()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DontSearchFiles()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DontSearchFavHistory()),
-                av.a((Interfaces.IBooleanTweaker)new StartMenuTweaks.DontSearchPrograms())
+                av.a(new StartMenuTweaks.DontSearchCommunications()),
+                av.a(new StartMenuTweaks.RemoveSearchComputer()),
+                av.a(new StartMenuTweaks.DontSearchFiles()),
+                av.a(new StartMenuTweaks.DontSearchFavHistory()),
+                av.a(new StartMenuTweaks.DontSearchPrograms())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IProgramsLauncher)new StartMenuTweaks.ResortStartMenu())
+                av.a(new StartMenuTweaks.ResortStartMenu())
             })
         };
         return new NavigationTree(title, panels);
@@ -424,57 +424,57 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.ShowMyCompOnDesktop()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.RestoreMyDocuments()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.RestoreMyNetworkPlaces()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.EnableRecycleBin()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.ShowIEToDesktop()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.RemoveSharedDocuments()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.HideAllItems()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.NoBandCustomize()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.DisablePropertiesMyComputer()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.NoPropertiesMyDocuments()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.NoPropertiesRecycleBin())
+                av.a(new DesktopTweaks.ShowMyCompOnDesktop()),
+                av.a(new DesktopTweaks.RestoreMyDocuments()),
+                av.a(new DesktopTweaks.RestoreMyNetworkPlaces()),
+                av.a(new DesktopTweaks.EnableRecycleBin()),
+                av.a(new DesktopTweaks.ShowIEToDesktop()),
+                av.a(new DesktopTweaks.RemoveSharedDocuments()),
+                av.a(new DesktopTweaks.HideAllItems()),
+                av.a(new DesktopTweaks.NoBandCustomize()),
+                av.a(new DesktopTweaks.DisablePropertiesMyComputer()),
+                av.a(new DesktopTweaks.NoPropertiesMyDocuments()),
+                av.a(new DesktopTweaks.NoPropertiesRecycleBin())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IProgramsLauncher)new bk()),
-                av.a((Interfaces.IProgramsLauncher)new Desktop.CreateLockComputer()),
-                av.a((Interfaces.IProgramsLauncher)new Desktop.CreateLogOff()),
-                av.a((Interfaces.IProgramsLauncher)new Desktop.CreateRestart()),
-                av.a((Interfaces.IProgramsLauncher)new cd()),
-                av.a((Interfaces.IProgramsLauncher)new bj()),
-                av.a((Interfaces.IProgramsLauncher)new Desktop.CreateShutdown()),
-                av.a((Interfaces.IProgramsLauncher)new Desktop.CreateSystemProperties())
+                av.a(new bk()),
+                av.a(new Desktop.CreateLockComputer()),
+                av.a(new Desktop.CreateLogOff()),
+                av.a(new Desktop.CreateRestart()),
+                av.a(new cd()),
+                av.a(new bj()),
+                av.a(new Desktop.CreateShutdown()),
+                av.a(new Desktop.CreateSystemProperties())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.DeActivateDesktopInfoTip()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.DeactivateTaskbarBalloonInfo()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.DisableDeskCleanUp()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.MoveWindowsFiled()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.NoRightClick()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.RemoveArrowShortcut()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.RemoveFoundNewHardwareBalloon()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.RemovePrefixToShortcut()),
-                av.a((Interfaces.IBooleanTweaker)new DesktopTweaks.Window3dEffect())
+                av.a(new DesktopTweaks.DeActivateDesktopInfoTip()),
+                av.a(new DesktopTweaks.DeactivateTaskbarBalloonInfo()),
+                av.a(new DesktopTweaks.DisableDeskCleanUp()),
+                av.a(new DesktopTweaks.MoveWindowsFiled()),
+                av.a(new DesktopTweaks.NoRightClick()),
+                av.a(new DesktopTweaks.RemoveArrowShortcut()),
+                av.a(new DesktopTweaks.RemoveFoundNewHardwareBalloon()),
+                av.a(new DesktopTweaks.RemovePrefixToShortcut()),
+                av.a(new DesktopTweaks.Window3dEffect())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new hr()),
-                av.a((Interfaces.IBooleanTweaker)new SecurityTweaks.DisableTaskbarContextMenu()),
-                av.a((Interfaces.IBooleanTweaker)new a0()),
-                av.a((Interfaces.IBooleanTweaker)new de()),
-                av.a((Interfaces.IBooleanTweaker)new d3()),
-                av.a((Interfaces.IBooleanTweaker)new f1()),
-                av.a((Interfaces.IBooleanTweaker)new fx()),
-                av.a((Interfaces.IBooleanTweaker)new hk()),
-                av.a((Interfaces.IBooleanTweaker)new gr())
+                av.a(new hr()),
+                av.a(new SecurityTweaks.DisableTaskbarContextMenu()),
+                av.a(new a0()),
+                av.a(new de()),
+                av.a(new d3()),
+                av.a(new f1()),
+                av.a(new fx()),
+                av.a(new hk()),
+                av.a(new gr())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new b8()),
-                av.a((Interfaces.IBooleanTweaker)new du()),
-                av.a((Interfaces.IBooleanTweaker)new k()),
-                av.a((Interfaces.IBooleanTweaker)new fr()),
-                av.a((Interfaces.IBooleanTweaker)new z()),
-                av.a((Interfaces.IBooleanTweaker)new fh())
+                av.a(new b8()),
+                av.a(new du()),
+                av.a(new k()),
+                av.a(new fr()),
+                av.a(new z()),
+                av.a(new fh())
             })
         };
         return new NavigationTree(title, panels);
@@ -485,31 +485,31 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableCodecDownload()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableDVDDataRetrieval()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableMPAutorupdate()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableMusicFileDataRetrieval()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableRadioPresetRetrieval()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableRecentList()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.DisableScriptExec()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.HideAnchorWindows()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.HideNetworkTab()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.HidePrivacyTab()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.HideSecurityTab()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.LeaveScreensaverEnabled())
+                av.a(new MediaPTweakers.DisableCodecDownload()),
+                av.a(new MediaPTweakers.DisableDVDDataRetrieval()),
+                av.a(new MediaPTweakers.DisableMPAutorupdate()),
+                av.a(new MediaPTweakers.DisableMusicFileDataRetrieval()),
+                av.a(new MediaPTweakers.DisableRadioPresetRetrieval()),
+                av.a(new MediaPTweakers.DisableRecentList()),
+                av.a(new MediaPTweakers.DisableScriptExec()),
+                av.a(new MediaPTweakers.HideAnchorWindows()),
+                av.a(new MediaPTweakers.HideNetworkTab()),
+                av.a(new MediaPTweakers.HidePrivacyTab()),
+                av.a(new MediaPTweakers.HideSecurityTab()),
+                av.a(new MediaPTweakers.LeaveScreensaverEnabled())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.Backups.DisableBackupRestore()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.Backups.DisableBackupTab()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.Backups.DisableBackupToCDDV()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.Backups.DisableBackupToDisks()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.Backups.DisableBackupToNetwork()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.Backups.DisableRestoreTab())
+                av.a(new MediaPTweakers.Backups.DisableBackupRestore()),
+                av.a(new MediaPTweakers.Backups.DisableBackupTab()),
+                av.a(new MediaPTweakers.Backups.DisableBackupToCDDV()),
+                av.a(new MediaPTweakers.Backups.DisableBackupToDisks()),
+                av.a(new MediaPTweakers.Backups.DisableBackupToNetwork()),
+                av.a(new MediaPTweakers.Backups.DisableRestoreTab())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.ExplorerIntegration.DisableMPThumbnails()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.ExplorerIntegration.DisableNetworkThumbnails()),
-                av.a((Interfaces.IBooleanTweaker)new MediaPTweakers.ExplorerIntegration.DisableMPMenuBar())
+                av.a(new MediaPTweakers.ExplorerIntegration.DisableMPThumbnails()),
+                av.a(new MediaPTweakers.ExplorerIntegration.DisableNetworkThumbnails()),
+                av.a(new MediaPTweakers.ExplorerIntegration.DisableMPMenuBar())
             })
         };
         return new NavigationTree(title, panels);
@@ -520,12 +520,12 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new WindowsErrorReports.DisableErrorReporting()),
-                av.a((Interfaces.IBooleanTweaker)new WindowsErrorReports.ShowErrorReportingWindow()),
-                av.a((Interfaces.IBooleanTweaker)new WindowsErrorReports.AutoCloseNonRespondingApps()),
-                av.a((Interfaces.IBooleanTweaker)new WindowsErrorReports.IncludeKernelReport()),
-                av.a((Interfaces.IBooleanTweaker)new WindowsErrorReports.IncludeWinAppReport()),
-                av.a((Interfaces.IBooleanTweaker)new WindowsErrorReports.IncludeMicrosoftAppReport())
+                av.a(new WindowsErrorReports.DisableErrorReporting()),
+                av.a(new WindowsErrorReports.ShowErrorReportingWindow()),
+                av.a(new WindowsErrorReports.AutoCloseNonRespondingApps()),
+                av.a(new WindowsErrorReports.IncludeKernelReport()),
+                av.a(new WindowsErrorReports.IncludeWinAppReport()),
+                av.a(new WindowsErrorReports.IncludeMicrosoftAppReport())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -536,80 +536,80 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableBrowserToolbarCustomizations()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableChangesBrowserBar()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableChangingToolbarSettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableCloseIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableDownloadDirectory()),
-                av.a((Interfaces.IFolderTweaker)new InternetExplorerTweaks.DownloadDirLocation()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableForwardBackward()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableFullScreenView()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableHtmlSource()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableIESearch()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableIEUpdates()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableResetToDefault()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableScriptDebuger()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideAddressBar()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideToolbar()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.LaunchBrowserInNewProcess()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.LockToolbar()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.PromtIEDownload())
+                av.a(new InternetExplorerTweaks.DisableBrowserToolbarCustomizations()),
+                av.a(new InternetExplorerTweaks.DisableChangesBrowserBar()),
+                av.a(new InternetExplorerTweaks.DisableChangingToolbarSettings()),
+                av.a(new InternetExplorerTweaks.DisableCloseIE()),
+                av.a(new InternetExplorerTweaks.DisableDownloadDirectory()),
+                av.a(new InternetExplorerTweaks.DownloadDirLocation()),
+                av.a(new InternetExplorerTweaks.DisableForwardBackward()),
+                av.a(new InternetExplorerTweaks.DisableFullScreenView()),
+                av.a(new InternetExplorerTweaks.DisableHtmlSource()),
+                av.a(new InternetExplorerTweaks.DisableIESearch()),
+                av.a(new InternetExplorerTweaks.DisableIEUpdates()),
+                av.a(new InternetExplorerTweaks.DisableResetToDefault()),
+                av.a(new InternetExplorerTweaks.DisableScriptDebuger()),
+                av.a(new InternetExplorerTweaks.HideAddressBar()),
+                av.a(new InternetExplorerTweaks.HideToolbar()),
+                av.a(new InternetExplorerTweaks.LaunchBrowserInNewProcess()),
+                av.a(new InternetExplorerTweaks.LockToolbar()),
+                av.a(new InternetExplorerTweaks.PromtIEDownload())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IProgramsLauncher)new InternetExplorerTweaks.ResortFavorites()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableFavorites()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableFileNew()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableIEFileOpen()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableIERightClick()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableOpenInNewWindow()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableSaveAs()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableToolsIEMenu()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.RemoveFeedback()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.RemoveMails()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.RemoveNetscape()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.RemoveTipOfTheDay()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.RemoveTour())
+                av.a(new InternetExplorerTweaks.ResortFavorites()),
+                av.a(new InternetExplorerTweaks.DisableFavorites()),
+                av.a(new InternetExplorerTweaks.DisableFileNew()),
+                av.a(new InternetExplorerTweaks.DisableIEFileOpen()),
+                av.a(new InternetExplorerTweaks.DisableIERightClick()),
+                av.a(new InternetExplorerTweaks.DisableOpenInNewWindow()),
+                av.a(new InternetExplorerTweaks.DisableSaveAs()),
+                av.a(new InternetExplorerTweaks.DisableToolsIEMenu()),
+                av.a(new InternetExplorerTweaks.RemoveFeedback()),
+                av.a(new InternetExplorerTweaks.RemoveMails()),
+                av.a(new InternetExplorerTweaks.RemoveNetscape()),
+                av.a(new InternetExplorerTweaks.RemoveTipOfTheDay()),
+                av.a(new InternetExplorerTweaks.RemoveTour())
             }),
             new b1(),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableAccessubilityOptions()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableAutoCompleteForms()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableInternetConnectionWizard()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.DisableResetWebSettingsButton()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideAdvancedTabIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideConnectionsTabIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideContentTabIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideGeneralTabIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HidePrivacyTabIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideProgramsTabIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.HideSecurityTabIE())
+                av.a(new InternetExplorerTweaks.DisableAccessubilityOptions()),
+                av.a(new InternetExplorerTweaks.DisableAutoCompleteForms()),
+                av.a(new InternetExplorerTweaks.DisableInternetConnectionWizard()),
+                av.a(new InternetExplorerTweaks.DisableResetWebSettingsButton()),
+                av.a(new InternetExplorerTweaks.HideAdvancedTabIE()),
+                av.a(new InternetExplorerTweaks.HideConnectionsTabIE()),
+                av.a(new InternetExplorerTweaks.HideContentTabIE()),
+                av.a(new InternetExplorerTweaks.HideGeneralTabIE()),
+                av.a(new InternetExplorerTweaks.HidePrivacyTabIE()),
+                av.a(new InternetExplorerTweaks.HideProgramsTabIE()),
+                av.a(new InternetExplorerTweaks.HideSecurityTabIE())
             }),
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitAddSiteZone()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitAdvancedSettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitAutomaticConfiguration()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitCalendarContacts()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitColor()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitConnectionSettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitConnectionWizard()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitDefaultBrowserCheck()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitFont()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitHistorySettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitHomePageSettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitLanguages()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitLinks()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitMessaging()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitPasswordSaveDialog()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitPersonalCertificate()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitPrivacySettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitProfiles()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitProxySettings()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitPublisherCertificate()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitRating()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitSecurityCertificates()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitSiteCertificate()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitTempFilesIE()),
-                av.a((Interfaces.IBooleanTweaker)new InternetExplorerTweaks.ProhibitTemporaryFiles())
+                av.a(new InternetExplorerTweaks.ProhibitAddSiteZone()),
+                av.a(new InternetExplorerTweaks.ProhibitAdvancedSettings()),
+                av.a(new InternetExplorerTweaks.ProhibitAutomaticConfiguration()),
+                av.a(new InternetExplorerTweaks.ProhibitCalendarContacts()),
+                av.a(new InternetExplorerTweaks.ProhibitColor()),
+                av.a(new InternetExplorerTweaks.ProhibitConnectionSettings()),
+                av.a(new InternetExplorerTweaks.ProhibitConnectionWizard()),
+                av.a(new InternetExplorerTweaks.ProhibitDefaultBrowserCheck()),
+                av.a(new InternetExplorerTweaks.ProhibitFont()),
+                av.a(new InternetExplorerTweaks.ProhibitHistorySettings()),
+                av.a(new InternetExplorerTweaks.ProhibitHomePageSettings()),
+                av.a(new InternetExplorerTweaks.ProhibitLanguages()),
+                av.a(new InternetExplorerTweaks.ProhibitLinks()),
+                av.a(new InternetExplorerTweaks.ProhibitMessaging()),
+                av.a(new InternetExplorerTweaks.ProhibitPasswordSaveDialog()),
+                av.a(new InternetExplorerTweaks.ProhibitPersonalCertificate()),
+                av.a(new InternetExplorerTweaks.ProhibitPrivacySettings()),
+                av.a(new InternetExplorerTweaks.ProhibitProfiles()),
+                av.a(new InternetExplorerTweaks.ProhibitProxySettings()),
+                av.a(new InternetExplorerTweaks.ProhibitPublisherCertificate()),
+                av.a(new InternetExplorerTweaks.ProhibitRating()),
+                av.a(new InternetExplorerTweaks.ProhibitSecurityCertificates()),
+                av.a(new InternetExplorerTweaks.ProhibitSiteCertificate()),
+                av.a(new InternetExplorerTweaks.ProhibitTempFilesIE()),
+                av.a(new InternetExplorerTweaks.ProhibitTemporaryFiles())
             })
         };
         return new NavigationTree(title, true, panels);
@@ -624,7 +624,7 @@ internal static class TweakCatalog {
         string title = Module.Decode("", key);
         StyledPanel[] panels = new StyledPanel[] {
             new TweakSection(Module.Decode("", key), ImageLoader.b(Module.Decode("", key)), new System.Windows.Forms.Control[] {
-                av.a((Interfaces.IBooleanTweaker)new fd())
+                av.a(new fd())
             })
         };
         return new NavigationTree(title, panels);
