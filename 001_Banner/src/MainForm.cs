@@ -45,7 +45,7 @@ public sealed class MainForm : BaseForm
         }
         StartupRegistrar.Register(AppInfo.t);
         this.sidePanel.LoadNotes(AppInfo.DataFolderPath());
-        ((StyledPanel)this.sidePanel).SetForeColor(AppInfo.ak);
+        this.sidePanel.SetForeColor(AppInfo.ak);
         this.sidePanel.BackColor = AppInfo.AccentColor;
         this.sidePanel.ForeColor = AppInfo.ak;
         MessageBus.Subscribe(this.sidePanel);
@@ -252,7 +252,7 @@ public sealed class MainForm : BaseForm
 
     private void OnPageRequested(object sender, PageRequestEventArgs e)
     {
-        if ((object)e.Item != (object)this.currentPage)
+        if (e.Item != this.currentPage)
         {
             this.ShowPage(e.Item);
         }
@@ -432,27 +432,27 @@ public sealed class MainForm : BaseForm
         this.resizeGrip.TabIndex = 0;
         this.resizeGrip.TabStop = false;
         this.sidePanel.Anchor = (AnchorStyles.Bottom | AnchorStyles.Left);
-        ((StyledPanel)this.sidePanel).SetSizeLocked(true);
+        this.sidePanel.SetSizeLocked(true);
         this.sidePanel.BackColor = Color.FromArgb(48, 60, 84);
         this.sidePanel.BorderStyle = BorderStyle.None;
-        ((StyledPanel)this.sidePanel).SetBackColor(Color.FromArgb(100, 111, 131));
-        ((StyledPanel)this.sidePanel).SetHeaderHeight(18);
-        ((StyledPanel)this.sidePanel).SetHoverBackColor(Color.LightSteelBlue);
-        ((StyledPanel)this.sidePanel).SetTitle(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
-        ((StyledPanel)this.sidePanel).SetForeColor(Color.White);
-        ((StyledPanel)this.sidePanel).SetHoverForeColor(Color.Black);
+        this.sidePanel.SetBackColor(Color.FromArgb(100, 111, 131));
+        this.sidePanel.SetHeaderHeight(18);
+        this.sidePanel.SetHoverBackColor(Color.LightSteelBlue);
+        this.sidePanel.SetTitle(Module.Decode("I0b9TLScqw0fsglds9kOig==", 4));
+        this.sidePanel.SetForeColor(Color.White);
+        this.sidePanel.SetHoverForeColor(Color.Black);
         this.sidePanel.ForeColor = Color.FromArgb(221, 221, 221);
         this.sidePanel.SetMenuVisible(false);
         this.sidePanel.SetPreviousVisible(false);
         this.sidePanel.SetExpanded2(false);
-        ((StyledPanel)this.sidePanel).SetExpanded(false);
+        this.sidePanel.SetExpanded(false);
         this.sidePanel.SetNextVisible(false);
         this.sidePanel.Location = new Point(2, 328);
         this.sidePanel.Margin = new Padding(5);
         this.sidePanel.Name = Module.Decode("I0b9TLScqw0fsglds9kOig==", 4);
-        ((StyledPanel)this.sidePanel).SetAnimationFactor(0.2);
+        this.sidePanel.SetAnimationFactor(0.2);
         this.sidePanel.Size = new Size(207, 106);
-        ((StyledPanel)this.sidePanel).SetFrameDelay(15);
+        this.sidePanel.SetFrameDelay(15);
         this.sidePanel.TabIndex = 5;
         this.statusLabel.Anchor = (AnchorStyles.Bottom | AnchorStyles.Left);
         this.statusLabel.BackColor = Color.Transparent;
