@@ -37,8 +37,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property TitleFont As StoredFlag
         Get
-            Dim flag As Boolean = InfoForm._titleFont Is Nothing
-            If flag Then
+            If InfoForm._titleFont Is Nothing Then
                 InfoForm._titleFont = New StoredFlag("AdvancedOptionsForm_SmallIconsItem", "AdvancedOptionsForm_SmallIconsItemTT", False)
             End If
             Return InfoForm._titleFont
@@ -47,8 +46,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property BodyFont As StoredFlag
         Get
-            Dim flag As Boolean = InfoForm._bodyFont Is Nothing
-            If flag Then
+            If InfoForm._bodyFont Is Nothing Then
                 InfoForm._bodyFont = New StoredFlag("AdvancedOptionsForm_ToolbarDetailsItem", "AdvancedOptionsForm_ToolbarDetailsItemTT", True)
             End If
             Return InfoForm._bodyFont
@@ -57,8 +55,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property LabelFont As StoredFlag
         Get
-            Dim flag As Boolean = InfoForm._labelFont Is Nothing
-            If flag Then
+            If InfoForm._labelFont Is Nothing Then
                 InfoForm._labelFont = New StoredFlag("AdvancedOptionsForm_TrayItem", "AdvancedOptionsForm_TrayItemTT", True)
             End If
             Return InfoForm._labelFont
@@ -67,8 +64,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property CaptionFont As StoredFlag
         Get
-            Dim flag As Boolean = InfoForm._captionFont Is Nothing
-            If flag Then
+            If InfoForm._captionFont Is Nothing Then
                 InfoForm._captionFont = New StoredFlag("AdvancedOptionsForm_FancyWindowItem", "AdvancedOptionsForm_FancyWindowItemTT", True)
             End If
             Return InfoForm._captionFont
@@ -77,8 +73,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property PrimaryScheme As RegistrySetting
         Get
-            Dim flag As Boolean = InfoForm._primaryScheme Is Nothing
-            If flag Then
+            If InfoForm._primaryScheme Is Nothing Then
                 InfoForm._primaryScheme = New RegistrySetting("", "", "", 30, 360, 30, 30)
             End If
             Return InfoForm._primaryScheme
@@ -87,8 +82,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property AccentScheme As RegistrySetting
         Get
-            Dim flag As Boolean = InfoForm._accentScheme Is Nothing
-            If flag Then
+            If InfoForm._accentScheme Is Nothing Then
                 InfoForm._accentScheme = New RegistrySetting("", "", "", 50, 100, 0, 10)
             End If
             Return InfoForm._accentScheme
@@ -97,8 +91,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property DangerScheme As RegistrySetting
         Get
-            Dim flag As Boolean = InfoForm._dangerScheme Is Nothing
-            If flag Then
+            If InfoForm._dangerScheme Is Nothing Then
                 InfoForm._dangerScheme = New RegistrySetting("", "", "", 50, 100, 0, 10)
             End If
             Return InfoForm._dangerScheme
@@ -107,8 +100,7 @@ Public Class InfoForm
 
     Public Shared ReadOnly Property NeutralScheme As RegistrySetting
         Get
-            Dim flag As Boolean = InfoForm._neutralScheme Is Nothing
-            If flag Then
+            If InfoForm._neutralScheme Is Nothing Then
                 InfoForm._neutralScheme = New RegistrySetting("", "", "", 50, 200, 0, 10)
             End If
             Return InfoForm._neutralScheme
