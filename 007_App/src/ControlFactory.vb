@@ -15,15 +15,13 @@ Public Module ControlFactory
     Public Function CreateControl(ByVal p_options As IIntervalSelecter) As Control
         Dim _panel As New LinkListPanel2()
         _panel.Source = p_options
-        Dim _control As Control = _panel
-        Return _control
+        Return _panel
     End Function
 
     Public Function CreateControl(ByVal p_source As IProgramsLauncher) As Control
         Dim _link As New IconLinkLabel()
         _link.Source = p_source
-        Dim _control As Control = _link
-        Return _control
+        Return _link
     End Function
 
     Public Function CreateControls(ByVal p_sources As IProgramsLauncher()) As Control()

@@ -229,8 +229,7 @@ Public Class RegistryRemovalItem
 
     Public ReadOnly Property FullPath() As String Implements IRemovalItem.FullPath
         Get
-            Dim path As String = baseName & "" & tweakParent & "" & category & "" & registry
-            Return path
+            Return baseName & "" & tweakParent & "" & category & "" & registry
         End Get
     End Property
 
@@ -249,8 +248,7 @@ Public Class RegistryRemovalItem
     End Property
 
     Public Function DescribeCount(ByVal items As IRemovalItem()) As String
-        Dim text As String = String.Format("", items.Length)
-        Return text
+        Return String.Format("", items.Length)
     End Function
 
     Public ReadOnly Property IsHidden() As Boolean Implements IRemovalItem.IsHidden

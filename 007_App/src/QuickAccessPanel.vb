@@ -102,14 +102,12 @@ Friend Module ProgramState
 
         Public Shared Function GetLastAccessTime(ByVal path As String) As String
             currentFile = New System.IO.FileInfo(path)
-            Dim result As String = CStr(currentFile.LastAccessTime)
-            Return result
+            Return CStr(currentFile.LastAccessTime)
         End Function
 
         Public Shared Function GetFileSize(ByVal path As String) As String
             currentFile = New System.IO.FileInfo(path)
-            Dim result As String = currentFile.Length.ToString()
-            Return result
+            Return currentFile.Length.ToString()
         End Function
 
         Public Shared Function HasDirectoryAttribute(ByVal path As String) As Boolean
