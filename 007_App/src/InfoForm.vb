@@ -21,105 +21,105 @@ Public Class InfoForm
         Me.runDiagnosticsOnLaunchToolbarButton.ForeColor = panelForeColor
         Me.viewShowToolbarDetailsToolbarButton.ForeColor = panelForeColor
         Me.viewShowSmallButtonsToolbarButton.ForeColor = panelForeColor
-        Me.toolbarsListPanel.Source = InfoForm.PrimaryScheme
-        Me.viewShowSmallButtonsToolbarButton.Setting = InfoForm.TitleFont
-        Me.viewShowToolbarDetailsToolbarButton.Setting = InfoForm.BodyFont
-        Me.showToolbarsDetailsPanel.Source = InfoForm.AccentScheme
-        Me.runDiagnosticsOnLaunchToolbarButton.Setting = InfoForm.LabelFont
-        Me.allowDiagnosticsWindowToAppearPanel.Source = InfoForm.DangerScheme
-        Me.viewShowSystemTrayIconToolbarButton.Setting = InfoForm.CaptionFont
-        Me.additionalSettingsPanel.Source = InfoForm.NeutralScheme
+        Me.toolbarsListPanel.Source = InfoForm.UpdateInterval
+        Me.viewShowSmallButtonsToolbarButton.Setting = InfoForm.UseFahrenheit
+        Me.viewShowToolbarDetailsToolbarButton.Setting = InfoForm.ReliabilityAlertEnabled
+        Me.showToolbarsDetailsPanel.Source = InfoForm.ReliabilityAlertLevel
+        Me.runDiagnosticsOnLaunchToolbarButton.Setting = InfoForm.PerformanceAlertEnabled
+        Me.allowDiagnosticsWindowToAppearPanel.Source = InfoForm.PerformanceAlertLevel
+        Me.viewShowSystemTrayIconToolbarButton.Setting = InfoForm.TemperatureAlertEnabled
+        Me.additionalSettingsPanel.Source = InfoForm.TemperatureAlertLevel
     End Sub
 
     Private Sub smartButton_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
         MyBase.Close()
     End Sub
 
-    Public Shared ReadOnly Property TitleFont As StoredFlag
+    Public Shared ReadOnly Property UseFahrenheit As StoredFlag
         Get
-            If InfoForm._titleFont Is Nothing Then
-                InfoForm._titleFont = New StoredFlag("AdvancedOptionsForm_SmallIconsItem", "AdvancedOptionsForm_SmallIconsItemTT", False)
+            If InfoForm._useFahrenheit Is Nothing Then
+                InfoForm._useFahrenheit = New StoredFlag("AdvancedOptionsForm_SmallIconsItem", "AdvancedOptionsForm_SmallIconsItemTT", False)
             End If
-            Return InfoForm._titleFont
+            Return InfoForm._useFahrenheit
         End Get
     End Property
 
-    Public Shared ReadOnly Property BodyFont As StoredFlag
+    Public Shared ReadOnly Property ReliabilityAlertEnabled As StoredFlag
         Get
-            If InfoForm._bodyFont Is Nothing Then
-                InfoForm._bodyFont = New StoredFlag("AdvancedOptionsForm_ToolbarDetailsItem", "AdvancedOptionsForm_ToolbarDetailsItemTT", True)
+            If InfoForm._reliabilityAlertEnabled Is Nothing Then
+                InfoForm._reliabilityAlertEnabled = New StoredFlag("AdvancedOptionsForm_ToolbarDetailsItem", "AdvancedOptionsForm_ToolbarDetailsItemTT", True)
             End If
-            Return InfoForm._bodyFont
+            Return InfoForm._reliabilityAlertEnabled
         End Get
     End Property
 
-    Public Shared ReadOnly Property LabelFont As StoredFlag
+    Public Shared ReadOnly Property PerformanceAlertEnabled As StoredFlag
         Get
-            If InfoForm._labelFont Is Nothing Then
-                InfoForm._labelFont = New StoredFlag("AdvancedOptionsForm_TrayItem", "AdvancedOptionsForm_TrayItemTT", True)
+            If InfoForm._performanceAlertEnabled Is Nothing Then
+                InfoForm._performanceAlertEnabled = New StoredFlag("AdvancedOptionsForm_TrayItem", "AdvancedOptionsForm_TrayItemTT", True)
             End If
-            Return InfoForm._labelFont
+            Return InfoForm._performanceAlertEnabled
         End Get
     End Property
 
-    Public Shared ReadOnly Property CaptionFont As StoredFlag
+    Public Shared ReadOnly Property TemperatureAlertEnabled As StoredFlag
         Get
-            If InfoForm._captionFont Is Nothing Then
-                InfoForm._captionFont = New StoredFlag("AdvancedOptionsForm_FancyWindowItem", "AdvancedOptionsForm_FancyWindowItemTT", True)
+            If InfoForm._temperatureAlertEnabled Is Nothing Then
+                InfoForm._temperatureAlertEnabled = New StoredFlag("AdvancedOptionsForm_FancyWindowItem", "AdvancedOptionsForm_FancyWindowItemTT", True)
             End If
-            Return InfoForm._captionFont
+            Return InfoForm._temperatureAlertEnabled
         End Get
     End Property
 
-    Public Shared ReadOnly Property PrimaryScheme As RegistrySetting
+    Public Shared ReadOnly Property UpdateInterval As RegistrySetting
         Get
-            If InfoForm._primaryScheme Is Nothing Then
-                InfoForm._primaryScheme = New RegistrySetting("", "", "", 30, 360, 30, 30)
+            If InfoForm._updateInterval Is Nothing Then
+                InfoForm._updateInterval = New RegistrySetting("", "", "", 30, 360, 30, 30)
             End If
-            Return InfoForm._primaryScheme
+            Return InfoForm._updateInterval
         End Get
     End Property
 
-    Public Shared ReadOnly Property AccentScheme As RegistrySetting
+    Public Shared ReadOnly Property ReliabilityAlertLevel As RegistrySetting
         Get
-            If InfoForm._accentScheme Is Nothing Then
-                InfoForm._accentScheme = New RegistrySetting("", "", "", 50, 100, 0, 10)
+            If InfoForm._reliabilityAlertLevel Is Nothing Then
+                InfoForm._reliabilityAlertLevel = New RegistrySetting("", "", "", 50, 100, 0, 10)
             End If
-            Return InfoForm._accentScheme
+            Return InfoForm._reliabilityAlertLevel
         End Get
     End Property
 
-    Public Shared ReadOnly Property DangerScheme As RegistrySetting
+    Public Shared ReadOnly Property PerformanceAlertLevel As RegistrySetting
         Get
-            If InfoForm._dangerScheme Is Nothing Then
-                InfoForm._dangerScheme = New RegistrySetting("", "", "", 50, 100, 0, 10)
+            If InfoForm._performanceAlertLevel Is Nothing Then
+                InfoForm._performanceAlertLevel = New RegistrySetting("", "", "", 50, 100, 0, 10)
             End If
-            Return InfoForm._dangerScheme
+            Return InfoForm._performanceAlertLevel
         End Get
     End Property
 
-    Public Shared ReadOnly Property NeutralScheme As RegistrySetting
+    Public Shared ReadOnly Property TemperatureAlertLevel As RegistrySetting
         Get
-            If InfoForm._neutralScheme Is Nothing Then
-                InfoForm._neutralScheme = New RegistrySetting("", "", "", 50, 200, 0, 10)
+            If InfoForm._temperatureAlertLevel Is Nothing Then
+                InfoForm._temperatureAlertLevel = New RegistrySetting("", "", "", 50, 200, 0, 10)
             End If
-            Return InfoForm._neutralScheme
+            Return InfoForm._temperatureAlertLevel
         End Get
     End Property
 
-    Private Shared _titleFont As StoredFlag
+    Private Shared _useFahrenheit As StoredFlag
 
-    Private Shared _bodyFont As StoredFlag
+    Private Shared _reliabilityAlertEnabled As StoredFlag
 
-    Private Shared _labelFont As StoredFlag
+    Private Shared _performanceAlertEnabled As StoredFlag
 
-    Private Shared _captionFont As StoredFlag
+    Private Shared _temperatureAlertEnabled As StoredFlag
 
-    Private Shared _primaryScheme As RegistrySetting
+    Private Shared _updateInterval As RegistrySetting
 
-    Private Shared _accentScheme As RegistrySetting
+    Private Shared _reliabilityAlertLevel As RegistrySetting
 
-    Private Shared _dangerScheme As RegistrySetting
+    Private Shared _performanceAlertLevel As RegistrySetting
 
-    Private Shared _neutralScheme As RegistrySetting
+    Private Shared _temperatureAlertLevel As RegistrySetting
 End Class

@@ -88,11 +88,11 @@ Partial Public Class MonitorPanel
     ''' Reads node settings.
     ''' </summary>
     Private Sub LoadNodeSettings()
-        Me.useFahrenheit = InfoForm.TitleFont().GetEnabled()
+        Me.useFahrenheit = InfoForm.UseFahrenheit().GetEnabled()
         ' The interval's settings key is hidden (blank) and shared with values of other kinds: one that is no number is logged and the
         ' interval keeps its default.
         Try
-            Me.updateFrequency = InfoForm.PrimaryScheme().GetValue() * 1000
+            Me.updateFrequency = InfoForm.UpdateInterval().GetValue() * 1000
         Catch ex As FormatException
             ErrorLogger.Log(ex)
         End Try
@@ -203,7 +203,7 @@ Partial Public Class MonitorPanel
                     End If
 
                     item.FourthText = String.Format("", temperature, If(Me.useFahrenheit, "", ""))
-                    item.SetFourthHighlight(temperature >= InfoForm.NeutralScheme().GetValue())
+                    item.SetFourthHighlight(temperature >= InfoForm.TemperatureAlertLevel().GetValue())
                     item.Entries = entries
                     item.AppendTitle(Me.cpuInfoCollector.SerialNumber)
 
@@ -236,19 +236,19 @@ Partial Public Class MonitorPanel
     End Sub
 
     Private Shared Sub CheckAlerts(ByVal item As StatusPanel, ByVal temperature As Integer)
-        If item.PrimaryLevel <= InfoForm.AccentScheme().GetValue() AndAlso InfoForm.BodyFont().GetEnabled() Then
+        If item.PrimaryLevel <= InfoForm.ReliabilityAlertLevel().GetValue() AndAlso InfoForm.ReliabilityAlertEnabled().GetEnabled() Then
             MessageBus.Publish(New AlertEntry("" & item.Heading, AlertSeverity.Warning, "", String.Format("", item.Heading, CInt(Fix(item.PrimaryLevel))), "", New EventCallback(AddressOf ShowPanel)))
         Else
             MessageBus.PublishText("" & item.Heading)
         End If
 
-        If item.SecondaryLevel <= InfoForm.DangerScheme().GetValue() AndAlso InfoForm.LabelFont().GetEnabled() Then
+        If item.SecondaryLevel <= InfoForm.PerformanceAlertLevel().GetValue() AndAlso InfoForm.PerformanceAlertEnabled().GetEnabled() Then
             MessageBus.Publish(New AlertEntry("" & item.Heading, AlertSeverity.Warning, "", String.Format("", item.Heading, CInt(Fix(item.SecondaryLevel))), "", New EventCallback(AddressOf ShowPanel)))
         Else
             MessageBus.PublishText("" & item.Heading)
         End If
 
-        If temperature < InfoForm.NeutralScheme().GetValue() OrElse Not InfoForm.CaptionFont().GetEnabled() Then
+        If temperature < InfoForm.TemperatureAlertLevel().GetValue() OrElse Not InfoForm.TemperatureAlertEnabled().GetEnabled() Then
             MessageBus.PublishText("" & item.Heading)
         Else
             MessageBus.Publish(New AlertEntry("" & item.Heading, AlertSeverity.Warning, "", String.Format("", item.Heading, item.FourthText), "", New EventCallback(AddressOf ShowPanel)))

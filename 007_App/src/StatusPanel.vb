@@ -42,7 +42,7 @@ Partial Public Class StatusPanel
         End Get
         Set(ByVal value As Single)
             Me._primaryLevel = value
-            If Not (value <= InfoForm.AccentScheme().d()) Then
+            If Not (value <= InfoForm.ReliabilityAlertLevel().d()) Then
                 Me._primaryRow.ForeColor = Theme.y
             Else
                 Me._primaryRow.ForeColor = Color.Red
@@ -58,7 +58,7 @@ Partial Public Class StatusPanel
         End Get
         Set(ByVal value As Single)
             Me._secondaryLevel = value
-            If Not (value <= InfoForm.DangerScheme().d()) Then
+            If Not (value <= InfoForm.PerformanceAlertLevel().d()) Then
                 Me._secondaryRow.ForeColor = Theme.y
             Else
                 Me._secondaryRow.ForeColor = Color.Red

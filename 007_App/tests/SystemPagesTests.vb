@@ -74,7 +74,7 @@ Public Class SystemPagesTests
                 Dim links = CType(GetType(LinkListPanel2).GetField("_linkLabels", flags).GetValue(panel), List(Of LinkLabel))
                 Assert.Equal(Enumerable.Range(1, 12).Select(Function(i) i * 30), links.Select(Function(l) CInt(l.Tag)))
                 GetType(LinkListPanel2).GetMethod("LinkLabel_LinkClicked", flags).Invoke(panel, {links.Last(), Nothing})
-                Assert.Equal(360, InfoForm.PrimaryScheme.GetValue())
+                Assert.Equal(360, InfoForm.UpdateInterval.GetValue())
             End Using
         Finally
             SettingsStore.Write("", stored)
