@@ -63,9 +63,9 @@ Partial Public Class FileListForm
 #Region "Eventhandler"
     Private Sub lvOptions_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button = System.Windows.Forms.MouseButtons.Right AndAlso lvOptions.SelectedItems IsNot Nothing AndAlso lvOptions.SelectedItems.Count > 0 Then
-            ' The menu is the one held by the first selected item's Tag, which must be a Y. The
+            ' The menu is the one held by the first selected item's Tag, which must be an ICheckableItem. The
             ' entries below are appended to that menu on every right-click.
-            Dim options As System.Windows.Forms.ContextMenu = DirectCast(lvOptions.SelectedItems(0).Tag, Y).ContextMenu
+            Dim options As System.Windows.Forms.ContextMenu = DirectCast(lvOptions.SelectedItems(0).Tag, ICheckableItem).ContextMenu
 
             options.MenuItems.Add(ResourceText.hq())
             options.MenuItems.Add(ResourceText.hr(), New System.EventHandler(AddressOf CheckSelected_Click))
@@ -103,12 +103,12 @@ Partial Public Class FileListForm
     End Sub
 
     ''' <summary>
-    ''' This runs on every close, Cancel included, and writes each row's check state back to its Y
-    ''' tag. Every item's Tag must be a Y.
+    ''' This runs on every close, Cancel included, and writes each row's check state back to its ICheckableItem
+    ''' tag. Every item's Tag must be an ICheckableItem.
     ''' </summary>
     Private Sub FileListForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         For Each lvi As System.Windows.Forms.ListViewItem In lvOptions.Items
-            DirectCast(lvi.Tag, Y).IsChecked = lvi.Checked
+            DirectCast(lvi.Tag, ICheckableItem).IsChecked = lvi.Checked
         Next
     End Sub
 

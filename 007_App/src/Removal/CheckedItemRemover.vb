@@ -1,5 +1,5 @@
 Namespace Removal
-Friend Class CheckedItemRemover(Of T As {EventArgs, Global.ListViews.Y})
+Friend Class CheckedItemRemover(Of T As {EventArgs, Global.ListViews.ICheckableItem})
     Inherits Global.ListViews.ScannerBase(Of T)
 
     Dim items As List(Of T)

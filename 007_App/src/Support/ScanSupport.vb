@@ -45,12 +45,12 @@ End Module
 
 ''' <summary>A finding that a scan page lists: checked findings are deleted by the remover.</summary>
 Public Interface ICheckItemArgs
-    Inherits ListViews.Y
+    Inherits ListViews.ICheckableItem
 End Interface
 
 Namespace ListViews
     ''' <summary>A finding that can be checked and deleted.</summary>
-    Public Interface Y
+    Public Interface ICheckableItem
         Property IsChecked() As Boolean
         Sub Delete()
         ' The finding's own menu, to which the file list adds its check entries.
@@ -114,9 +114,9 @@ Namespace Removal
             Me.Flag = flag
         End Sub
 
-        Public ReadOnly Property ContextMenu() As New ContextMenu() Implements ListViews.Y.ContextMenu
+        Public ReadOnly Property ContextMenu() As New ContextMenu() Implements ListViews.ICheckableItem.ContextMenu
 
-        Public Property IsChecked() As Boolean Implements ListViews.Y.IsChecked
+        Public Property IsChecked() As Boolean Implements ListViews.ICheckableItem.IsChecked
             Get
                 Return IsRemove
             End Get
@@ -125,7 +125,7 @@ Namespace Removal
             End Set
         End Property
 
-        Public Sub Delete() Implements ListViews.Y.Delete
+        Public Sub Delete() Implements ListViews.ICheckableItem.Delete
             Dim hive As RegistryKey = Nothing
             For Each root As RegistryKey In New RegistryKey() {Registry.ClassesRoot, Registry.CurrentUser, Registry.LocalMachine, Registry.Users}
                 If String.Equals(root.Name, RootName, StringComparison.OrdinalIgnoreCase) Then hive = root
@@ -300,9 +300,9 @@ Public Class TrashElementUIComponent
         Me.FileDate = fileDate
     End Sub
 
-    Public ReadOnly Property ContextMenu() As New ContextMenu() Implements ListViews.Y.ContextMenu
+    Public ReadOnly Property ContextMenu() As New ContextMenu() Implements ListViews.ICheckableItem.ContextMenu
 
-    Public Property IsChecked() As Boolean Implements ListViews.Y.IsChecked
+    Public Property IsChecked() As Boolean Implements ListViews.ICheckableItem.IsChecked
         Get
             Return _checked
         End Get
@@ -311,7 +311,7 @@ Public Class TrashElementUIComponent
         End Set
     End Property
 
-    Public Sub Delete() Implements ListViews.Y.Delete
+    Public Sub Delete() Implements ListViews.ICheckableItem.Delete
         If IsFile Then
             If File.Exists(Path) Then File.Delete(Path)
         ElseIf Directory.Exists(Path) Then
