@@ -23,7 +23,7 @@ Partial Class SplashForm
     Private Sub InitializeComponent()
         lblPleaseWait = New System.Windows.Forms.Label
         lblCurrent = New System.Windows.Forms.Label
-        pbProgress = New Y
+        pbProgress = New MarqueeProgressBar
         Me.SuspendLayout()
         '
         'lblPleaseWait
@@ -73,6 +73,6 @@ Partial Class SplashForm
 
     Private lblPleaseWait As System.Windows.Forms.Label
     Private lblCurrent As System.Windows.Forms.Label
-    Private pbProgress As Y
+    Private pbProgress As MarqueeProgressBar
 End Class
 End Namespace

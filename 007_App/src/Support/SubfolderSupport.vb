@@ -206,7 +206,7 @@ Namespace __n7902699be42c8a8e46fbbb45
 End Namespace
 
 ''' <summary>The wait window's running progress bar.</summary>
-Public Class Y
+Public Class MarqueeProgressBar
     Inherits ProgressBar
 
     Public Sub New()
