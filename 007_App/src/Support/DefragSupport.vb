@@ -2,23 +2,24 @@
 ' Its engine is the disk engine front end HDDObserver.Implementation.DF (ScanEngine), as for the disk-scan page.
 Imports HDDObserver.Implementation.DF
 
-Namespace Z
-    ''' <summary>The defrag page's base: the tool pages' BaseShowControl; vU repaints the page while a run ticks.</summary>
-    Public Class Z
+Namespace App.Benchmark
+    ''' <summary>The defrag page's base: the tool pages' BaseShowControl; RepaintPage repaints the page while a run ticks.</summary>
+    Public Class DefragPageBase
         Inherits BaseShowControl
 
-        Protected Sub vU()
+        Protected Sub RepaintPage()
             Refresh()
         End Sub
     End Class
 End Namespace
 
-Namespace o
+Namespace App.Benchmark
     ''' <summary>
-    ''' A list view that shows a control in a cell (VE puts it there, VD gives it back). Vi/Vj/Vh are the
-    ''' selection and cell colours the designer sets; the cells are laid out over the sub-item bounds.
+    ''' A list view that shows a control in a cell (SetCell puts it there, GetCell gives it back). SetSelectionBackColor,
+    ''' SetSelectionForeColor and SetCellBackColor take the selection and cell colours the designer sets; the cells are
+    ''' laid out over the sub-item bounds.
     ''' </summary>
-    Public Class Z
+    Public Class CellListView
         Inherits ListView
         Private ReadOnly cells As New Dictionary(Of Point, Control)
         Private selectionBack, selectionFore, cellBack As Color
@@ -28,25 +29,25 @@ Namespace o
             Me.View = System.Windows.Forms.View.Details
         End Sub
 
-        Public Sub Vi(ByVal value As Color)
+        Public Sub SetSelectionBackColor(ByVal value As Color)
             selectionBack = value
         End Sub
 
-        Public Sub Vj(ByVal value As Color)
+        Public Sub SetSelectionForeColor(ByVal value As Color)
             selectionFore = value
         End Sub
 
-        Public Sub Vh(ByVal value As Color)
+        Public Sub SetCellBackColor(ByVal value As Color)
             cellBack = value
         End Sub
 
-        Public Function VD(ByVal column As Integer, ByVal row As Integer) As Control
+        Public Function GetCell(ByVal column As Integer, ByVal row As Integer) As Control
             Dim cell As Control = Nothing
             cells.TryGetValue(New Point(column, row), cell)
             Return cell
         End Function
 
-        Public Sub VE(ByVal cell As Control, ByVal column As Integer, ByVal row As Integer)
+        Public Sub SetCell(ByVal cell As Control, ByVal column As Integer, ByVal row As Integer)
             cells(New Point(column, row)) = cell
             Controls.Add(cell)
             PlaceCells()
@@ -80,17 +81,17 @@ Namespace o
     End Class
 End Namespace
 
-Namespace r
-    ''' <summary>A percentage bar in a list cell: xH sets the percentage (also as text), xk a smooth bar.</summary>
+Namespace App.Benchmark
+    ''' <summary>A percentage bar in a list cell: SetPercent sets the percentage (also as text), SetSmooth a smooth bar.</summary>
     Public Class ProgressCell
         Inherits ProgressBar
 
-        Public Sub xH(ByVal percent As Integer)
+        Public Sub SetPercent(ByVal percent As Integer)
             Value = percent
             Text = percent & "%"
         End Sub
 
-        Public Sub xk(ByVal smooth As Boolean)
+        Public Sub SetSmooth(ByVal smooth As Boolean)
             Style = If(smooth, ProgressBarStyle.Continuous, ProgressBarStyle.Blocks)
         End Sub
     End Class
@@ -99,9 +100,9 @@ End Namespace
 Namespace App.Benchmark
     ''' <summary>
     ''' The defrag page's bar graph: the read share of the drive being worked on, from the engine's progress.
-    ''' YM clears it at a start, WQ at each drive, Wq draws the progress, YN fills it at the finish.
+    ''' BeginRun clears it at a start, BeginDrive at each drive, ShowProgress draws the progress, EndRun fills it at the finish.
     ''' </summary>
-    Public Class Z
+    Public Class BarGraph
         Inherits Control
         Private share As Single
 
@@ -109,19 +110,19 @@ Namespace App.Benchmark
             DoubleBuffered = True
         End Sub
 
-        Public Sub YM()
+        Public Sub BeginRun()
             SetShare(0)
         End Sub
 
-        Public Sub WQ()
+        Public Sub BeginDrive()
             SetShare(0)
         End Sub
 
-        Public Sub Wq(ByVal e As ScanProgressEventArgs, ByVal progress As ScanProgress)
+        Public Sub ShowProgress(ByVal e As ScanProgressEventArgs, ByVal progress As ScanProgress)
             If progress IsNot Nothing AndAlso progress.GetLength() > 0 Then SetShare(CSng(progress.GetPosition() / progress.GetLength()))
         End Sub
 
-        Public Sub YN()
+        Public Sub EndRun()
             SetShare(1)
         End Sub
 

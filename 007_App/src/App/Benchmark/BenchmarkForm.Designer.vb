@@ -1,7 +1,7 @@
 Namespace App.Benchmark
 
    Partial Class BenchmarkForm
-      Inherits Global.Z.Z
+      Inherits DefragPageBase
 
       Protected Overrides Sub Dispose(ByVal disposing As Boolean)
          If disposing AndAlso Not Me.components Is Nothing Then
@@ -18,8 +18,8 @@ Namespace App.Benchmark
          Me.lblStatus = New System.Windows.Forms.Label
          Me.label9 = New System.Windows.Forms.Label
          Me.label5 = New System.Windows.Forms.Label
-         Me.myBargraph = New Z
-         Me.listView = New o.Z
+         Me.myBargraph = New BarGraph
+         Me.listView = New CellListView
          Me.columnHeader4 = New System.Windows.Forms.ColumnHeader
          Me.columnHeader3 = New System.Windows.Forms.ColumnHeader
          Me.columnHeader2 = New System.Windows.Forms.ColumnHeader
@@ -147,13 +147,13 @@ Namespace App.Benchmark
          Me.listView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnHeader4, Me.columnHeader3, Me.columnHeader2, Me.columnHeader8, Me.columnHeader1, Me.columnHeader5, Me.columnHeader6, Me.columnHeader7})
          Me.listView.FullRowSelect = True
          Me.listView.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
-         Me.listView.Vi(System.Drawing.SystemColors.Highlight)
-         Me.listView.Vj(System.Drawing.SystemColors.HighlightText)
+         Me.listView.SetSelectionBackColor(System.Drawing.SystemColors.Highlight)
+         Me.listView.SetSelectionForeColor(System.Drawing.SystemColors.HighlightText)
          Me.listView.Location = New System.Drawing.Point(3, 81)
          Me.listView.Name = Global.Z.ResourceText.ari()
          Me.listView.Size = New System.Drawing.Size(518, 114)
          Me.listView.TabIndex = 31
-         Me.listView.Vh(System.Drawing.SystemColors.Control)
+         Me.listView.SetCellBackColor(System.Drawing.SystemColors.Control)
          Me.listView.UseCompatibleStateImageBehavior = False
          '
          'columnHeader5
@@ -265,8 +265,8 @@ Namespace App.Benchmark
       Private lblStatus As System.Windows.Forms.Label
       Private label9 As System.Windows.Forms.Label
       Private label5 As System.Windows.Forms.Label
-      Private myBargraph As Z
-      Private listView As o.Z
+      Private myBargraph As BarGraph
+      Private listView As CellListView
       Private columnHeader4 As System.Windows.Forms.ColumnHeader
       Private columnHeader3 As System.Windows.Forms.ColumnHeader
       Private columnHeader2 As System.Windows.Forms.ColumnHeader

@@ -62,10 +62,10 @@ Namespace App.Benchmark
       Private WriteOnly Property CurrentProgress() As Integer
          Set(ByVal Value As Integer)
             If Me.currentDiskIndex >= 0 Then
-               Dim bar As r.ProgressCell = CType(Me.listView.VD(7, Me.currentDiskIndex), r.ProgressCell)
+               Dim bar As ProgressCell = CType(Me.listView.GetCell(7, Me.currentDiskIndex), ProgressCell)
                If Not bar Is Nothing Then
                   If Value <= 100 AndAlso Value >= 0 Then
-                     bar.xH(Value)
+                     bar.SetPercent(Value)
                      If Value = 0 Then bar.Text = String.Empty
                   End If
                End If
@@ -79,10 +79,10 @@ Namespace App.Benchmark
       Private WriteOnly Property CurrentFragmentation() As Integer
          Set(ByVal Value As Integer)
             If Me.currentDiskIndex >= 0 Then
-               Dim bar As r.ProgressCell = CType(Me.listView.VD(5, Me.currentDiskIndex), r.ProgressCell)
+               Dim bar As ProgressCell = CType(Me.listView.GetCell(5, Me.currentDiskIndex), ProgressCell)
                If Not bar Is Nothing Then
                   If Value <= 100 AndAlso Value >= 0 Then
-                     bar.xH(Value)
+                     bar.SetPercent(Value)
                   End If
                End If
             End If
@@ -95,7 +95,7 @@ Namespace App.Benchmark
       Private WriteOnly Property CurrentStatus() As String
          Set(ByVal Value As String)
             If Me.currentDiskIndex >= 0 Then
-               Dim lbl As Label = CType(Me.listView.VD(6, Me.currentDiskIndex), Label)
+               Dim lbl As Label = CType(Me.listView.GetCell(6, Me.currentDiskIndex), Label)
                If Not lbl Is Nothing Then
                   lbl.Text = Value
                End If
@@ -182,19 +182,19 @@ Namespace App.Benchmark
 
             ' Column numbers used here must match the property setters: 0 check box, 5
             ' fragmentation, 6 status, 7 progress.
-            Me.listView.VE(Me.tasks(i), 0, i)
-            Dim bar As New r.ProgressCell
-            bar.xk(True)
-            Me.listView.VE(bar, 5, i)
+            Me.listView.SetCell(Me.tasks(i), 0, i)
+            Dim bar As New ProgressCell
+            bar.SetSmooth(True)
+            Me.listView.SetCell(bar, 5, i)
             Dim lbl As New Label
             lbl.ForeColor = __n6b86b273ff34fce19d6b804e.AppColors.__na4446c07acf5fb4ac87b7d17
             lbl.BackColor = __n6b86b273ff34fce19d6b804e.AppColors.__nccdb886c4ff552af66612576
             lbl.TextAlign = ContentAlignment.MiddleCenter
             ' Stage 7 is the idle text. _defrag_Finished also puts it back.
             lbl.Text = getStageText(7)
-            Me.listView.VE(lbl, 6, i)
-            bar = New r.ProgressCell
-            Me.listView.VE(bar, 7, i)
+            Me.listView.SetCell(lbl, 6, i)
+            bar = New ProgressCell
+            Me.listView.SetCell(bar, 7, i)
          Next
       End Sub
 
@@ -207,7 +207,7 @@ Namespace App.Benchmark
          Dim min As Integer = ts.Minutes
          Dim sec As Integer = ((DateTime.Now - Me._startTime).Seconds Mod 60)
          Me.lblDuration.Text = String.Format(Global.Z.ResourceText.asf(), min, sec)
-         Me.vU()
+         Me.RepaintPage()
       End Sub
 
 #End Region
@@ -216,7 +216,7 @@ Namespace App.Benchmark
 
       Private defrags() As Entries.ScanZone
       Private Sub startDefrag(ByVal action As HDDObserver.Implementation.DF.ScanMode)
-         Me.myBargraph.YM()
+         Me.myBargraph.BeginRun()
          ' Get selected tasks
          Dim selectedTasks As New List(Of HDDObserver.Implementation.DF.TaskRequest)
          ' A scheduled start before the handle exists finds no tasks and does nothing.
@@ -292,11 +292,11 @@ Namespace App.Benchmark
       Private Sub _defrag_TaskStarted(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanEventArgs)
          ' IndexOfKey returns -1 when no row has this key. The setters then skip every update.
          Me.currentDiskIndex = Me.listView.Items.IndexOfKey(e.Request.DriveName)
-         Me.myBargraph.WQ()
+         Me.myBargraph.BeginDrive()
       End Sub
 
       Private Sub _defrag_ClusterMapChanged(ByVal sender As Object, ByVal e As HDDObserver.Implementation.DF.ScanProgressEventArgs)
-         Me.myBargraph.Wq(e, Me._defrag.GetProgress())
+         Me.myBargraph.ShowProgress(e, Me._defrag.GetProgress())
       End Sub
 
       ''' <summary>
@@ -305,7 +305,7 @@ Namespace App.Benchmark
       Private Sub _defrag_Completed(ByVal sender As Object, ByVal e As System.EventArgs)
          Me._isRunning = False
          Me._timer.Stop()
-         Me.myBargraph.YN()
+         Me.myBargraph.EndRun()
          Me.TasksEnabled = True
          Me.btnStart.Enabled = True
          Me.btnStop.Enabled = True
