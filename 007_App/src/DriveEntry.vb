@@ -50,7 +50,7 @@ Public Class DriveEntry
             Dim freeBytesAvailable As Long
             Dim totalNumberOfBytes As Long
             Dim totalNumberOfFreeBytes As Long
-            If kb.GetDiskFreeSpaceEx(Name, freeBytesAvailable, totalNumberOfBytes, totalNumberOfFreeBytes) Then
+            If DiskFreeSpace.GetDiskFreeSpaceEx(Name, freeBytesAvailable, totalNumberOfBytes, totalNumberOfFreeBytes) Then
                 Return totalNumberOfFreeBytes
             End If
             Return 0.0

@@ -1,5 +1,5 @@
 ''' <summary>Free space of a drive (the values GetDiskFreeSpaceEx gives), read through DriveInfo.</summary>
-Public Class kb
+Public Class DiskFreeSpace
 
     Public Shared Function GetDiskFreeSpaceEx(ByVal drive As String, ByRef freeBytesAvailable As Long, ByRef totalBytes As Long, ByRef totalFreeBytes As Long) As Boolean
         Try
