@@ -212,7 +212,7 @@ Public NotInheritable Class SessionState2
     End Sub
 End Class
 
-''' <summary>The update check's notice (Os.vb Updater): the server's answer "id.rev".</summary>
+''' <summary>The update check's notice (Updater.vb): the server's answer "id.rev".</summary>
 Public Delegate Sub StatusHandler(ByVal e As UpdateEventArgs)
 
 ''' <summary>The colours of the level legend (AboutDialog): header and text, then the levels from normal to mega.</summary>
