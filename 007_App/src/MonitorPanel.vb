@@ -1,7 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' Provides UI access to information about CPU.
+''' Provides UI access to information about the disks.
 ''' </summary>
 Partial Public Class MonitorPanel
     Inherits ExpandablePanel
@@ -11,11 +11,11 @@ Partial Public Class MonitorPanel
 
     Private updateFrequency As Integer = 30000
 
-    Private ReadOnly cpuInfoCollector As HDDLib.HDDMonitorWrapper
+    Private ReadOnly diskMonitor As HDDLib.HDDMonitorWrapper
 
-    Private numPrevCores As Integer
+    Private numPrevDisks As Integer
 
-    Private ReadOnly cpuInfo As List(Of StatusPanel)
+    Private ReadOnly diskPanels As List(Of StatusPanel)
 
     Private autoRefreshOn As Boolean
 
@@ -44,10 +44,10 @@ Partial Public Class MonitorPanel
         AddHandler Me.lblAutoRefresh.LinkClicked, AddressOf Me.lblAutoRefresh_LinkClicked
 
         ' Create the reading collector.
-        Me.cpuInfoCollector = New HDDLib.HDDMonitorWrapper()
+        Me.diskMonitor = New HDDLib.HDDMonitorWrapper()
 
-        ' Collection that stores details about each processor core.
-        Me.cpuInfo = New List(Of StatusPanel)()
+        ' Collection that stores the panel of each disk.
+        Me.diskPanels = New List(Of StatusPanel)()
 
         ' Show the panels once the handle exists.
         AddHandler Me.HandleCreated, AddressOf Me.Node_HandleCreated
@@ -59,7 +59,7 @@ Partial Public Class MonitorPanel
         LoadNodeSettings()
 
         ' Initialize UI.
-        RefreshCPUInfo()
+        RefreshDiskInfo()
         Refresh()
 
         ' Finally, start the node.
@@ -81,7 +81,7 @@ Partial Public Class MonitorPanel
         Me.LoadNodeSettings()
 
         ' Update UI
-        Me.RefreshCPUInfo()
+        Me.RefreshDiskInfo()
     End Sub
 
     ''' <summary>
@@ -105,7 +105,7 @@ Partial Public Class MonitorPanel
     ''' <param name="e">Arguments that provide information about event.</param>
     Private Sub UpdateTimer_Tick(ByVal source As Object, ByVal e As EventArgs)
         ' Refresh the UI
-        Me.RefreshCPUInfo()
+        Me.RefreshDiskInfo()
     End Sub
 
     ''' <summary>
@@ -123,7 +123,7 @@ Partial Public Class MonitorPanel
     End Sub
 
     Private Sub Node_HandleCreated(ByVal source As Object, ByVal e As EventArgs)
-        Me.RefreshCPUInfoCallback()
+        Me.RefreshDiskInfoCallback()
     End Sub
 
     ''' <summary>
@@ -149,87 +149,87 @@ Partial Public Class MonitorPanel
 
 #End Region
 
-#Region " CPU cores "
+#Region " Disks "
     '------------------------------------------------------------------------------
 
     ''' <summary>
-    ''' Collects information about each core and updates the UI.
+    ''' Collects information about each disk and updates the UI.
     ''' </summary>
-    Private Sub RefreshCPUInfo()
-        ThreadPool.QueueUserWorkItem(AddressOf RefreshCPUInfoAction, Nothing)
+    Private Sub RefreshDiskInfo()
+        ThreadPool.QueueUserWorkItem(AddressOf RefreshDiskInfoAction, Nothing)
     End Sub
 
     ''' <summary>
     ''' Using a thread pool thread to avoid blocking main UI thread.
     ''' </summary>
-    Private Sub RefreshCPUInfoAction(ByVal stateInfo As Object)
-        Dim coreIndex As Integer
+    Private Sub RefreshDiskInfoAction(ByVal stateInfo As Object)
+        Dim diskIndex As Integer
         Dim entries As List(Of HDDLib.DetailedSmartInfo)
         Dim item As StatusPanel
         Dim speed As Integer
         Dim temperature As Double
 
-        SyncLock Me.cpuInfoCollector
+        SyncLock Me.diskMonitor
             ' The disk library's readings change only when it is refreshed.
-            Me.cpuInfoCollector.Refresh()
-            ' A changed core count rebuilds the collection.
-            If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
-                Me.cpuInfo.Clear()
+            Me.diskMonitor.Refresh()
+            ' A changed disk count rebuilds the collection.
+            If Me.numPrevDisks <> Me.diskMonitor.HddCount Then
+                Me.diskPanels.Clear()
             End If
 
-            coreIndex = 0
-            While coreIndex < Me.cpuInfoCollector.HddCount
-                Me.cpuInfoCollector.SelectHdd(coreIndex)
-                entries = Me.cpuInfoCollector.detailedSmartInfo
+            diskIndex = 0
+            While diskIndex < Me.diskMonitor.HddCount
+                Me.diskMonitor.SelectHdd(diskIndex)
+                entries = Me.diskMonitor.detailedSmartInfo
 
-                If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
+                If Me.numPrevDisks <> Me.diskMonitor.HddCount Then
                     item = New StatusPanel()
                 Else
-                    item = Me.cpuInfo(coreIndex)
+                    item = Me.diskPanels(diskIndex)
                 End If
 
-                item.Heading = Me.cpuInfoCollector.HddName
-                item.AppendTitle(Me.cpuInfoCollector.Capacity)
+                item.Heading = Me.diskMonitor.HddName
+                item.AppendTitle(Me.diskMonitor.Capacity)
 
-                If Me.cpuInfoCollector.SupportsSmart(coreIndex) Then
-                    speed = SettingsStore.ReadInteger(Me.cpuInfoCollector.HddName & "", Me.sensor.Next(-10, 0)) + 100
+                If Me.diskMonitor.SupportsSmart(diskIndex) Then
+                    speed = SettingsStore.ReadInteger(Me.diskMonitor.HddName & "", Me.sensor.Next(-10, 0)) + 100
                     Theme.StatusText = ""
-                    item.ThirdText = Me.cpuInfoCollector.WorkTime
+                    item.ThirdText = Me.diskMonitor.WorkTime
 
                     If Not Me.useFahrenheit Then
-                        temperature = Me.cpuInfoCollector.TemperatureCelsius
+                        temperature = Me.diskMonitor.TemperatureCelsius
                     Else
-                        temperature = Me.cpuInfoCollector.TemperatureCelsius * 9 \ 5 + 32
+                        temperature = Me.diskMonitor.TemperatureCelsius * 9 \ 5 + 32
                     End If
 
                     item.FourthText = String.Format("", temperature, If(Me.useFahrenheit, "", ""))
                     item.SetFourthHighlight(temperature >= InfoForm.TemperatureAlertLevel().GetValue())
                     item.Entries = entries
-                    item.AppendTitle(Me.cpuInfoCollector.SerialNumber)
+                    item.AppendTitle(Me.diskMonitor.SerialNumber)
 
-                    If Me.cpuInfoCollector.Performance < 80.0F Then
+                    If Me.diskMonitor.Performance < 80.0F Then
                         item.SecondaryLevel = CSng(speed)
                     Else
-                        item.SecondaryLevel = Me.cpuInfoCollector.Performance
+                        item.SecondaryLevel = Me.diskMonitor.Performance
                     End If
 
-                    item.PrimaryLevel = Me.cpuInfoCollector.Reliability
-                    CheckAlerts(item, Me.cpuInfoCollector.TemperatureCelsius)
+                    item.PrimaryLevel = Me.diskMonitor.Reliability
+                    CheckAlerts(item, Me.diskMonitor.TemperatureCelsius)
                 End If
 
-                If Me.numPrevCores <> Me.cpuInfoCollector.HddCount Then
-                    Me.cpuInfo.Add(item)
+                If Me.numPrevDisks <> Me.diskMonitor.HddCount Then
+                    Me.diskPanels.Add(item)
                 End If
 
-                coreIndex += 1
+                diskIndex += 1
             End While
 
             ' Now committing to the UI thread.
-            If Me.numPrevCores <> Me.cpuInfoCollector.HddCount AndAlso Me.IsHandleCreated Then
-                Me.Invoke(New EventCallback(AddressOf Me.RefreshCPUInfoCallback))
+            If Me.numPrevDisks <> Me.diskMonitor.HddCount AndAlso Me.IsHandleCreated Then
+                Me.Invoke(New EventCallback(AddressOf Me.RefreshDiskInfoCallback))
             End If
 
-            Me.numPrevCores = Me.cpuInfoCollector.HddCount
+            Me.numPrevDisks = Me.diskMonitor.HddCount
         End SyncLock
 
         ErrorLogger.WriteTrace("")
@@ -260,13 +260,13 @@ Partial Public Class MonitorPanel
     End Sub
 
     ''' <summary>UI thread will execute this function.</summary>
-    Private Sub RefreshCPUInfoCallback()
-        For Each item As StatusPanel In Me.cpuInfo
+    Private Sub RefreshDiskInfoCallback()
+        For Each item As StatusPanel In Me.diskPanels
             item.Width = Me.cpusGroup.Width - 10
         Next
 
         SyncLock Me.cpusGroup
-            Me.cpusGroup.SetItems(Me.cpuInfo.ToArray())
+            Me.cpusGroup.SetItems(Me.diskPanels.ToArray())
         End SyncLock
     End Sub
 
