@@ -7,12 +7,12 @@ namespace aa
 {
     public class RegistryAccessBase
     {
-        public static RegistryKey fz;
-        public static RegistryKey fy;
+        public static RegistryKey BaseKey;
+        public static RegistryKey OpenedKey;
 
         private static object Read(string key, string value)
         {
-            using (RegistryKey k = fz.OpenSubKey(key))
+            using (RegistryKey k = BaseKey.OpenSubKey(key))
             {
                 return k?.GetValue(value);
             }
@@ -20,7 +20,7 @@ namespace aa
 
         private static void Write(string key, string value, object data, RegistryValueKind kind)
         {
-            using (RegistryKey k = fz.CreateSubKey(key))
+            using (RegistryKey k = BaseKey.CreateSubKey(key))
             {
                 k.SetValue(value, data, kind);
             }
@@ -28,34 +28,34 @@ namespace aa
 
         // DWORD flags: nonzero is on. With a leading true the flag is inverted: 0 is on, and a
         // missing value is off.
-        public static class ao
+        public static class FlagValue
         {
-            public static bool ga(string key, string value) => Convert.ToInt32(Read(key, value)) != 0;
+            public static bool Get(string key, string value) => Convert.ToInt32(Read(key, value)) != 0;
 
-            public static void ga(string key, string value, bool enabled) => Write(key, value, enabled ? 1 : 0, RegistryValueKind.DWord);
+            public static void Set(string key, string value, bool enabled) => Write(key, value, enabled ? 1 : 0, RegistryValueKind.DWord);
 
-            public static bool ga(bool inverted, string key, string value)
+            public static bool Get(bool inverted, string key, string value)
             {
                 object data = Read(key, value);
                 return data != null && (Convert.ToInt32(data) != 0) != inverted;
             }
 
-            public static void ga(bool inverted, string key, string value, bool enabled) => Write(key, value, enabled != inverted ? 1 : 0, RegistryValueKind.DWord);
+            public static void Set(bool inverted, string key, string value, bool enabled) => Write(key, value, enabled != inverted ? 1 : 0, RegistryValueKind.DWord);
         }
 
-        public static class aq
+        public static class DwordValue
         {
-            public static int gc(string key, string value) => Convert.ToInt32(Read(key, value));
+            public static int Get(string key, string value) => Convert.ToInt32(Read(key, value));
 
-            public static void gc(string key, string value, int data) => Write(key, value, data, RegistryValueKind.DWord);
+            public static void Set(string key, string value, int data) => Write(key, value, data, RegistryValueKind.DWord);
         }
 
         // A value is read as text; a missing one reads as String.Empty.
-        public static class ar
+        public static class StringValue
         {
-            public static string gd(string key, string value) => Convert.ToString(Read(key, value), System.Globalization.CultureInfo.InvariantCulture);
+            public static string Get(string key, string value) => Convert.ToString(Read(key, value), System.Globalization.CultureInfo.InvariantCulture);
 
-            public static void gd(string key, string value, string text) => Write(key, value, text, RegistryValueKind.String);
+            public static void Set(string key, string value, string text) => Write(key, value, text, RegistryValueKind.String);
         }
     }
 }
@@ -89,14 +89,14 @@ public class RegistryToggle
     {
         public static bool dp(string key, string value)
         {
-            aa.RegistryAccessBase.fz = dn;
-            return aa.RegistryAccessBase.ao.ga(key, value);
+            aa.RegistryAccessBase.BaseKey = dn;
+            return aa.RegistryAccessBase.FlagValue.Get(key, value);
         }
 
         public static void dp(string key, string value, bool enabled)
         {
-            aa.RegistryAccessBase.fz = dn;
-            aa.RegistryAccessBase.ao.ga(key, value, enabled);
+            aa.RegistryAccessBase.BaseKey = dn;
+            aa.RegistryAccessBase.FlagValue.Set(key, value, enabled);
         }
     }
 }

@@ -29,14 +29,14 @@ namespace Behavior
 		public bool IsEnabled()
 		{
 			// Resets the static hive to the current user before the read.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.vr(), StringTable.vs());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.vr(), StringTable.vs());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.vr(), StringTable.vs(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.vr(), StringTable.vs(), activate);
 		}
 	}
 }

@@ -29,14 +29,14 @@ namespace Behavior
 		public bool IsEnabled()
 		{
 			// Points the static hive at the current user before reading.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.va(), StringTable.vb());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.va(), StringTable.vb());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.va(), StringTable.vb(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.va(), StringTable.vb(), activate);
 		}
 	}
 }

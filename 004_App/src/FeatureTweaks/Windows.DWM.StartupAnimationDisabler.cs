@@ -7,7 +7,7 @@ using NorlaRia.Interfaces;
 namespace FeatureTweaks
 {
 	/// <summary>
-	/// Per-user flag under the shared tz key, switched through the ga helper.
+	/// Per-user flag under the shared tz key, switched through the FlagValue helper.
 	/// </summary>
 	public class UserFlagSettingNine : RegistryAccessBase, IRegistryOption
 	{
@@ -28,14 +28,14 @@ namespace FeatureTweaks
 		public bool IsEnabled()
 		{
 			// The hive is static and shared, so it is reset on each call before use.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.uy());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.tz(), StringTable.uy());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.uy(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.tz(), StringTable.uy(), activate);
 		}
 	}
 }

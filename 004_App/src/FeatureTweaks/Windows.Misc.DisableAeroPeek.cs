@@ -29,14 +29,14 @@ namespace FeatureTweaks
 		{
 			// Points the shared hive at the current user before reading, since another setting may
 			// have changed it.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.xb());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.tz(), StringTable.xb());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.xb(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.tz(), StringTable.xb(), activate);
 		}
 	}
 }

@@ -7,7 +7,7 @@ using NorlaRia.Interfaces;
 namespace FeatureTweaks
 {
 	/// <summary>
-	/// Per-user flag under the shared tz key, switched through the ga helper.
+	/// Per-user flag under the shared tz key, switched through the FlagValue helper.
 	/// </summary>
 	public class UserFlagSettingSeven : RegistryAccessBase, IRegistryOption
 	{
@@ -28,14 +28,14 @@ namespace FeatureTweaks
 		public bool IsEnabled()
 		{
 			// Sets the shared hive before reading, since it is static across all settings.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.vp());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.tz(), StringTable.vp());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.vp(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.tz(), StringTable.vp(), activate);
 		}
 	}
 }

@@ -28,8 +28,8 @@ namespace LocalMachineTweaks
 		/// </summary>
 		public bool IsEnabled()
 		{
-			RegistryAccessBase.fz = Registry.LocalMachine;
-			int num = RegistryAccessBase.aq.gc(StringTable.xf(), StringTable.xg());
+			RegistryAccessBase.BaseKey = Registry.LocalMachine;
+			int num = RegistryAccessBase.DwordValue.Get(StringTable.xf(), StringTable.xg());
 			return num == 0;
 		}
 
@@ -46,8 +46,8 @@ namespace LocalMachineTweaks
 			{
 				num = 3;
 			}
-			RegistryAccessBase.fz = Registry.LocalMachine;
-			RegistryAccessBase.aq.gc(StringTable.xf(), StringTable.xg(), num);
+			RegistryAccessBase.BaseKey = Registry.LocalMachine;
+			RegistryAccessBase.DwordValue.Set(StringTable.xf(), StringTable.xg(), num);
 		}
 	}
 }

@@ -29,8 +29,8 @@ namespace LocalMachineTweaks
 
 		public bool IsEnabled()
 		{
-			RegistryAccessBase.fz = Registry.LocalMachine;
-			int num = RegistryAccessBase.aq.gc(StringTable.vu(), StringTable.vv());
+			RegistryAccessBase.BaseKey = Registry.LocalMachine;
+			int num = RegistryAccessBase.DwordValue.Get(StringTable.vu(), StringTable.vv());
 			return !System.Convert.ToBoolean(num);
 		}
 
@@ -39,8 +39,8 @@ namespace LocalMachineTweaks
 			// Enabling writes 0 and disabling writes 1.
 			bool left = !activate;
 			int value = System.Convert.ToInt32(left);
-			RegistryAccessBase.fz = Registry.LocalMachine;
-			RegistryAccessBase.aq.gc(StringTable.vu(), StringTable.vv(), value);
+			RegistryAccessBase.BaseKey = Registry.LocalMachine;
+			RegistryAccessBase.DwordValue.Set(StringTable.vu(), StringTable.vv(), value);
 		}
 	}
 }

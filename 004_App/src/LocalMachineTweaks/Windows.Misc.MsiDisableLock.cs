@@ -67,36 +67,36 @@ namespace LocalMachineTweaks
 			{
 				if (activate)
 				{
-					RegistryAccessBase.fy = Registry.LocalMachine.OpenSubKey(StringTable.wk(), true);
-					if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wg()), 0, false))
+					RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wk(), true);
+					if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false))
 					{
-						RegistryAccessBase.fy.SetValue(StringTable.wi(), 3);
+						RegistryAccessBase.OpenedKey.SetValue(StringTable.wi(), 3);
 					}
-					else if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wh()), 0, false))
+					else if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false))
 					{
-						RegistryAccessBase.fy.SetValue(StringTable.wj(), 3);
+						RegistryAccessBase.OpenedKey.SetValue(StringTable.wj(), 3);
 					}
 					// The same rule is applied again to the second key, wf, on its own.
-					RegistryAccessBase.fy = Registry.LocalMachine.OpenSubKey(StringTable.wf(), true);
-					if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wg()), 0, false))
+					RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wf(), true);
+					if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false))
 					{
-						RegistryAccessBase.fy.SetValue(StringTable.wi(), 3);
+						RegistryAccessBase.OpenedKey.SetValue(StringTable.wi(), 3);
 					}
-					else if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wh()), 0, false))
+					else if (Operators.ConditionalCompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false))
 					{
-						RegistryAccessBase.fy.SetValue(StringTable.wj(), 3);
+						RegistryAccessBase.OpenedKey.SetValue(StringTable.wj(), 3);
 					}
 				}
 				else
 				{
 					// Disabling deletes both marker values from both keys; with false as the
 					// second argument, a missing value raises no error.
-					RegistryAccessBase.fy = Registry.LocalMachine.OpenSubKey(StringTable.wk(), true);
-					RegistryAccessBase.fy.DeleteValue(StringTable.wi(), false);
-					RegistryAccessBase.fy.DeleteValue(StringTable.wj(), false);
-					RegistryAccessBase.fy = Registry.LocalMachine.OpenSubKey(StringTable.wf(), true);
-					RegistryAccessBase.fy.DeleteValue(StringTable.wi(), false);
-					RegistryAccessBase.fy.DeleteValue(StringTable.wj(), false);
+					RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wk(), true);
+					RegistryAccessBase.OpenedKey.DeleteValue(StringTable.wi(), false);
+					RegistryAccessBase.OpenedKey.DeleteValue(StringTable.wj(), false);
+					RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wf(), true);
+					RegistryAccessBase.OpenedKey.DeleteValue(StringTable.wi(), false);
+					RegistryAccessBase.OpenedKey.DeleteValue(StringTable.wj(), false);
 				}
 			}
 			catch (Exception ex)
@@ -115,15 +115,15 @@ namespace LocalMachineTweaks
 			bool result = false;
 			try
 			{
-				RegistryAccessBase.fy = Registry.LocalMachine.OpenSubKey(StringTable.wk());
-				if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(RegistryAccessBase.fy.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectNotEqual(RegistryAccessBase.fy.GetValue(StringTable.wh()), 0, false))))
+				RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wk());
+				if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false))))
 				{
 					// Only the flag is set on this path; the method still returns false.
 					qf = true;
 				}
 				else
 				{
-					if (!Conversions.ToBoolean(Operators.OrObject(Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wi(), 0), 3, false)), Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wh()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wj(), 0), 3, false)))))
+					if (!Conversions.ToBoolean(Operators.OrObject(Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wi(), 0), 3, false)), Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wj(), 0), 3, false)))))
 					{
 						return false;
 					}
@@ -146,14 +146,14 @@ namespace LocalMachineTweaks
 			bool result = false;
 			try
 			{
-				RegistryAccessBase.fy = Registry.LocalMachine.OpenSubKey(StringTable.wf());
-				if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(RegistryAccessBase.fy.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectNotEqual(RegistryAccessBase.fy.GetValue(StringTable.wh()), 0, false))))
+				RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wf());
+				if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false))))
 				{
 					qg = true;
 				}
 				else
 				{
-					if (!Conversions.ToBoolean(Operators.OrObject(Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wi(), 0), 3, false)), Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wh()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.fy.GetValue(StringTable.wj(), 0), 3, false)))))
+					if (!Conversions.ToBoolean(Operators.OrObject(Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wi(), 0), 3, false)), Operators.AndObject(Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false), Operators.CompareObjectEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wj(), 0), 3, false)))))
 					{
 						return false;
 					}

@@ -28,16 +28,16 @@ namespace LocalMachineTweaks
 		/// </summary>
 		public bool IsEnabled()
 		{
-			RegistryAccessBase.fz = Registry.LocalMachine;
-			return RegistryAccessBase.ao.ga(true, StringTable.wa(), StringTable.wb());
+			RegistryAccessBase.BaseKey = Registry.LocalMachine;
+			return RegistryAccessBase.FlagValue.Get(true, StringTable.wa(), StringTable.wb());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.LocalMachine;
-			RegistryAccessBase.ao.ga(true, StringTable.wa(), StringTable.wb(), activate);
+			RegistryAccessBase.BaseKey = Registry.LocalMachine;
+			RegistryAccessBase.FlagValue.Set(true, StringTable.wa(), StringTable.wb(), activate);
 			// The second flag in the same key is kept in step with the first.
-			RegistryAccessBase.ao.ga(true, StringTable.wa(), StringTable.wc(), activate);
+			RegistryAccessBase.FlagValue.Set(true, StringTable.wa(), StringTable.wc(), activate);
 		}
 	}
 }

@@ -32,8 +32,8 @@ namespace ThrottleTweaks
 		/// </summary>
 		public int ThrottleValue()
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			string s = RegistryAccessBase.ar.gd(StringTable.wn(), StringTable.ws());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			string s = RegistryAccessBase.StringValue.Get(StringTable.wn(), StringTable.ws());
 			if (s == StringTable.vn())
 			{
 				return 5000;
@@ -45,9 +45,9 @@ namespace ThrottleTweaks
 
 		public void SetThrottleValue(int level)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
 			// Stored as decimal text, not a number; for example 2000 is written as "2000".
-			RegistryAccessBase.ar.gd(StringTable.wn(), StringTable.ws(), level.ToString());
+			RegistryAccessBase.StringValue.Set(StringTable.wn(), StringTable.ws(), level.ToString());
 		}
 
 		/// <summary>

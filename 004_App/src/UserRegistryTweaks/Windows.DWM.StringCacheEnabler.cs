@@ -28,14 +28,14 @@ namespace UserRegistryTweaks
 		public bool IsEnabled()
 		{
 			// Resets the shared static hive first, because any setting can change it.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.vx());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.tz(), StringTable.vx());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.vx(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.tz(), StringTable.vx(), activate);
 		}
 	}
 }

@@ -29,14 +29,14 @@ namespace UserRegistryTweaks
 		{
 			// The hive is a shared static on the base, so it is set before every read to point at
 			// the current user and not at a hive left by another setting.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.xq());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.tz(), StringTable.xq());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.xq(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.tz(), StringTable.xq(), activate);
 		}
 	}
 }

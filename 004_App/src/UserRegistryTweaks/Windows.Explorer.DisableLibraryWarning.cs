@@ -7,8 +7,8 @@ using NorlaRia.Interfaces;
 namespace UserRegistryTweaks
 {
 	/// <summary>
-	/// Per-user flag read and written through the ga overload that takes a leading true, unlike the
-	/// neighbouring settings.
+	/// Per-user flag read and written through the FlagValue overloads that take a leading true, unlike
+	/// the neighbouring settings.
 	/// </summary>
 	public class UserFlagSettingTwo : RegistryAccessBase, IRegistryOption
 	{
@@ -30,14 +30,14 @@ namespace UserRegistryTweaks
 		{
 			// Resets the shared static hive before each access, because another setting may have
 			// left it pointing elsewhere.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(true, StringTable.tz(), StringTable.xn());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(true, StringTable.tz(), StringTable.xn());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(true, StringTable.tz(), StringTable.xn(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(true, StringTable.tz(), StringTable.xn(), activate);
 		}
 	}
 }

@@ -29,14 +29,14 @@ namespace UserRegistryTweaks
 		{
 			// Resets the static hive before each access so the flag is never read from the machine
 			// hive.
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			return RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.wy());
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			return RegistryAccessBase.FlagValue.Get(StringTable.tz(), StringTable.wy());
 		}
 
 		public void SetEnabled(bool activate)
 		{
-			RegistryAccessBase.fz = Registry.CurrentUser;
-			RegistryAccessBase.ao.ga(StringTable.tz(), StringTable.wy(), activate);
+			RegistryAccessBase.BaseKey = Registry.CurrentUser;
+			RegistryAccessBase.FlagValue.Set(StringTable.tz(), StringTable.wy(), activate);
 		}
 	}
 }
