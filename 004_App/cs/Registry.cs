@@ -83,19 +83,19 @@ namespace E
 // The startup flags' accessor: the same DWORD flags on its own shared hive.
 public class RegistryToggle
 {
-    public static RegistryKey dn;
+    public static RegistryKey BaseKey;
 
-    public static class n
+    public static class FlagValue
     {
-        public static bool dp(string key, string value)
+        public static bool Get(string key, string value)
         {
-            aa.RegistryAccessBase.BaseKey = dn;
+            aa.RegistryAccessBase.BaseKey = BaseKey;
             return aa.RegistryAccessBase.FlagValue.Get(key, value);
         }
 
-        public static void dp(string key, string value, bool enabled)
+        public static void Set(string key, string value, bool enabled)
         {
-            aa.RegistryAccessBase.BaseKey = dn;
+            aa.RegistryAccessBase.BaseKey = BaseKey;
             aa.RegistryAccessBase.FlagValue.Set(key, value, enabled);
         }
     }

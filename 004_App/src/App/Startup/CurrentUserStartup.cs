@@ -20,14 +20,14 @@ namespace App.Startup
 
         public bool GetEnabled()
         {
-            RegistryToggle.dn = Registry.CurrentUser;
-            return RegistryToggle.n.dp(RegistryNames.rp(), RegistryNames.rs());
+            RegistryToggle.BaseKey = Registry.CurrentUser;
+            return RegistryToggle.FlagValue.Get(RegistryNames.rp(), RegistryNames.rs());
         }
 
         public void SetEnabled(bool b)
         {
-            RegistryToggle.dn = Registry.CurrentUser;
-            RegistryToggle.n.dp(RegistryNames.rp(), RegistryNames.rs(), b);
+            RegistryToggle.BaseKey = Registry.CurrentUser;
+            RegistryToggle.FlagValue.Set(RegistryNames.rp(), RegistryNames.rs(), b);
         }
     }
 }

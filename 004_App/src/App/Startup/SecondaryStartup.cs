@@ -20,14 +20,14 @@ namespace App.Startup
 
         public bool GetAltEnabled()
         {
-            RegistryToggle.dn = Registry.CurrentUser;
-            return RegistryToggle.n.dp(RegistryNames.rp(), RegistryNames.rq());
+            RegistryToggle.BaseKey = Registry.CurrentUser;
+            return RegistryToggle.FlagValue.Get(RegistryNames.rp(), RegistryNames.rq());
         }
 
         public void SetAltEnabled(bool b)
         {
-            RegistryToggle.dn = Registry.CurrentUser;
-            RegistryToggle.n.dp(RegistryNames.rp(), RegistryNames.rq(), b);
+            RegistryToggle.BaseKey = Registry.CurrentUser;
+            RegistryToggle.FlagValue.Set(RegistryNames.rp(), RegistryNames.rq(), b);
         }
     }
 }
