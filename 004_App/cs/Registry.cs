@@ -63,18 +63,18 @@ namespace aa
 namespace E
 {
     // A string setting kept as the default value of a current-user key.
-    public class et : IDisposable
+    public class DefaultValueSetting : IDisposable
     {
         private readonly RegistryKey key;
 
-        public et(string path)
+        public DefaultValueSetting(string path)
         {
             key = Registry.CurrentUser.CreateSubKey(path);
         }
 
-        public string tg() => key.GetValue(String.Empty) as string;
+        public string Get() => key.GetValue(String.Empty) as string;
 
-        public void th(string text) => key.SetValue(String.Empty, text, RegistryValueKind.String);
+        public void Set(string text) => key.SetValue(String.Empty, text, RegistryValueKind.String);
 
         public void Dispose() => key.Close();
     }

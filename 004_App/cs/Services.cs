@@ -1,4 +1,4 @@
-// Stops (h) and starts (i) the service that the service actions name; the name is a hidden string.
+// Stops and starts the service that the service actions name; the name is a hidden string.
 // The service is looked up among the installed ones, so a name that is not installed does nothing.
 using System;
 using System.Diagnostics;
@@ -12,9 +12,9 @@ namespace D
         // Hidden string: not decoded here, String.Empty.
         private static string a() => String.Empty;
 
-        public static void h() => Control(false);
+        public static void Stop() => Control(false);
 
-        public static void i() => Control(true);
+        public static void Start() => Control(true);
 
         private static void Control(bool start)
         {

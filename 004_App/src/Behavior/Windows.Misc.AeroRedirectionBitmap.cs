@@ -9,8 +9,8 @@ using NorlaRia.Interfaces;
 namespace Behavior
 {
 	/// <summary>
-	/// Holds a string state through et rather than a number; enabled means it equals
-	/// StringTable.ur() exactly.
+	/// Holds a string state through DefaultValueSetting rather than a number; enabled means it
+	/// equals StringTable.ur() exactly.
 	/// </summary>
 	[RegistryBacked]
 	public class ComparedStringSetting : RegistryAccessBase, IRegistryOption
@@ -31,11 +31,11 @@ namespace Behavior
 
 		public bool IsEnabled()
 		{
-			using (et aeroTransparency = new et(StringTable.xd()))
+			using (DefaultValueSetting aeroTransparency = new DefaultValueSetting(StringTable.xd()))
 			{
 				// Compared as text with case sensitivity, since the last argument is false, so a
 				// value in different case reads as disabled.
-				if (Operators.CompareString(aeroTransparency.tg(), StringTable.ur(), false) == 0)
+				if (Operators.CompareString(aeroTransparency.Get(), StringTable.ur(), false) == 0)
 				{
 					return true;
 				}
@@ -46,14 +46,14 @@ namespace Behavior
 		public void SetEnabled(bool activate)
 		{
 			// Always writes one of two fixed strings, ur when enabled and up otherwise.
-			using (et aeroTransparency = new et(StringTable.xd()))
+			using (DefaultValueSetting aeroTransparency = new DefaultValueSetting(StringTable.xd()))
 			{
 				if (activate)
 				{
-					aeroTransparency.th(StringTable.ur());
+					aeroTransparency.Set(StringTable.ur());
 					return;
 				}
-				aeroTransparency.th(StringTable.up());
+				aeroTransparency.Set(StringTable.up());
 			}
 		}
 	}

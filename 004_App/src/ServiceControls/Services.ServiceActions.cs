@@ -6,7 +6,7 @@ using NorlaRia.Interfaces;
 namespace ServiceControls
 {
 	/// <summary>
-	/// Stops services through ServiceManager.h; this action has no on/off state to read back.
+	/// Stops services through ServiceManager.Stop; this action has no on/off state to read back.
 	/// </summary>
 	public class ServiceStopAction : ITask
 	{
@@ -21,7 +21,7 @@ namespace ServiceControls
 
 		public void RunAction()
 		{
-			ServiceManager.h();
+			ServiceManager.Stop();
 		}
 
 		public string Description()
@@ -31,7 +31,7 @@ namespace ServiceControls
 	}
 
 	/// <summary>
-	/// The counterpart to the stop action, running ServiceManager.i.
+	/// The counterpart to the stop action, running ServiceManager.Start.
 	/// </summary>
 	public class ServiceStartAction : ITask
 	{
@@ -46,7 +46,7 @@ namespace ServiceControls
 
 		public void RunAction()
 		{
-			ServiceManager.i();
+			ServiceManager.Start();
 		}
 
 		public string Description()
