@@ -6,8 +6,8 @@ namespace LocalMachineTweaks
     public partial class CombinedMachineFlagSetting
     {
         // Set when a key has neither marker value at zero.
-        private bool qf;
-        private bool qg;
+        private bool firstKeyNonZero;
+        private bool secondKeyNonZero;
 
         string IBooleanTweaker.Name => Label();
         string IBooleanTweaker.Description => Description();

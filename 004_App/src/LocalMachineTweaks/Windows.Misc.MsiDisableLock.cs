@@ -22,31 +22,32 @@ namespace LocalMachineTweaks
 		}
 
 		/// <summary>
-		/// State comes from two keys, wk and wf. Each helper either sets a flag (qf, qg) when both
-		/// wg and wh are nonzero, or returns true when a zeroed value has its partner set to 3.
+		/// State comes from two keys, wk and wf. Each helper either sets a flag (firstKeyNonZero,
+		/// secondKeyNonZero) when both wg and wh are nonzero, or returns true when a zeroed value
+		/// has its partner set to 3.
 		/// </summary>
 		public bool IsEnabled()
 		{
 			bool result;
-			// Called once for their side effect of setting qf and qg; the return values are
-			// ignored here and are asked for again below.
-			this.MakeEveryUserWaitForBrokenMSI();
-			this.UserListContainsCurrentUser();
+			// Called once for their side effect of setting firstKeyNonZero and secondKeyNonZero;
+			// the return values are ignored here and are asked for again below.
+			this.IsFirstKeyMarked();
+			this.IsSecondKeyMarked();
 			// With both flags set, no value in either key is zero, so the setting counts as
 			// disabled.
-			if (qf && qg)
+			if (firstKeyNonZero && secondKeyNonZero)
 			{
 				result = false;
 			}
-			else if (qf && this.UserListContainsCurrentUser())
+			else if (firstKeyNonZero && this.IsSecondKeyMarked())
 			{
 				result = true;
 			}
-			else if (this.MakeEveryUserWaitForBrokenMSI() && qg)
+			else if (this.IsFirstKeyMarked() && secondKeyNonZero)
 			{
 				result = true;
 			}
-			else if (this.MakeEveryUserWaitForBrokenMSI() && this.UserListContainsCurrentUser())
+			else if (this.IsFirstKeyMarked() && this.IsSecondKeyMarked())
 			{
 				result = true;
 			}
@@ -110,7 +111,7 @@ namespace LocalMachineTweaks
 		/// Reads the wk key. It returns true only when wg is 0 with wi at 3, or wh is 0 with wj at
 		/// 3. A missing wi or wj counts as 0.
 		/// </summary>
-		private bool MakeEveryUserWaitForBrokenMSI()
+		private bool IsFirstKeyMarked()
 		{
 			bool result = false;
 			try
@@ -119,7 +120,7 @@ namespace LocalMachineTweaks
 				if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false))))
 				{
 					// Only the flag is set on this path; the method still returns false.
-					qf = true;
+					firstKeyNonZero = true;
 				}
 				else
 				{
@@ -139,9 +140,10 @@ namespace LocalMachineTweaks
 		}
 		
 		/// <summary>
-		/// Does the same check as the method above, but on the wf key, and sets qg instead of qf.
+		/// Does the same check as the method above, but on the wf key, and sets secondKeyNonZero
+		/// instead of firstKeyNonZero.
 		/// </summary>
-		private bool UserListContainsCurrentUser()
+		private bool IsSecondKeyMarked()
 		{
 			bool result = false;
 			try
@@ -149,7 +151,7 @@ namespace LocalMachineTweaks
 				RegistryAccessBase.OpenedKey = Registry.LocalMachine.OpenSubKey(StringTable.wf());
 				if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wg()), 0, false), Operators.CompareObjectNotEqual(RegistryAccessBase.OpenedKey.GetValue(StringTable.wh()), 0, false))))
 				{
-					qg = true;
+					secondKeyNonZero = true;
 				}
 				else
 				{
