@@ -43,7 +43,7 @@ namespace __n5feceb66ffc86f38d952786c
     // The hashed base of a multi-choice setting: its choices.
     public abstract class __necc2853c85e37f5544d87b8c
     {
-        protected v.IRegistryOption[] qd;
+        protected v.IRegistryOption[] options;
     }
 
     // Hidden strings: the getters are not decoded here and return String.Empty.

@@ -25,7 +25,7 @@ namespace Preferences
 			};
 			// The array order sets the order the choices appear in: the two-valued option first,
 			// then one, then zero.
-			registryOptionGroup.qd = tweakCollection;
+			registryOptionGroup.options = tweakCollection;
 		}
 		
 		public string Label()
@@ -40,7 +40,7 @@ namespace Preferences
 		
 		public IRegistryOption[] Options()
 		{
-			return qd;
+			return options;
 		}
 		
 		private class DwordOneSetting : IRegistryOption
