@@ -29,8 +29,7 @@ namespace LocalMachineTweaks
 		public bool IsEnabled()
 		{
 			RegistryAccessBase.BaseKey = Registry.LocalMachine;
-			int num = RegistryAccessBase.DwordValue.Get(StringTable.xf(), StringTable.xg());
-			return num == 0;
+			return RegistryAccessBase.DwordValue.Get(StringTable.xf(), StringTable.xg()) == 0;
 		}
 
 		public void SetEnabled(bool activate)

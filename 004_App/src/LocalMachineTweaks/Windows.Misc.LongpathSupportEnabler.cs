@@ -30,15 +30,13 @@ namespace LocalMachineTweaks
 		public bool IsEnabled()
 		{
 			RegistryAccessBase.BaseKey = Registry.LocalMachine;
-			int num = RegistryAccessBase.DwordValue.Get(StringTable.vu(), StringTable.vv());
-			return !System.Convert.ToBoolean(num);
+			return !System.Convert.ToBoolean(RegistryAccessBase.DwordValue.Get(StringTable.vu(), StringTable.vv()));
 		}
 
 		public void SetEnabled(bool activate)
 		{
 			// Enabling writes 0 and disabling writes 1.
-			bool left = !activate;
-			int value = System.Convert.ToInt32(left);
+			int value = System.Convert.ToInt32(!activate);
 			RegistryAccessBase.BaseKey = Registry.LocalMachine;
 			RegistryAccessBase.DwordValue.Set(StringTable.vu(), StringTable.vv(), value);
 		}

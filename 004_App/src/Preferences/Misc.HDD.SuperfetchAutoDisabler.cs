@@ -16,16 +16,14 @@ namespace Preferences
 		/// </summary>
 		public RegistryOptionGroup()
 		{
-			RegistryOptionGroup registryOptionGroup = this;
-			IRegistryOption[] tweakCollection = new IRegistryOption[]
+			// The array order sets the order the choices appear in: the two-valued option first,
+			// then one, then zero.
+			options = new IRegistryOption[]
 			{
 				new RegistryOptionGroup.DwordTwoSetting(), 
 				new RegistryOptionGroup.DwordOneSetting(), 
 				new RegistryOptionGroup.DwordZeroSetting()
 			};
-			// The array order sets the order the choices appear in: the two-valued option first,
-			// then one, then zero.
-			registryOptionGroup.options = tweakCollection;
 		}
 		
 		public string Label()
