@@ -17,8 +17,7 @@ Public Class ClassesRootContextEntry : Implements ITweak
     End Function
 
     Public Sub SetShellRegistered(State As Boolean) Implements ITweak.Execute
-        Dim shouldChange As Boolean = Not State
-        If shouldChange Then
+        If Not State Then
             RegistryHelper2.WriteValue(Registry.ClassesRoot, Module1.Decode("", 8), Module1.Decode("", 8), "", RegistryValueKind.String)
             RegistryHelper2.WriteValue(Registry.ClassesRoot, Module1.Decode("", 8), Module1.Decode("", 8), "", RegistryValueKind.String)
         Else

@@ -17,8 +17,7 @@ Public Class LocalMachineDwordToggle : Implements ITweak
     End Function
 
     Public Sub SetMachineEnabled(State As Boolean) Implements ITweak.Execute
-        Dim shouldChange As Boolean = Not State
-        If shouldChange Then
+        If Not State Then
             RegistryHelper2.WriteValue(Registry.LocalMachine, Module1.Decode("", 14), Module1.Decode("", 14), 0, RegistryValueKind.DWord)
         Else
             RegistryHelper2.WriteValue(Registry.LocalMachine, Module1.Decode("", 14), Module1.Decode("", 14), 1, RegistryValueKind.DWord)

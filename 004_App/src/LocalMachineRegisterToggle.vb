@@ -21,8 +21,7 @@ Public Class LocalMachineRegisterToggle
     End Function
 
     Public Sub SetEnabled(value As Boolean) Implements ITweak.SetEnabled
-        Dim disable As Boolean = Not value
-        Dim data As Integer = Convert.ToInt32(disable)
+        Dim data As Integer = Convert.ToInt32(Not value)
         RegistryHelper.BaseKey = Registry.LocalMachine
         RegistryHelper.DwordValueHelper.WriteDwordValue(Decode("", 12), Decode("", 12), data)
     End Sub

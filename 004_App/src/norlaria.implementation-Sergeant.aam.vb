@@ -17,8 +17,7 @@ Public Class CurrentUserDwordToggle : Implements ITweak
     End Function
 
     Public Sub SetCurrentUserEnabled(State As Boolean) Implements ITweak.Execute
-        Dim shouldChange As Boolean = Not State
-        If shouldChange Then
+        If Not State Then
             RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 10), Module1.Decode("", 10), 0, RegistryValueKind.DWord)
         Else
             RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 10), Module1.Decode("", 10), 1, RegistryValueKind.DWord)

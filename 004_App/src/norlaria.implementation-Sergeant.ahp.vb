@@ -17,8 +17,7 @@ Public Class CurrentUserFeatureToggle : Implements ITweak
     End Function
 
     Public Sub SetFeatureEnabled(State As Boolean) Implements ITweak.Execute
-        Dim shouldChange As Boolean = Not State
-        If shouldChange Then
+        If Not State Then
             RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 2), Module1.Decode("", 2), 0, RegistryValueKind.DWord)
         Else
             RegistryHelper2.WriteValue(Registry.CurrentUser, Module1.Decode("", 2), Module1.Decode("", 2), 1, RegistryValueKind.DWord)
