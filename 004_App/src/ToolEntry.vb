@@ -71,7 +71,7 @@ Public Class ToolEntry
                 Process.Start(_file, _params)
             End If
         Catch ex As Exception
-            Logger.b(New Exception(String.Format("", _file, _params, ex)))
+            Logger.LogException(New Exception(String.Format("", _file, _params, ex)))
         End Try
     End Sub
 #End Region

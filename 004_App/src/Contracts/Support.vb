@@ -54,7 +54,7 @@ Public Module Res
 End Module
 
 Public Module Logger
-    Public Sub b(ByVal ex As Exception)
+    Public Sub LogException(ByVal ex As Exception)
         Trace.WriteLine(ex.ToString())
     End Sub
 
@@ -80,7 +80,7 @@ Public Module UiInvoker
                 action()
             End If
         Catch ex As Exception
-            Logger.b(ex)
+            Logger.LogException(ex)
             fallback()
         End Try
     End Sub
