@@ -54,7 +54,7 @@ Public Class ToolEntry
         End Get
     End Property
 
-    Private Function ComparableItem_a() As System.Drawing.Icon Implements ComparableItem.a
+    Private Function ComparableItem_GetIcon() As System.Drawing.Icon Implements ComparableItem.GetIcon
         Return Me.Icon
     End Function
 #End Region

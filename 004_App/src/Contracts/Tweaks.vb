@@ -116,10 +116,10 @@ Public Interface IFlagSource
     Sub WriteEnabled(value As Boolean)
 End Interface
 
-' A program-list entry: IProgramsLauncherIcon, whose icon getter the decompiled code calls a().
+' A program-list entry: IProgramsLauncherIcon, with its icon also returned by GetIcon.
 Public Interface ComparableItem
     Inherits IProgramsLauncherIcon
-    Function a() As Icon
+    Function GetIcon() As Icon
 End Interface
 
 Public Interface TweakItem
