@@ -13,8 +13,8 @@ Public Class CurrentUserDwordReader
     End Function
 
     Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
-        Dim x86 As Integer = System.Convert.ToInt32(RegistryHelper2.ReadValue(Registry.CurrentUser, enc.regkey_expadv_, enc.regvalue_fullpath, &H0))
-        If x86 <> &H4 Then
+        Dim fullPathValue As Integer = System.Convert.ToInt32(RegistryHelper2.ReadValue(Registry.CurrentUser, enc.regkey_expadv_, enc.regvalue_fullpath, &H0))
+        If fullPathValue <> &H4 Then
             Return False
         Else
             Return True
