@@ -1,4 +1,4 @@
-' Stand-in for the background engine behind ConfigurationNotifier (e00.vb), which this repository
+' Stand-in for the background engine behind ConfigurationNotifier (ConfigurationNotifier.vb), which this repository
 ' does not hold. It does no device work: ProcessItem reports the item as a session, logs it and
 ' reports its stage, so the notifier's queue and events run. Cancel stops nothing.
 Public Class ItemInfo
