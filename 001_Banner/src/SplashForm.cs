@@ -124,6 +124,7 @@ public sealed class SplashForm : BaseForm
             {
                 if (!m_running)
                 {
+                    m_progressBar.StopAnimation();
                     base.Close();
                     return;
                 }
@@ -141,7 +142,6 @@ public sealed class SplashForm : BaseForm
             m_running = false;
         }
 
-        m_progressBar.StopAnimation();
         m_thread.Join();
         Application.DoEvents();
         Thread.Sleep(100);
@@ -191,6 +191,7 @@ public sealed class SplashForm : BaseForm
 
         Icon sized = new Icon(icon, 24, 24);
         m_icon = sized.ToBitmap();
+        sized.Dispose();
         if (m_icon.Height != 24)
         {
             Bitmap scaled = new Bitmap(24, 24);
@@ -199,6 +200,7 @@ public sealed class SplashForm : BaseForm
             graphics.InterpolationMode = InterpolationMode.HighQualityBicubic;
             graphics.DrawImage(m_icon, 0, 0, 24, 24);
             graphics.Dispose();
+            m_icon.Dispose();
             m_icon = scaled;
         }
     }

@@ -9,7 +9,13 @@ Public Partial Class BannerForm
     End Sub
     Public Shared Sub CloseSplash()
         ' Does nothing if StartSplash was never called.
-        If CurrentForm IsNot Nothing Then CurrentForm.Close()
+        Dim f As BannerForm = CurrentForm
+        If f Is Nothing Then Return
+        ' Waits until the dialog thread has created the handle so the close reaches its message loop.
+        Do While Not f.IsHandleCreated
+            Thread.Sleep(10)
+        Loop
+        f.Invoke(New MethodInvoker(AddressOf f.Close))
     End Sub
     Public Shared Sub StartSplash()
         CurrentForm = New BannerForm()
@@ -28,14 +34,25 @@ Public Partial Class BannerForm
         Return CurrentForm.Progress.GetValue()
     End Function
     Public Shared Sub SetProgressValue(ByVal a As Integer)
-        CurrentForm.Progress.SetValue(a)
+        If CurrentForm.InvokeRequired Then
+            CurrentForm.Invoke(New MethodInvoker(Sub() CurrentForm.Progress.SetValue(a)))
+        Else
+            CurrentForm.Progress.SetValue(a)
+        End If
     End Sub
 
     Public Shared Function GetStatusText() As String
+        If CurrentForm.InvokeRequired Then
+            Return CStr(CurrentForm.Invoke(New Func(Of String)(Function() CurrentForm.StatusLabel.Text)))
+        End If
         Return CurrentForm.StatusLabel.Text
     End Function
     Public Shared Sub SetStatusText(ByVal a As String)
-        CurrentForm.StatusLabel.Text = a
+        If CurrentForm.InvokeRequired Then
+            CurrentForm.Invoke(New MethodInvoker(Sub() CurrentForm.StatusLabel.Text = a))
+        Else
+            CurrentForm.StatusLabel.Text = a
+        End If
     End Sub
 
     Public Sub SetBannerIcon(ByVal a As Icon)
@@ -44,6 +61,7 @@ Public Partial Class BannerForm
         b = New Icon(a, IconSize, IconSize)
 
         BannerImage = b.ToBitmap()
+        b.Dispose()
         ' The Icon constructor may pick a frame of another size, so resample to an IconSize
         ' square.
         If BannerImage.Height <> IconSize Then
@@ -53,6 +71,7 @@ Public Partial Class BannerForm
             g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             g.DrawImage(BannerImage, 0, 0, IconSize, IconSize)
             g.Dispose()
+            BannerImage.Dispose()
             BannerImage = t
         End If
     End Sub
@@ -64,6 +83,7 @@ Public Partial Class BannerForm
         DrawBannerIcon(e.Graphics, -1, -1)
     End Sub
     Private Sub DrawBannerIcon(ByVal a As Graphics, ByVal b As Integer, ByVal c As Integer)
+        If BannerImage Is Nothing Then Return
         If FixedPosition = True Then
             a.DrawImage(BannerImage, b, c)
         Else

@@ -179,6 +179,7 @@ Public Partial Class SplashForm
         ' For example, a 32-high result is redrawn into 16x16 from largeIcon, before largeIcon
         ' itself is rescaled.
         If smallIcon.Height <> smallIconSize Then
+            smallIcon.Dispose()
             smallIcon = New System.Drawing.Bitmap(smallIconSize, smallIconSize)
             Dim smallGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(smallIcon)
 
@@ -199,6 +200,7 @@ Public Partial Class SplashForm
             largeGraphics.DrawImage(largeIcon, 0, 0, largeIconSize, largeIconSize)
             largeGraphics.Dispose()
 
+            largeIcon.Dispose()
             largeIcon = scaledIcon
         End If
     End Sub
