@@ -29,7 +29,7 @@ Namespace SystemSettings
             End Get
             Set(ByVal value As Boolean)
                 Using regKey As RegistryKey = Registry.LocalMachine.CreateSubKey(Res.SettingsKeyPath())
-                    regKey.SetValue(Res.RegValue_HideFileExtension(), Convert.ToInt32(value).ToString())
+                    regKey.SetValue(Res.RegValue_HideFileExtension(), Convert.ToInt32(Not value).ToString())
                 End Using
             End Set
         End Property
