@@ -203,8 +203,8 @@ Namespace App.Benchmark
       Private Sub _timer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
          If Not Me._isRunning Then Exit Sub
          Dim ts As TimeSpan = (DateTime.Now - Me._startTime)
-         ' Minutes and Seconds are components, not totals. At 1:05:30 the label shows 5 and 30.
-         Dim min As Integer = ts.Minutes
+         ' Minutes are a total and Seconds a component. At 1:05:30 the label shows 65 and 30.
+         Dim min As Integer = CInt(Math.Floor(ts.TotalMinutes))
          Dim sec As Integer = ((DateTime.Now - Me._startTime).Seconds Mod 60)
          Me.lblDuration.Text = String.Format(Global.Z.ResourceText.asf(), min, sec)
          Me.RepaintPage()
