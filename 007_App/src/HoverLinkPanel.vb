@@ -76,8 +76,10 @@ Public Class HoverLinkPanel
 
         If Not Me.IsHovered OrElse oldFont Is Nothing Then Exit Sub
 
+        Dim hoverFont As Font = tweakLeftLabel.Font
         Me.tweakRightLabel.Font = oldFont
         tweakLeftLabel.Font = oldFont
+        If hoverFont IsNot oldFont Then hoverFont.Dispose()
     End Sub
 
     Public Property IsHovered() As Boolean

@@ -88,8 +88,8 @@ Inherits ItemCheckBox
     If e.X > 15 Then
       Dim tmp As New TimeSettingsDialog(XClick)
       XClick = tmp.ShowDialogAndRead()
-      SaveInRegistry()
       Checked = True
+      SaveInRegistry()
     End If
 
     UpdateText()
@@ -187,12 +187,21 @@ Inherits ItemCheckBox
   End Sub
 #End Region
 
+  Private pHoverFont As Font
+
+  Private Sub SetHoverFont(ByVal style As FontStyle)
+    Dim old As Font = pHoverFont
+    pHoverFont = New Font(Font, style)
+    Font = pHoverFont
+    If old IsNot Nothing Then old.Dispose()
+  End Sub
+
   Private Sub XClick_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
-    Font = New Font(Font, FontStyle.Underline)
+    SetHoverFont(FontStyle.Underline)
   End Sub
 
   Private Sub XClick_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-    Font = New Font(Font, FontStyle.Regular)
+    SetHoverFont(FontStyle.Regular)
   End Sub
 
   Private Sub XClick_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
