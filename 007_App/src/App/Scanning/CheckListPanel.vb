@@ -32,6 +32,11 @@ Namespace App.Scanning
                 Try
                     labelTitle.Text = Nothing
                     catalog = value
+                    For Each oldLink As LinkLabel In links
+                        linkToolTip.SetToolTip(oldLink, Nothing)
+                        oldLink.Dispose()
+                        If oldLink.Font IsNot Control.DefaultFont Then oldLink.Font.Dispose()
+                    Next
                     links.Clear()
                     If catalog IsNot Nothing Then
                         ' The whole panel is disabled while FeatureLock reports the catalog as
@@ -48,12 +53,17 @@ Namespace App.Scanning
                             links.Add(link)
                         Next
                         labelEmpty.Visible = catalog.GetItems().Length = 0
-                        flowLinks.Visible = catalog.GetItems().Length > 0
+                        flowLinks.Visible = True
                         ' Links are styled before being added, so they never show unstyled.
                         selectedSource = Me.UpdateLinks()
                         flowLinks.Controls.Clear()
+                        flowLinks.Controls.Add(labelEmpty)
                         flowLinks.Controls.AddRange(links.ToArray())
                     Else
+                        Me.Enabled = True
+                        selectedSource = Nothing
+                        flowLinks.Controls.Add(labelEmpty)
+                        flowLinks.Visible = True
                         labelEmpty.Visible = True
                     End If
                 Catch ex As Exception
@@ -100,6 +110,7 @@ Namespace App.Scanning
                     ErrorReporter.Log(ex)
                 End Try
                 link.Text = source.GetTitle()
+                Dim oldFont As Font = link.Font
                 If enabled Then
                     link.Font = New Font(link.Font, FontStyle.Bold)
                     link.LinkColor = Color.Red
@@ -110,6 +121,7 @@ Namespace App.Scanning
                     link.LinkColor = ThemeColors.Link
                     link.Cursor = Cursors.Hand
                 End If
+                If oldFont IsNot Control.DefaultFont Then oldFont.Dispose()
             Next
             Return selected
         End Function
@@ -122,7 +134,7 @@ Namespace App.Scanning
         ''' Re-enables the source that was selected when Group was assigned.
         ''' </summary>
         Public Sub ApplySelection() Implements IRevertable.Revert
-            selectedSource.SetEnabled(True)
+            If selectedSource IsNot Nothing Then selectedSource.SetEnabled(True)
         End Sub
 
     End Class
