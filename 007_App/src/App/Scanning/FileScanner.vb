@@ -78,9 +78,9 @@ Partial Public Class FileScanner
         ScanFolder(nFile, ResourceText.ehj())
 
         Dim nFileVersion As String = DirectCast(Registry.GetValue(ResourceText.egv(), ResourceText.ehk(), ResourceText.cgp()), String)
-        ' Only values longer than one character get ehl() appended; shorter ones are passed on
-        ' unchanged.
-        bolDisk = nFileVersion.Length <= 1
+        ' Only values longer than one character get ehl() appended; shorter ones and Nothing are
+        ' passed on unchanged.
+        bolDisk = nFileVersion Is Nothing OrElse nFileVersion.Length <= 1
         If Not bolDisk Then
             nFileVersion = nFileVersion & ResourceText.ehl()
         End If
@@ -126,6 +126,8 @@ Partial Public Class FileScanner
             For Each dix In di
                 AddResult(False, dix.FullName, ComputeFolderSize(dix).ToString(), String.Concat(groupText, ResourceText.egs()))
             Next
+        Catch abort As AbortSignal
+            Throw
         Catch pPk As Exception
             ErrorReporter.__n6b86b273ff34fce19d6b804e(pPk)
         End Try
@@ -138,9 +140,9 @@ Partial Public Class FileScanner
 
             Dim dirDocs As String = Environment.GetEnvironmentVariable(ResourceText.egn()) & ResourceText.ego()
             Dim fiDocs As FileInfo = New FileInfo(dirDocs)
-            ' If this file does not exist, Length throws, and the catch below ends the method
-            ' before the settings folder is listed.
-            AddResult(True, dirDocs, fiDocs.Length.ToString(), ResourceText.egp())
+            If fiDocs.Exists Then
+                AddResult(True, dirDocs, fiDocs.Length.ToString(), ResourceText.egp())
+            End If
 
             Dim dirsettings As String = Environment.GetEnvironmentVariable(ResourceText.egn()) & ResourceText.egq()
             Dim dirSet As New DirectoryInfo(dirsettings)
@@ -156,6 +158,8 @@ Partial Public Class FileScanner
                 AddResult(True, fi.FullName, fi.Length.ToString(), ResourceText.egr())
             Next
 
+        Catch abort As AbortSignal
+            Throw
         Catch vX3 As Exception
             ErrorReporter.__n6b86b273ff34fce19d6b804e(vX3)
         End Try
@@ -301,8 +305,8 @@ Partial Public Class FileScanner
 
 #Region "Directory File Empty"
     ''' <summary>
-    ''' Walks subfolders depth first. Return ends only this call, at the first subfolder with
-    ''' content, with avz set True.
+    ''' Walks subfolders depth first. Return ends this call, and then every caller's, at the
+    ''' first subfolder with content, with avz set True.
     ''' </summary>
     Private Sub ScanSubfoldersForContent(ByVal ScanIn As String)
         Dim Dira As String
@@ -315,6 +319,7 @@ Partial Public Class FileScanner
                         Return
                     Else
                         ScanSubfoldersForContent(Dira)
+                        If avz Then Return
                     End If
                 Catch abort As AbortSignal
                     Throw
@@ -336,10 +341,10 @@ Partial Public Class FileScanner
     Private Function ContainsFiles(ByVal Path As String) As Boolean
         Dim hasContent As Boolean = False
         Try
-            ' GetFiles returns full paths, so doc() is compared with the whole lowered path, not
-            ' only the file name. A single file equal to doc() counts as no content; two or more
+            ' GetFiles returns full paths, so doc() is compared with the lowered file name taken
+            ' from the path. A single file equal to doc() counts as no content; two or more
             ' files always count.
-            If System.IO.Directory.GetFiles(Path).Length = 1 AndAlso System.IO.Directory.GetFiles(Path)(0).ToLower <> ResourceText.doc() Then
+            If System.IO.Directory.GetFiles(Path).Length = 1 AndAlso System.IO.Path.GetFileName(System.IO.Directory.GetFiles(Path)(0)).ToLower <> ResourceText.doc() Then
                 avz = True
                 Return True
             ElseIf System.IO.Directory.GetFiles(Path).Length > 1 Then
@@ -409,13 +414,14 @@ Partial Public Class FileScanner
             If Not System.IO.Path.GetExtension(Path).ToLower = ResourceText.dod() Then
             Else
                 awb = New ShortcutReader(Path)
-                ' The value from Od() counts as broken only when three things hold: its file name
-                ' does not start with dtc(), it does not exist as given, and it does not exist
-                ' with its first character replaced by this shortcut's drive letter. For example,
-                ' for a shortcut on D: whose Od() is C:\a\b.exe, D:\a\b.exe is also tried. An
-                ' empty file name makes the (0) index throw, which is reported and yields False.
-                If Not (System.IO.Path.GetFileNameWithoutExtension(awb.Od())(0) <> ResourceText.dtc() AndAlso Not System.IO.File.Exists(awb.Od())) _
-                OrElse System.IO.File.Exists(Path.Chars(0) & awb.Od().Remove(0, 1)) Then
+                ' The value from Od() counts as broken only when three things hold: it does not
+                ' start with dtc(), it does not exist as given, as a file or a folder, and it
+                ' does not exist with its first character replaced by this shortcut's drive
+                ' letter. For example, for a shortcut on D: whose Od() is C:\a\b.exe, D:\a\b.exe
+                ' is also tried. An empty Od() makes the (0) index throw, which is reported and
+                ' yields False.
+                If Not (awb.Od()(0) <> ResourceText.dtc() AndAlso Not System.IO.File.Exists(awb.Od()) AndAlso Not System.IO.Directory.Exists(awb.Od())) _
+                OrElse System.IO.File.Exists(Path.Chars(0) & awb.Od().Remove(0, 1)) OrElse System.IO.Directory.Exists(Path.Chars(0) & awb.Od().Remove(0, 1)) Then
                 Else
                     sV_ = True
                 End If
@@ -430,7 +436,7 @@ Partial Public Class FileScanner
 
     Private Shared Function MatchesFileMask(ByVal Path As String) As Boolean
         Dim bolvalue As Boolean = False
-        If Not ScanContext.ScanOptions.bnm.Count = 0 Then
+        If ScanContext.ScanOptions.bnm IsNot Nothing AndAlso Not ScanContext.ScanOptions.bnm.Count = 0 Then
             Dim objEnumerator As System.Collections.IEnumerator
             Dim item As String
             Try
@@ -571,17 +577,15 @@ Partial Public Class FileScanner
                     ThrowIfStopped()
                     If IsReportableFile(uScannerHead) Then
                         If MatchesFileMask(uScannerHead) Then
-                            ' Precedence: a mask match wins. Otherwise bno limits the file to the
-                            ' broken-shortcut test, and only with bno off can bnp report zero-size
-                            ' files. The group is the upper-case extension without its dot, so a
-                            ' file with no extension makes Remove throw and is skipped through the
-                            ' catch.
+                            ' Precedence: a mask match wins. Otherwise a broken shortcut is reported
+                            ' when bno is set, and any other file can be reported by bnp as
+                            ' zero-size. The group is the upper-case extension without its dot, so
+                            ' a file with no extension makes Remove throw and is skipped through
+                            ' the catch.
                             AddResult(True, uScannerHead, ScanContext.PathTools.[On](uScannerHead), String.Concat(System.IO.Path.GetExtension(uScannerHead).ToUpper.Remove(0, 1), ResourceText.egb()))
                         Else
-                            If ScanContext.ScanOptions.bno = True Then
-                                If IsBrokenShortcut(uScannerHead) Then
-                                    AddResult(True, uScannerHead, ScanContext.PathTools.[On](uScannerHead), ResourceText.egc())
-                                End If
+                            If ScanContext.ScanOptions.bno = True AndAlso IsBrokenShortcut(uScannerHead) Then
+                                AddResult(True, uScannerHead, ScanContext.PathTools.[On](uScannerHead), ResourceText.egc())
                             Else
                                 ' CDbl needs On() to return a numeric string. Paths containing
                                 ' egd() are never listed as zero-size.
@@ -613,9 +617,8 @@ Partial Public Class FileScanner
                 ThrowIfStopped()
                 Try
                     If IsReportableFile(deviceName) Then
-                        ' A file without an extension throws at Remove here too, and is only
-                        ' passed to ErrorReporter.
-                        AddResult(True, deviceName, ScanContext.PathTools.[On](deviceName), String.Concat(System.IO.Path.GetExtension(deviceName).ToUpper.Remove(0, 1), ResourceText.egb()))
+                        ' A file without an extension gets egb() alone as its group.
+                        AddResult(True, deviceName, ScanContext.PathTools.[On](deviceName), String.Concat(System.IO.Path.GetExtension(deviceName).ToUpper.TrimStart("."c), ResourceText.egb()))
                     End If
                 Catch abort As AbortSignal
                     Throw
@@ -634,7 +637,7 @@ Partial Public Class FileScanner
 #Region "Checking Empty Directory"
     ''' <summary>
     ''' Leaves avy True only when no file exists anywhere below SectorMemory; subfolders alone do
-    ''' not count as content. If GetFiles throws, avy keeps its previous value.
+    ''' not count as content. If GetFiles throws, avy is set False.
     ''' </summary>
     Private Sub CheckFolderEmpty(ByVal SectorMemory As String)
         Dim experienceHead As String
@@ -650,6 +653,7 @@ Partial Public Class FileScanner
             Throw
         Catch vG As Exception
             ErrorReporter.__n6b86b273ff34fce19d6b804e(vG)
+            avy = False
         End Try
         Try
             For Each experienceHead In System.IO.Directory.GetDirectories(SectorMemory)
@@ -838,10 +842,10 @@ Partial Public Class FileScanner
 
         If Not bolDisk Then Return
 
-        ' Second gate: with a non-null, empty mask list and none of bno, bns, bnr or bnp set,
+        ' Second gate: with no masks (Nothing or empty) and none of bno, bns, bnr or bnp set,
         ' ScanPath could report nothing, so the walk is skipped. For example, bnq alone returns
         ' here, while a mask of *.tmp walks the path.
-        bolDisk = ScanContext.ScanOptions.bnm IsNot Nothing AndAlso ScanContext.ScanOptions.bnm.Count <= 0 AndAlso Not ScanContext.ScanOptions.bno AndAlso Not ScanContext.ScanOptions.bns AndAlso (Not ScanContext.ScanOptions.bnr AndAlso Not ScanContext.ScanOptions.bnp)
+        bolDisk = (ScanContext.ScanOptions.bnm Is Nothing OrElse ScanContext.ScanOptions.bnm.Count <= 0) AndAlso Not ScanContext.ScanOptions.bno AndAlso Not ScanContext.ScanOptions.bns AndAlso (Not ScanContext.ScanOptions.bnr AndAlso Not ScanContext.ScanOptions.bnp)
 
         If Not bolDisk Then
             ScanPath(Path)
