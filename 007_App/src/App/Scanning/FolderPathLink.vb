@@ -56,7 +56,7 @@ Public Class FolderPathLink
 
     Private Sub linkFolder_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
-            Dim folder As New FolderBrowserDialog
+            Using folder As New FolderBrowserDialog
 
             folder.SelectedPath = Me.SelectedPath
             folder.ShowNewFolderButton = True
@@ -65,12 +65,13 @@ Public Class FolderPathLink
                 Return
             End If
             ' Set on any OK result, even if the same folder is picked again, so IsChanged stays
-            ' true from then on.
+            ' true until Revert.
             _isSelected = True
             ' Source is written before the link text changes. With no Source, only the displayed
             ' path changes.
             If Not _norlaRiaProperty Is Nothing Then _norlaRiaProperty.SetPath(folder.SelectedPath)
             Me.SelectedPath = folder.SelectedPath
+            End Using
         Catch ex As Exception
             ErrorReporter.HandleException(ex)
         End Try
@@ -108,6 +109,8 @@ Public Class FolderPathLink
     Public Sub Revert() Implements IRevertable.Revert
         ' Needs Source to be assigned first. It restores the path read at assignment time.
         _norlaRiaProperty.SetPath(_savedFolder)
+        Me.SelectedPath = _savedFolder
+        _isSelected = False
     End Sub
 
 
