@@ -51,10 +51,11 @@ Public Class OptionCheckBox
             _norlariaProperty = value
             If Not _norlariaProperty Is Nothing Then
                 MyBase.Enabled = Not NorlaRiaItemUtil.IsAdmin(_norlariaProperty)
-                If _useAsyncLoad Then
-                    ' With async load, LoadProperty sets Text, Checked and the tooltip from a
-                    ' thread-pool thread.
-                    System.Threading.ThreadPool.QueueUserWorkItem(AddressOf LoadProperty)
+                If _useAsyncLoad AndAlso TypeOf System.Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+                    ' With async load, LoadProperty is posted to the UI thread's context and runs
+                    ' after the current message, so Text, Checked and the tooltip stay on that thread.
+                    ' With no such context it runs here.
+                    System.Threading.SynchronizationContext.Current.Post(AddressOf LoadProperty, Nothing)
                 Else
                     LoadProperty(Nothing)
                 End If
@@ -73,6 +74,7 @@ Public Class OptionCheckBox
             If Not _norlariaProperty.GetTitle() Is Nothing Then
                 Me.Text = _norlariaProperty.GetTitle()
             End If
+            RemoveHandler MyBase.CheckedChanged, AddressOf chkBox_CheckedChanged
             _savedValue = _norlariaProperty.IsEnabled()
             ' Checked is set before the handler is attached below, so the initial load neither
             ' writes back to the source nor marks a click.
