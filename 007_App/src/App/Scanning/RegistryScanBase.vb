@@ -88,7 +88,7 @@ Namespace App.Scanning
 
                 Try
 
-                    Dim actSubKey As RegistryKey = par.OpenSubKey(subkey, False)
+                    Using actSubKey As RegistryKey = par.OpenSubKey(subkey, False)
                     ' A missing subkey counts as "has values", so it is never reported as empty.
                     If actSubKey Is Nothing Then
                         Return False
@@ -108,6 +108,7 @@ Namespace App.Scanning
                     Next
 
                     Return True
+                    End Using
 
                 Catch ex As AbortSignal
                     Throw
@@ -225,6 +226,10 @@ Namespace App.Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.Log(ex)
+            Finally
+                If currentKey IsNot Nothing Then
+                    currentKey.Close()
+                End If
             End Try
 
         End Sub
@@ -280,7 +285,7 @@ Namespace App.Scanning
         ''' <remarks></remarks>
         Private Sub CheckSubKeys(ByVal mainActKey As RegistryKey, ByVal strom As String)
 
-            Dim absTree As RegistryKey
+            Dim absTree As RegistryKey = Nothing
             Dim oneContent As String
 
             Try
@@ -328,6 +333,10 @@ Namespace App.Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.Log(ex)
+            Finally
+                If absTree IsNot Nothing Then
+                    absTree.Close()
+                End If
             End Try
 
         End Sub
@@ -380,6 +389,10 @@ Namespace App.Scanning
                 ' A failure ends the local machine pass, but the current user pass below still
                 ' runs.
                 ErrorReporter.Log(ex)
+            Finally
+                If currentKey IsNot Nothing Then
+                    currentKey.Close()
+                End If
             End Try
 
             ' HKEY_CURRENT_USER
@@ -406,6 +419,10 @@ Namespace App.Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.Log(ex)
+            Finally
+                If currentKey IsNot Nothing Then
+                    currentKey.Close()
+                End If
             End Try
 
         End Sub
