@@ -117,8 +117,8 @@ Namespace App.Scanning
 
             keyFullPath = keyFullPath.ToLower
 
-            ' Paths that do not contain this text are always skipped. Inside it, only the exact
-            ' paths listed below are skipped.
+            ' Paths that contain this text are always skipped. Other paths are skipped only when
+            ' they equal one of the texts listed below.
             classResult = Not keyFullPath.Contains(ResourceText.cpu())
             If classResult = False Then
                 Return True
@@ -233,6 +233,12 @@ Namespace App.Scanning
 
         End Function
 
+        Private Shared Function ReadSubKeyNames(root As RegistryKey, keyPath As String, writable As Boolean) As String()
+            Using subKey As RegistryKey = root.OpenSubKey(keyPath, writable)
+                Return subKey.GetSubKeyNames
+            End Using
+        End Function
+
         Private Sub RegistryCheckPresentBadPathsInOptionsFunctionKey(kRegistryOa As RegistryKey, keyPath As String)
             Try
 
@@ -258,7 +264,7 @@ Namespace App.Scanning
                 Dim classOptionsSubkeysubku As String
                 ' Depth-first: each subkey is checked and then descended into. A failure on one
                 ' subkey is reported, and the loop goes on with its siblings.
-                For Each classOptionsSubkeysubku In kRegistry.OpenSubKey(keypath, False).GetSubKeyNames
+                For Each classOptionsSubkeysubku In ReadSubKeyNames(kRegistry, keypath, False)
                     Try
                         RegistryCheckPresentBadPathsInOptionsFunctionKey(kRegistry, keypath & ResourceText.bzn() & classOptionsSubkeysubku)
 
@@ -305,7 +311,7 @@ Namespace App.Scanning
                 Dim classOptionsSubkeysubku As String
                 ' Same depth-first walk as the options scan. Each descendant's result is folded
                 ' into the shared flag.
-                For Each classOptionsSubkeysubku In kRegistry.OpenSubKey(keypath, False).GetSubKeyNames
+                For Each classOptionsSubkeysubku In ReadSubKeyNames(kRegistry, keypath, False)
                     Try
                         CheckKeyHasNoValues(kRegistry, keypath & ResourceText.bzn() & classOptionsSubkeysubku)
 
@@ -324,6 +330,7 @@ Namespace App.Scanning
 
             Catch ex
                 ErrorReporter.Report(ex)
+                _ExistKeySerialNumbers = False
 
             End Try
 
@@ -335,6 +342,9 @@ Namespace App.Scanning
 
                 ' KeyIsFromKeyCleanSystem is shared with the other scan methods, and each of them
                 ' overwrites it when it opens a key.
+                If KeyIsFromKeyCleanSystem IsNot Nothing Then
+                    KeyIsFromKeyCleanSystem.Close()
+                End If
                 KeyIsFromKeyCleanSystem = kRegistry.OpenSubKey(keyPath, False)
 
                 Dim selectValueSubKey As String
@@ -372,6 +382,8 @@ Namespace App.Scanning
                                 ThrowIfStopped()
                             End If
                         End If
+                    Catch ex As AbortSignal
+                        Throw
                     Catch ex As Exception
                         ErrorReporter.Report(ex)
                     End Try
@@ -392,9 +404,9 @@ Namespace App.Scanning
             Dim keyPathSpeed As Boolean
             Try
 
-                ' The key is opened for writing. If that fails, the error is reported and none of
+                ' The key is opened for reading. If that fails, the error is reported and none of
                 ' its subkeys are scanned.
-                For Each classOptionsSubkeysubkusubku In kRegistry.OpenSubKey(keyPath, True).GetSubKeyNames
+                For Each classOptionsSubkeysubkusubku In ReadSubKeyNames(kRegistry, keyPath, False)
 
                     Try
                         ' Kontrola, zda se klíč nemá vynechat
@@ -488,7 +500,7 @@ Namespace App.Scanning
 
             Try
                 KeyIsFromKeyCleanSystem = _
-                    Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.ehx(), True)
+                    Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.ehx(), False)
 
                 classOptionsSubkeysubkuvy = KeyIsFromKeyCleanSystem.GetSubKeyNames
                 For Each ValueInfoKeySerialNumbers In classOptionsSubkeysubkuvy
@@ -537,7 +549,7 @@ Namespace App.Scanning
 
             Try
                 KeyIsFromKeyCleanSystem = _
-                    Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.eid(), True)
+                    Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.eid(), False)
 
                 classOptionsSubkeysubkuvysubku = _
                     KeyIsFromKeyCleanSystem.GetSubKeyNames
@@ -575,8 +587,11 @@ Namespace App.Scanning
             Dim ex As Exception
 
             Try
-                ' Opened for writing like the tree walk, so a key that cannot be opened that way
-                ' is reported and its values are not checked.
+                If KeyIsFromKeyCleanSystem IsNot Nothing Then
+                    KeyIsFromKeyCleanSystem.Close()
+                End If
+                ' Opened for writing, so a key that cannot be opened that way is reported and its
+                ' values are not checked.
                 KeyIsFromKeyCleanSystem = _
                     kSystemRoot.OpenSubKey(keyPath, True)
 
