@@ -45,9 +45,10 @@ Partial Public MustInherit Class ScanPanel(Of T As {EventArgs, INorlariaStopScan
     Private Sub OnClearAllLink_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' Clearing is allowed only after a scan is done. Otherwise a dialog is shown instead.
         If Not ScanState.IsScanDone() Then
-            Dim frmNotScanning As New FormNotScanning
+            Using frmNotScanning As New FormNotScanning
 
-            frmNotScanning.ShowDialog()
+                frmNotScanning.ShowDialog()
+            End Using
 
 
         Else
@@ -81,9 +82,9 @@ Partial Public MustInherit Class ScanPanel(Of T As {EventArgs, INorlariaStopScan
 
     Private Function CountNumberBytesFreed() As Boolean
         Dim stillScanning As Boolean = False
-        ' Integer total: with default checked arithmetic, sums above 2,147,483,647 raise
-        ' OverflowException.
-        Dim total As Integer = 0
+        ' Long total, so sums above 2,147,483,647 do not raise OverflowException under default
+        ' checked arithmetic.
+        Dim total As Long = 0
 
         For Each _checkBox As ICleanupCheckBox(Of T) In _checkBoxes
             total = total + _checkBox.NumberBytesFreed
