@@ -30,9 +30,9 @@ Namespace App.Scanning
 
                 ' OpenSubKey returns Nothing for a missing key. Only when all three prefixed
                 ' lookups return Nothing is the class ID treated as absent.
-                If Registry.ClassesRoot.OpenSubKey(ResourceText.dxd() & classId) Is Nothing AndAlso _
-                    Registry.ClassesRoot.OpenSubKey(ResourceText.ªΜ() & classId) Is Nothing AndAlso _
-                    Registry.ClassesRoot.OpenSubKey(ResourceText.enp() & classId) Is Nothing Then Return False Else block_result = True
+                If Not KeyExists(ResourceText.dxd() & classId) AndAlso _
+                    Not KeyExists(ResourceText.ªΜ() & classId) AndAlso _
+                    Not KeyExists(ResourceText.enp() & classId) Then Return False Else block_result = True
 
             Catch ex As AbortSignal : Throw
             Catch ex As Exception
@@ -40,6 +40,18 @@ Namespace App.Scanning
             End Try
 
             Return block_result
+        End Function
+
+        Private Function KeyExists(ByVal keyPath As String) As Boolean
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath, False)
+                Return key IsNot Nothing
+            End Using
+        End Function
+
+        Private Function ReadDefaultValue(ByVal keyPath As String) As String
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath, False)
+                Return key.GetValue(ResourceText.bxu(), ResourceText.bxu())
+            End Using
         End Function
 
         ''' <summary>
@@ -145,7 +157,7 @@ Namespace App.Scanning
                     Try
                         ' GetValue returns bxu both when the default value is absent and when it
                         ' is empty, so the two cases are handled the same way.
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
 
                         If value <> ResourceText.bxu() Then
                             ' A value that starts with dwo and ends with dwp is treated as a class
@@ -170,7 +182,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.enw()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.ªº(), ResourceText.eib())
                         Else
@@ -182,7 +194,7 @@ Namespace App.Scanning
                                 Try
                                     ' A value that is not shaped like a class ID is treated as a
                                     ' key path relative to HKEY_CLASSES_ROOT.
-                                    If Registry.ClassesRoot.OpenSubKey(value, False) Is Nothing Then
+                                    If Not KeyExists(value) Then
                                         ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), value, ResourceText.enx(), ResourceText.eib())
                                     End If
                                 Catch ex As AbortSignal : Throw
@@ -197,7 +209,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.eny()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.enz(), ResourceText.eib())
                         Else
@@ -207,7 +219,7 @@ Namespace App.Scanning
                                 End If
                             Else
                                 Try
-                                    If Registry.ClassesRoot.OpenSubKey(value, False) Is Nothing Then
+                                    If Not KeyExists(value) Then
                                         ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), value, ResourceText.eoa(), ResourceText.eib())
                                     End If
                                 Catch ex As AbortSignal : Throw
@@ -222,7 +234,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.enn()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.eno(), ResourceText.eib())
                         Else
@@ -237,7 +249,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.dwi()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.dwj(), ResourceText.eib())
                         Else
@@ -250,7 +262,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.ªΈ()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.ªΉ(), ResourceText.eib())
                         Else
@@ -263,7 +275,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.ªΌ()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.ªΎ(), ResourceText.eib())
                         Else
@@ -278,7 +290,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.ªΐ()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.ªΑ(), ResourceText.eib())
                         Else
@@ -295,7 +307,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.ªΓ()) Then
                     Try
-                        Dim value As String = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        Dim value As String = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.ªΔ(), ResourceText.eib())
                         Else
@@ -333,7 +345,10 @@ Namespace App.Scanning
             Try
                 ' A subkey that cannot be opened or listed ends only this level. Its siblings are
                 ' handled by the caller's loop.
-                Dim arr_key_names As String() = Registry.ClassesRoot.OpenSubKey(keyPath).GetSubKeyNames()
+                Dim arr_key_names As String()
+                Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath)
+                    arr_key_names = key.GetSubKeyNames()
+                End Using
                 Dim i As Integer = 0
 
                 Do While i < arr_key_names.Length
@@ -366,7 +381,7 @@ Namespace App.Scanning
             Try
                 If keyPath.ToLower.EndsWith(ResourceText.enn()) Then
                     Try
-                        value = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        value = ReadDefaultValue(keyPath)
 
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.eno(), ResourceText.eib())
@@ -375,7 +390,7 @@ Namespace App.Scanning
                                 Try
                                     ' This lookup uses only the enp prefix, unlike ClassIdExists,
                                     ' which tries three prefixes.
-                                    If Registry.ClassesRoot.OpenSubKey(ResourceText.enp() & value, False) Is Nothing Then ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), value, ResourceText.enq(), ResourceText.eib())
+                                    If Not KeyExists(ResourceText.enp() & value) Then ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), value, ResourceText.enq(), ResourceText.eib())
                                 Catch ex As Exception : ErrorReporter.__n6b86b273ff34fce19d6b804e(ex)
                                 End Try
                             End If
@@ -386,7 +401,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.enr()) Then
                     Try
-                        value = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        value = ReadDefaultValue(keyPath)
 
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.ens(), ResourceText.eib())
@@ -413,7 +428,10 @@ Namespace App.Scanning
         Private Sub ScanClassKeyTree(ByVal keyPath As String)
             Try
                 Try
-                    Dim arr_key_names As String() = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetSubKeyNames()
+                    Dim arr_key_names As String()
+                    Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath, False)
+                        arr_key_names = key.GetSubKeyNames()
+                    End Using
                     Dim i As Integer = 0
 
                     Do While i < arr_key_names.Length
@@ -442,7 +460,7 @@ Namespace App.Scanning
             Try
                 If keyPath.ToLower.EndsWith(ResourceText.eni()) Then
                     Try
-                        value = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        value = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.enj(), ResourceText.eib())
                         Else
@@ -461,7 +479,7 @@ Namespace App.Scanning
 
                 If keyPath.ToLower.EndsWith(ResourceText.ªª()) Then
                     Try
-                        value = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetValue(ResourceText.bxu(), ResourceText.bxu())
+                        value = ReadDefaultValue(keyPath)
                         If value = ResourceText.bxu() Then
                             ReportFindingWithDetail(ResourceText.cpi(), keyPath, ResourceText.bxu(), ResourceText.bxu(), ResourceText.enl(), ResourceText.eib())
                         Else
@@ -483,7 +501,10 @@ Namespace App.Scanning
         ''' </summary>
         Private Sub ScanServerKeyTree(ByVal keyPath As String)
             Try
-                Dim arr_key_names As String() = Registry.ClassesRoot.OpenSubKey(keyPath, False).GetSubKeyNames()
+                Dim arr_key_names As String()
+                Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath, False)
+                    arr_key_names = key.GetSubKeyNames()
+                End Using
                 Dim i As Integer = 0
 
                 Do While i < arr_key_names.Length
