@@ -100,13 +100,18 @@ Namespace App.Scanning
                     ' Gives up the rest of the time slice between items.
                     Thread.Sleep(0)
                 Next
-                If anyUpdated Then openFolderLink.Enabled = True
+                If anyUpdated Then Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf EnableOpenFolderLink))
             Catch ex As Exception
                 UpdateLog.Finish()
                 ErrorReporter.Show(ex)
             Finally
                 UpdateLog.Finish()
+                If IsHandleCreated Then Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() updateLink.Enabled = True))
             End Try
+        End Sub
+
+        Private Sub EnableOpenFolderLink()
+            openFolderLink.Enabled = True
         End Sub
 
         ''' <summary>
@@ -121,8 +126,9 @@ Namespace App.Scanning
                 ' asked to install.
                 If Permissions.HasAdminRights() = False Then
                     ' Vytvoreni a zobrazeni okna
-                    Dim blockedForm As System.Windows.Forms.Form = New UpdateBlockedForm
-                    blockedForm.ShowDialog()
+                    Using blockedForm As System.Windows.Forms.Form = New UpdateBlockedForm
+                        blockedForm.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
                 If ErrorReporter.Ask(ResourceText.AskInstallUpdates()) <> System.Windows.Forms.DialogResult.Yes Then
