@@ -408,7 +408,7 @@ Partial Public Class ProcessTreeForm
     End Sub
 
     Private Sub cmdAbout_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
-        Call New App.Settings.AboutForm().ShowDialog()
+        App.Settings.AboutForm.ShowAboutDialog()
     End Sub
 
     Private Sub cmdAddToList_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)

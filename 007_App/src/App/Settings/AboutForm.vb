@@ -12,6 +12,7 @@ Namespace App.Settings
 			Dim dialog As AboutForm
 			dialog = New AboutForm()
 			dialog.ShowDialog()
+			dialog.Dispose()
 		End Sub
 
 	End Class
