@@ -14,16 +14,27 @@ Namespace App.Settings
 		''' </summary>
 		Private Function ClassIdExists(ByVal id As String) As Boolean
 			Try
-				If Registry.ClassesRoot.OpenSubKey(Literals.IdKeyPrefix & id) Is Nothing Then
-					Return False
-				End If
-				Return True
+				Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(Literals.IdKeyPrefix & id)
+					Return key IsNot Nothing
+				End Using
 			Catch ex As FatalException
 				Throw
 			Catch exception1 As Exception
 				ErrorLogger.Log(exception1)
 				Return False
 			End Try
+		End Function
+
+		Private Function ReadSubKeyNames(ByVal path As String) As String()
+			Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(path)
+				Return key.GetSubKeyNames()
+			End Using
+		End Function
+
+		Private Function ReadDefaultValue(ByVal path As String) As String
+			Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(path)
+				Return CType(key.GetValue(Literals.Blank, Literals.Blank), String)
+			End Using
 		End Function
 
 		''' <summary>
@@ -56,6 +67,7 @@ Namespace App.Settings
 						End If
 					End If
 				Next valueName
+				CurrentKey.Close()
 			Catch ex As FatalException
 				Throw
 			Catch exception2 As Exception
@@ -69,7 +81,7 @@ Namespace App.Settings
 		''' </summary>
 		Private Sub CheckSubKeyValues(ByVal path As String)
 			Try
-				For Each subKeyName As String In Registry.ClassesRoot.OpenSubKey(path).GetSubKeyNames()
+				For Each subKeyName As String In ReadSubKeyNames(path)
 					CheckKeyValues(path & Literals.PathSeparator & subKeyName)
 					CheckSubKeyValues(path & Literals.PathSeparator & subKeyName)
 					ProcessEvents()
@@ -118,7 +130,7 @@ Namespace App.Settings
 			Try
 				Dim defaultValue As String = Literals.Blank
 				Try
-					defaultValue = CType(Registry.ClassesRoot.OpenSubKey(path).GetValue(Literals.Blank, Literals.Blank), String)
+					defaultValue = ReadDefaultValue(path)
 				Catch exception1 As Exception
 					ErrorLogger.Log(exception1)
 				End Try
@@ -166,14 +178,14 @@ Namespace App.Settings
 					' Subkeys named as ids must exist under IdKeyPrefix. Other subkeys need
 					' non-blank data, and if that data is id-shaped, its id key must exist too.
 					If path.ToLower.EndsWith(Literals.IdListEnding) Then
-						For Each subKeyName As String In Registry.ClassesRoot.OpenSubKey(path).GetSubKeyNames()
+						For Each subKeyName As String In ReadSubKeyNames(path)
 							If subKeyName.StartsWith(Literals.IdStart) AndAlso subKeyName.EndsWith(Literals.IdEnd) Then
 								If Not Registry.ClassesRoot.OpenSubKey(Literals.IdKeyPrefix & subKeyName) Is Nothing Then
 								Else
 									AddIssue(Literals.ClassesRootCategory, path & Literals.PathSeparator & subKeyName, Literals.Blank, Literals.Blank, Literals.MissingIdIssue)
 								End If
 							Else
-								defaultValue = CType(Registry.ClassesRoot.OpenSubKey(path & Literals.PathSeparator & subKeyName).GetValue(Literals.Blank, Literals.Blank), String)
+								defaultValue = ReadDefaultValue(path & Literals.PathSeparator & subKeyName)
 								If defaultValue = Literals.Blank Then
 									AddIssue(Literals.ClassesRootCategory, path & Literals.PathSeparator & subKeyName, Literals.Blank, Literals.Blank, Literals.MissingIdIssue)
 								Else
@@ -217,6 +229,7 @@ Namespace App.Settings
 						End If
 					End If
 				Next valueName
+				CurrentKey.Close()
 			Catch ex As FatalException
 				Throw
 			Catch exception4 As Exception
@@ -230,7 +243,7 @@ Namespace App.Settings
 		''' </summary>
 		Private Sub CheckClassSubKeys(ByVal path As String)
 			Try
-				For Each subKeyName As String In Registry.ClassesRoot.OpenSubKey(path).GetSubKeyNames()
+				For Each subKeyName As String In ReadSubKeyNames(path)
 					CheckClassKey(path & Literals.PathSeparator & subKeyName)
 					CheckClassSubKeys(path & Literals.PathSeparator & subKeyName)
 					ProcessEvents()
