@@ -41,9 +41,9 @@ Namespace App.Settings
 
                 ' AndAlso stops at the first key that opens, so the later prefixes are only probed
                 ' when the earlier ones are absent.
-                If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Literals.azh() & sFilepath) Is Nothing AndAlso _
-                    Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Literals.bvz() & sFilepath) Is Nothing AndAlso _
-                    Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Literals.but() & sFilepath) Is Nothing Then Return False
+                If Not KeyExists(Literals.azh() & sFilepath) AndAlso _
+                    Not KeyExists(Literals.bvz() & sFilepath) AndAlso _
+                    Not KeyExists(Literals.but() & sFilepath) Then Return False
 
                 bResult = True
             Catch exx As FatalException
@@ -54,6 +54,24 @@ Namespace App.Settings
 
             Return bResult
 
+        End Function
+
+        Private Function KeyExists(ByVal Path As String) As Boolean
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path)
+                Return Key IsNot Nothing
+            End Using
+        End Function
+
+        Private Function ReadDefaultValue(ByVal Path As String) As String
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False)
+                Return CStr(Key.GetValue(Literals.akt(), Literals.akt()))
+            End Using
+        End Function
+
+        Private Function ReadSubKeyNames(ByVal Path As String) As String()
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False)
+                Return Key.GetSubKeyNames
+            End Using
         End Function
 
 #End Region
@@ -183,7 +201,7 @@ Namespace App.Settings
                         ' below also covers keys that have no default value at all. If the key
                         ' itself cannot be opened, the NullReferenceException is logged and this
                         ' suffix is skipped.
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
 
                         If Value <> Literals.akt() Then
                             ' Check if it matches the required pattern
@@ -207,7 +225,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bvb()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bvc(), Literals.bor())
                         Else
@@ -217,7 +235,7 @@ Namespace App.Settings
                                 Try
                                     ' Unlike CheckFileExists, this looks up the raw value directly
                                     ' under ClassesRoot with no prefix.
-                                    If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Value, False) Is Nothing Then
+                                    If Not KeyExists(Value) Then
                                         WriteToFile(Literals.ayf(), Path, Literals.akt(), Value, Literals.bvd(), Literals.bor())
                                     End If
                                 Catch exx As FatalException
@@ -240,7 +258,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bve()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bvf(), Literals.bor())
                         Else
@@ -248,7 +266,7 @@ Namespace App.Settings
                             If Not Value.StartsWith(Literals.ays()) OrElse Not Value.EndsWith(Literals.ayt()) Then
                                 ' Check if it exists
                                 Try
-                                    If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Value, False) Is Nothing Then
+                                    If Not KeyExists(Value) Then
                                         WriteToFile(Literals.ayf(), Path, Literals.akt(), Value, Literals.bvg(), Literals.bor())
                                     End If
                                 Catch exx As FatalException
@@ -271,7 +289,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bur()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bus(), Literals.bor())
                         Else
@@ -290,7 +308,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.ayn()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.ayo(), Literals.bor())
                         Else
@@ -309,7 +327,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bvi()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bvj(), Literals.bor())
                         Else
@@ -326,7 +344,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bvl()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bvm(), Literals.bor())
                         Else
@@ -343,7 +361,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bvo()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bvp(), Literals.bor())
                         Else
@@ -362,7 +380,7 @@ Namespace App.Settings
 
                 If Path.ToLower.EndsWith(Literals.bvr()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(Path)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), Path, Literals.akt(), Literals.akt(), Literals.bvs(), Literals.bor())
                         Else
@@ -401,7 +419,7 @@ Namespace App.Settings
             Dim sSubkey As String
 
             Try
-                Dim Subkey As String() = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(newpath).GetSubKeyNames
+                Dim Subkey As String() = ReadSubKeyNames(newpath)
                 For Each sSubkey In Subkey
 
                     'Check what's in subkeys
@@ -438,7 +456,7 @@ Namespace App.Settings
 
             Try
                 Try
-                    sSubkey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(newpath, False).GetSubKeyNames
+                    sSubkey = ReadSubKeyNames(newpath)
                     For Each Value In sSubkey
 
                         Call ClearCommands(newpath & Literals.ake() & Value)
@@ -469,7 +487,7 @@ Namespace App.Settings
                     Try
                         ' The inner Try lets the second suffix check still run when this one
                         ' fails.
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CmdPath, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(CmdPath)
 
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Literals.akt(), Literals.bum(), Literals.bor())
@@ -486,6 +504,8 @@ Namespace App.Settings
                                 WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Value, Literals.bun(), Literals.bor())
                             End If
                         End If
+                    Catch exx As FatalException
+                        Throw
                     Catch ex As Exception
                         ErrorLogger.Error_Handler(ex)
                     End Try
@@ -493,7 +513,7 @@ Namespace App.Settings
 
                 If CmdPath.ToLower.EndsWith(Literals.buo()) Then
                     Try
-                        Dim Value As String = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CmdPath, False).GetValue(Literals.akt(), Literals.akt()))
+                        Dim Value As String = ReadDefaultValue(CmdPath)
 
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Literals.akt(), Literals.bup(), Literals.bor())
@@ -502,6 +522,8 @@ Namespace App.Settings
                                 WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Value, Literals.buq(), Literals.bor())
                             End If
                         End If
+                    Catch exx As FatalException
+                        Throw
                     Catch ex As Exception
                         ErrorLogger.Error_Handler(ex)
                     End Try
@@ -522,7 +544,7 @@ Namespace App.Settings
             Try
                 Dim sSubkey As String()
 
-                sSubkey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CmdPath, False).GetSubKeyNames
+                sSubkey = ReadSubKeyNames(CmdPath)
                 For Each Value As String In sSubkey
 
                     FindName(CmdPath & Literals.ake() & Value)
@@ -547,7 +569,7 @@ Namespace App.Settings
             Try
                 If CmdPath.ToLower.EndsWith(Literals.bur()) Then
                     Try
-                        Value = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CmdPath, False).GetValue(Literals.akt(), Literals.akt()))
+                        Value = ReadDefaultValue(CmdPath)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Literals.akt(), Literals.bus(), Literals.bor())
                         Else
@@ -556,15 +578,19 @@ Namespace App.Settings
 
                                 Try
                                     ' Check if it exists
-                                    If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Literals.but() & Value, False) Is Nothing Then
+                                    If Not KeyExists(Literals.but() & Value) Then
                                         WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Value, Literals.buu(), Literals.bor())
                                     End If
+                                Catch exx As FatalException
+                                    Throw
                                 Catch ex As Exception
                                     ErrorLogger.Error_Handler(ex)
                                 End Try
 
                             End If
                         End If
+                    Catch exx As FatalException
+                        Throw
                     Catch ex As Exception
                         ErrorLogger.Error_Handler(ex)
                     End Try
@@ -572,7 +598,7 @@ Namespace App.Settings
 
                 If CmdPath.ToLower.EndsWith(Literals.buv()) Then
                     Try
-                        Value = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CmdPath, False).GetValue(Literals.akt(), Literals.akt()))
+                        Value = ReadDefaultValue(CmdPath)
                         If Value = Literals.akt() Then
                             WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Literals.akt(), Literals.buw(), Literals.bor())
                         Else
@@ -582,6 +608,8 @@ Namespace App.Settings
                                 WriteToFile(Literals.ayf(), CmdPath, Literals.akt(), Value, Literals.bux(), Literals.bor())
                             End If
                         End If
+                    Catch exx As FatalException
+                        Throw
                     Catch ex As Exception
                         ErrorLogger.Error_Handler(ex)
                     End Try
