@@ -82,7 +82,7 @@ Namespace App.Settings
             ' scan local app data
             Dim local As String = DirectCast(Registry.GetValue(Literals.FoldersKey, Literals.LocalAppDataValue, Literals.NoValue), String)
             ' The suffix is appended only when the value is longer than one character.
-            If local.Length > 1 Then
+            If local IsNot Nothing AndAlso local.Length > 1 Then
                 local &= Literals.LocalAppDataSuffix
             End If
             ScanFolder(local, Literals.LocalAppDataCategory)
@@ -123,6 +123,8 @@ Namespace App.Settings
                         GetDirectorySize(subFolder).ToString, _
                         String.Concat(category, Literals.FolderCategorySuffix))
                 Next
+            Catch exc As FatalException
+                Throw
             Catch exc As Exception
                 ErrorLogger.Log(exc)
             End Try
@@ -135,9 +137,9 @@ Namespace App.Settings
                 If MyBase.ScanRoot(0) <> Environment.GetEnvironmentVariable(Literals.ProfileVariable)(0) Then Return
                 Dim dataFile As String = String.Concat(Environment.GetEnvironmentVariable(Literals.ProfileVariable), Literals.DataFileName)
                 Dim dataFileInfo As New FileInfo(dataFile)
-                ' There is no existence check; if the data file is missing, Length throws and the
-                ' catch ends the method, so the data folder is not scanned either.
-                Report(True, dataFile, dataFileInfo.Length.ToString, Literals.DataFileCategory)
+                If dataFileInfo.Exists Then
+                    Report(True, dataFile, dataFileInfo.Length.ToString, Literals.DataFileCategory)
+                End If
                 Dim dataFolder As String = String.Concat(Environment.GetEnvironmentVariable(Literals.ProfileVariable), Literals.DataFolderName)
                 Dim folder As New DirectoryInfo(dataFolder)
                 If Not folder.Exists Then Return
@@ -148,6 +150,8 @@ Namespace App.Settings
                     MyBase.RefreshProgress()
                     Me.Report(True, file.FullName, file.Length.ToString, Literals.DataFolderCategory)
                 Next
+            Catch exc As FatalException
+                Throw
             Catch exc As Exception
                 ErrorLogger.Log(exc)
             End Try
@@ -293,6 +297,7 @@ Namespace App.Settings
                     Try
                         If CheckFolder(subFolder) Then Exit Sub
                         Me.CheckSubfolders(subFolder)
+                        If FolderHasContent Then Exit Sub
                     Catch exc As FatalException
                         Throw
                     Catch exc As Exception
@@ -309,7 +314,7 @@ Namespace App.Settings
         ''' <summary>
         ''' Content means exactly one file that is not the placeholder, or more than one file; zero
         ''' files or the placeholder alone leave FolderHasContent False. Directory.GetFiles returns
-        ''' full paths, so the placeholder comparison is against the whole lowercased path. On a
+        ''' full paths, so the placeholder comparison is against the lowercased file name. On a
         ''' non-fatal error this returns False and leaves FolderHasContent unchanged.
         ''' </summary>
         Private Function CheckFolder(ByVal folder As String) As Boolean
@@ -320,9 +325,9 @@ Namespace App.Settings
                 If Not (IO.Directory.GetFiles(
                                         folder
                                         ).Length <> 1 OrElse
-                                        IO.Directory.GetFiles(
+                                        IO.Path.GetFileName(IO.Directory.GetFiles(
                                         folder
-                                        )(0).ToLower = Literals.PlaceholderFile) Then
+                                        )(0)).ToLower = Literals.PlaceholderFile) Then
                     FolderHasContent = True
                     Return True
                 End If
@@ -384,12 +389,12 @@ Namespace App.Settings
             Try
                 If IO.Path.GetExtension(shortcutPath).ToLower = Literals.ShortcutExtension Then
                     CurrentShortcut = New PathItem(shortcutPath)
-                    ' Targets whose file name starts with InvalidPrefix are never reported. Before
-                    ' reporting, the target is also tried on the shortcut's own drive: for a
-                    ' target "E:\app\x.exe" and a shortcut on C, "C:\app\x.exe" is checked too. A
-                    ' target with an empty file name makes the index throw; that is logged and the
-                    ' shortcut counts as not broken.
-                    If (IO.Path.GetFileNameWithoutExtension(CurrentShortcut.TargetPath)(0) <> Literals.InvalidPrefix AndAlso Not IO.File.Exists(CurrentShortcut.TargetPath)) AndAlso Not IO.File.Exists(String.Concat(shortcutPath(0), CurrentShortcut.TargetPath.Remove(0, 1))) Then
+                    ' Targets starting with InvalidPrefix are never reported, nor targets that
+                    ' exist as a file or a folder. Before reporting, the target is also tried on the
+                    ' shortcut's own drive: for a target "E:\app\x.exe" and a shortcut on C,
+                    ' "C:\app\x.exe" is checked too. An empty target makes the index throw; that is
+                    ' logged and the shortcut counts as not broken.
+                    If (CurrentShortcut.TargetPath(0) <> Literals.InvalidPrefix AndAlso Not IO.File.Exists(CurrentShortcut.TargetPath) AndAlso Not IO.Directory.Exists(CurrentShortcut.TargetPath)) AndAlso Not IO.File.Exists(String.Concat(shortcutPath(0), CurrentShortcut.TargetPath.Remove(0, 1))) AndAlso Not IO.Directory.Exists(String.Concat(shortcutPath(0), CurrentShortcut.TargetPath.Remove(0, 1))) Then
                         IsBrokenShortcut = True
                     End If
                 End If
@@ -406,7 +411,7 @@ Namespace App.Settings
             MatchesFilePattern = False
             Dim pattern As String
             ' An empty pattern list never matches.
-            If ScanContext.Options.FilePatterns.Count = 0 Then Return False
+            If ScanContext.Options.FilePatterns Is Nothing OrElse ScanContext.Options.FilePatterns.Count = 0 Then Return False
             Try
                 For Each pattern In ScanContext.Options.FilePatterns
                     Try
@@ -550,12 +555,8 @@ Namespace App.Settings
                                     Literals.FileCategorySuffix
                                     ))
                             Else
-                                ' When ScanShortcuts is on, the zero-size branch is never reached,
-                                ' so a file is reported as a broken shortcut or not at all.
-                                If ScanContext.Options.ScanShortcuts Then
-                                    If IsBrokenShortcut(filePath) Then
-                                        Report(True, filePath, ScanContext.Tools.GetFileSize(filePath), Literals.BrokenShortcutCategory)
-                                    End If
+                                If ScanContext.Options.ScanShortcuts AndAlso IsBrokenShortcut(filePath) Then
+                                    Report(True, filePath, ScanContext.Tools.GetFileSize(filePath), Literals.BrokenShortcutCategory)
                                 ElseIf ScanContext.Options.ScanZeroSizeFiles AndAlso ScanContext.Tools.GetFileSize(filePath) = 0.0 AndAlso InStr(filePath.ToLower, Literals.ZeroSizeExclusion) = 0 Then
                                     Report(True, filePath, Literals.ZeroSize, Literals.ZeroSizeCategory)
                                 End If
@@ -586,7 +587,7 @@ Namespace App.Settings
                     Try
                         If IsTargetFile(filePath) Then
                             Report(True, filePath, ScanContext.Tools.GetFileSize(filePath), String.Concat(
-                                    IO.Path.GetExtension(filePath).ToUpper.Remove(0, 1),
+                                    IO.Path.GetExtension(filePath).ToUpper.TrimStart("."c),
                                     Literals.FileCategorySuffix))
                         End If
                     Catch exc As FatalException
@@ -623,6 +624,7 @@ Namespace App.Settings
                 Throw
             Catch exc As Exception
                 ErrorLogger.Log(exc)
+                FolderIsEmpty = False
             End Try
 
             Try
@@ -817,7 +819,7 @@ NextFolder:
 
         ''' <summary>
         ''' Tree scanning needs at least one scan option set. The second check also returns when the
-        ''' pattern list exists but is empty and only the start menu, program files or temp options
+        ''' pattern list is Nothing or empty and only the start menu, program files or temp options
         ''' are set; RunScan handles those.
         ''' </summary>
         Public Sub ScanLocation(ByVal location As String)
@@ -835,13 +837,8 @@ NextFolder:
             If Not canScan Then Return
 
 
-            If Not (ScanContext.Options.FilePatterns Is Nothing) Then
-
-                If ScanContext.Options.FilePatterns.Count <= 0 AndAlso Not ScanContext.Options.ScanShortcuts AndAlso Not ScanContext.Options.ScanEmptyFolders AndAlso
-                    Not ScanContext.Options.ScanLeftovers AndAlso Not ScanContext.Options.ScanZeroSizeFiles Then Return
-
-
-            End If
+            If (ScanContext.Options.FilePatterns Is Nothing OrElse ScanContext.Options.FilePatterns.Count <= 0) AndAlso Not ScanContext.Options.ScanShortcuts AndAlso Not ScanContext.Options.ScanEmptyFolders AndAlso
+                Not ScanContext.Options.ScanLeftovers AndAlso Not ScanContext.Options.ScanZeroSizeFiles Then Return
 
             Me.ScanTree(location)
         End Sub
