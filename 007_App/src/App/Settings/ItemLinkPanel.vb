@@ -29,6 +29,10 @@ Partial Public Class ItemLinkPanel
             lblName.Text = Nothing
 
             currentNode = node
+            For Each oldLink As LinkLabel In links
+                linkTips.SetToolTip(oldLink, Nothing)
+                oldLink.Dispose()
+            Next
             links.Clear()
 
             If currentNode IsNot Nothing Then
@@ -53,7 +57,7 @@ Partial Public Class ItemLinkPanel
                 Next item
 
                 lblEmpty.Visible = currentNode.GetItems().Length = 0
-                flowLinks.Visible = currentNode.GetItems().Length > 0
+                flowLinks.Visible = True
 
                 ' Link text and styling are set only by UpdateLinks, so it must run before the
                 ' links are shown.
@@ -62,8 +66,10 @@ Partial Public Class ItemLinkPanel
 
                 flowLinks.Controls.Clear()
                 flowLinks.Controls.AddRange(links.ToArray())
+                flowLinks.Controls.Add(lblEmpty)
             Else
 
+                activeItem = Nothing
                 Me.lblEmpty.Visible = True
 
             End If
@@ -118,12 +124,14 @@ Partial Public Class ItemLinkPanel
             lb.Text = item.GetName()
 
             If active Then
-                lb.Font = New Font(lb.Font, FontStyle.Bold)
+                If boldLinkFont Is Nothing Then boldLinkFont = New Font(lb.Font, FontStyle.Bold)
+                lb.Font = boldLinkFont
                 lb.LinkColor = Color.Red
                 lb.Cursor = Cursors.Default
                 result = item
             Else
-                lb.Font = New Font(lb.Font, FontStyle.Regular)
+                If regularLinkFont Is Nothing Then regularLinkFont = New Font(lb.Font, FontStyle.Regular)
+                lb.Font = regularLinkFont
                 lb.LinkColor = ThemeColors.UnSetColor
                 lb.Cursor = Cursors.Hand
             End If
@@ -134,6 +142,8 @@ Partial Public Class ItemLinkPanel
     End Function
 
     Private linkTips As ToolTip
+    Private boldLinkFont As Font
+    Private regularLinkFont As Font
     Private links As List(Of LinkLabel)
 
     Public Function IsChosen() As Boolean Implements IChoicePanel.IsChosen
@@ -145,7 +155,7 @@ Partial Public Class ItemLinkPanel
     ''' Nothing if no item was enabled then.
     ''' </summary>
     Public Sub MarkActive() Implements IChoicePanel.MarkActive
-        activeItem.SetEnabled(True)
+        If activeItem IsNot Nothing Then activeItem.SetEnabled(True)
     End Sub
 End Class
 End Namespace
