@@ -203,7 +203,11 @@ Public Class RegistryScanner
         Try
             Dim subKeyName As String
 
-            For Each subKeyName In key.OpenSubKey(path).GetSubKeyNames()
+            Dim subKeyNames As String()
+            Using subKey As Microsoft.Win32.RegistryKey = key.OpenSubKey(path)
+                subKeyNames = subKey.GetSubKeyNames()
+            End Using
+            For Each subKeyName In subKeyNames
                 ' Each child has its own handler, so one unreadable subkey does not stop its
                 ' siblings.
                 Try
@@ -241,7 +245,11 @@ Public Class RegistryScanner
         Try
             Dim subKeyName As String
 
-            For Each subKeyName In key.OpenSubKey(path).GetSubKeyNames()
+            Dim subKeyNames As String()
+            Using subKey As Microsoft.Win32.RegistryKey = key.OpenSubKey(path)
+                subKeyNames = subKey.GetSubKeyNames()
+            End Using
+            For Each subKeyName In subKeyNames
                 Try
                     CheckKeyEmpty(key, path & Literals.KeySeparator & subKeyName)
                     CheckSubKeysEmpty(key, path & Literals.KeySeparator & subKeyName)
@@ -255,6 +263,7 @@ Public Class RegistryScanner
             Throw
         Catch e As Exception
             ErrorLogger.Log(e)
+            AllKeysEmpty = False
         End Try
     End Sub
 
@@ -287,6 +296,8 @@ Public Class RegistryScanner
                         AddResult(key.Name, path, valueName, CurrentValue, Literals.InvalidFileProblem, Literals.InvalidFileCategory)
                         RefreshDisplay()
                     End If
+                Catch e As FatalException
+                    Throw
                 Catch exc As Exception
                     ErrorLogger.Log(exc)
                 End Try
@@ -296,6 +307,8 @@ Public Class RegistryScanner
             Throw
         Catch e As Exception
             ErrorLogger.Log(e)
+        Finally
+            If CurrentKey IsNot Nothing Then CurrentKey.Close()
         End Try
     End Sub
 
@@ -303,9 +316,13 @@ Public Class RegistryScanner
         Try
             Dim subKeyName As String
 
-            ' If the key cannot be opened for writing, the outer handler logs the error and this
-            ' whole branch is skipped.
-            For Each subKeyName In key.OpenSubKey(path, True).GetSubKeyNames()
+            ' If the key cannot be opened, the outer handler logs the error and this whole branch
+            ' is skipped.
+            Dim subKeyNames As String()
+            Using subKey As Microsoft.Win32.RegistryKey = key.OpenSubKey(path)
+                subKeyNames = subKey.GetSubKeyNames()
+            End Using
+            For Each subKeyName In subKeyNames
                 Try
                     ' Exclusion is tested on the full joined path, so an excluded key's subtree is
                     ' never walked.
@@ -372,7 +389,7 @@ Public Class RegistryScanner
         RefreshDisplay()
 
         Try
-            CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Literals.FirstPassKey, True)
+            CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Literals.FirstPassKey)
 
             Dim subKeyNames As String() = CurrentKey.GetSubKeyNames()
             For index As Integer = 0 To subKeyNames.Length - 1
@@ -405,7 +422,7 @@ Public Class RegistryScanner
         RefreshDisplay()
 
         Try
-            CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Literals.SecondPassKey, True)
+            CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Literals.SecondPassKey)
 
             Dim subKeyNames() As String = CurrentKey.GetSubKeyNames()
             For index As Integer = 0 To subKeyNames.Length - 1
@@ -454,6 +471,8 @@ Public Class RegistryScanner
             Throw
         Catch e As Exception
             ErrorLogger.Log(e)
+        Finally
+            If CurrentKey IsNot Nothing Then CurrentKey.Close()
         End Try
     End Sub
 #End Region
