@@ -66,6 +66,8 @@ Public Class RegistryScanner2
         Catch ex As Exception
             'Ignore
             ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+        Finally
+            If oa IsNot Nothing Then oa.Close()
         End Try
 
         Try
@@ -109,6 +111,8 @@ Public Class RegistryScanner2
         Catch ex As Exception
             'Ignore
             ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+        Finally
+            If oa IsNot Nothing Then oa.Close()
         End Try
     End Sub
 
