@@ -31,13 +31,13 @@ Public Partial Class SplashForm
     ''' <param name="openText">Einblendung beim ersten Start</param>
     Public Shared Sub ShowSplash(ByVal openText As String)
         ' The form is created on the calling thread, but ShowDialog runs on a new thread. A later
-        ' call replaces instance without closing the previous form.
+        ' call closes the previous form and replaces instance.
+        CloseSplash()
         instance = New SplashForm
+        SetMessage(openText)
 
         Dim thread As New System.Threading.Thread(AddressOf ShowDialogThread)
         thread.Start(instance)
-
-        SetMessage(openText)
     End Sub
 
     '''<summary>
@@ -46,6 +46,7 @@ Public Partial Class SplashForm
     Public Shared Sub ShowSplash(ByVal openText As String, ByVal do4cmd As System.Windows.Forms.MethodInvoker, ByVal onShown As System.Windows.Forms.MethodInvoker)
         ' work and afterWork are assigned before the dialog thread starts, so they are already set
         ' when Shown fires.
+        CloseSplash()
         instance = New SplashForm
 
         instance.work = do4cmd

@@ -5,7 +5,7 @@ Namespace App.Settings
         Inherits FormBase
 
         ''' <summary>
-        ''' One shared dialog; a new Show replaces the reference without closing the earlier dialog.
+        ''' One shared dialog; a new Show closes the earlier dialog and replaces the reference.
         ''' </summary>
         Private Shared m_Instance As StatusDialog
         Private Shared m_Owner As Form
@@ -21,34 +21,43 @@ Namespace App.Settings
         End Sub
 
         Public Shared Overloads Sub Show(ByVal message As String)
+            CloseDialog()
             m_Instance = New StatusDialog()
+            Dim dialog As StatusDialog = m_Instance
+            SetStatusText(message)
             ' Shown modally on its own thread so the caller keeps running while the dialog blocks
             ' that thread.
-            Dim showThread As New Thread(New ThreadStart(AddressOf ShowModal))
+            Dim showThread As New Thread(New ThreadStart(Sub() ShowModal(dialog)))
             showThread.Start()
-            SetStatusText(message)
         End Sub
 
         Public Shared Sub ShowWithCallbacks(ByVal message As String, ByVal callback As StatusCallback, ByVal doneCallback As StatusCallback)
+            CloseDialog()
             m_Instance = New StatusDialog()
+            Dim dialog As StatusDialog = m_Instance
             m_Instance.m_Callback = callback
             m_Instance.m_DoneCallback = doneCallback
             SetStatusText(message)
-            Dim showThread As New Thread(New ThreadStart(AddressOf ShowModal))
+            Dim showThread As New Thread(New ThreadStart(Sub() ShowModal(dialog)))
             showThread.Start()
         End Sub
 
-        Private Shared Sub ShowModal()
+        Private Shared Sub ShowModal(ByVal dialog As StatusDialog)
             ' The owner must be set through AttachOwner or SetOwnerForm before Show to take
             ' effect.
-            m_Instance.ShowDialog(m_Owner)
+            If Not dialog.m_AllowClose Then
+                dialog.ShowDialog(m_Owner)
+            End If
         End Sub
 
         Public Shared Sub CloseDialog()
-            If m_Instance IsNot Nothing Then
+            Dim dialog As StatusDialog = m_Instance
+            If dialog IsNot Nothing Then
                 ' Must be set before Close, or the FormClosing handler cancels the close.
-                m_Instance.m_AllowClose = True
-                m_Instance.Close()
+                dialog.m_AllowClose = True
+                If dialog.IsHandleCreated Then
+                    dialog.BeginInvoke(New MethodInvoker(AddressOf dialog.Close))
+                End If
                 m_Instance = Nothing
             End If
         End Sub
@@ -61,6 +70,13 @@ Namespace App.Settings
             ' Blocks every close except the one started by CloseDialog.
             If Not m_AllowClose Then
                 e.Cancel = True
+            End If
+        End Sub
+
+        Protected Overrides Sub OnShown(ByVal e As EventArgs)
+            MyBase.OnShown(e)
+            If m_AllowClose Then
+                Me.Close()
             End If
         End Sub
 
