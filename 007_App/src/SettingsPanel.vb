@@ -95,7 +95,7 @@ Partial Public Class SettingsPanel
     Private Sub HtmlRegPageRadio_Changed(ByVal sender As Object, ByVal e As EventArgs)
         DoSelectPage(m_htmlRegPageRadio)
         m_ipTable.Value = New Decimal(1500)
-        m_htmlRegTable.Value = New Decimal(64)
+        m_htmlRegTable.Value = New Decimal(32)
     End Sub
 #End Region 'Event handlers
 

@@ -101,9 +101,9 @@ Partial Public Class SettingsPanel
     Private Sub OnModeOriginalChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.UncheckOthers(Me.modeOriginal)
 
-        ' The step count matches the 64-bit mode, so only the key length differs.
+        ' Both values return to the designer defaults of 1500 and 32.
         Me.numKeyLength.Value = 1500
-        Me.numSliderSteps.Value = 64
+        Me.numSliderSteps.Value = 32
     End Sub
 
 
