@@ -47,6 +47,8 @@ Partial Class ItemListForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.ClientSize = New System.Drawing.Size(415, 325)
+        Me.Controls.Add(Me.hoverLabel)
+        Me.Controls.Add(Me.itemPanel)
         Me.Name = ResourceText.ItemListFormName()
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
