@@ -77,7 +77,7 @@ Public Class SubfolderPagesTests
         Assert.Empty(Tick(False))
     End Sub
 
-    ' The batch page writes the values of a checked group file and then enables Exit.
+    ' The batch page, shown, writes the values of a checked group file and then enables Exit on its own thread.
     <Fact>
     Public Sub BatchPageAppliesACheckedGroup()
         GroupEnvironment.Initialize()
@@ -85,11 +85,14 @@ Public Class SubfolderPagesTests
         File.WriteAllLines(groupFile, {"[HKEY_CURRENT_USER\Software\BatchGroupTest]", """Mode""=dword:00000003"})
         Messages.WO(String.Format(Z.ResourceText.FileSpecific(), 0), "True")
         Try
-            Using page As New BatchRunner.BatchRunControl()
+            Using host As New Form(), page As New BatchRunner.BatchRunControl()
                 Dim exitButton = DirectCast(page.GetType().GetField("btnExit", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(page), Control)
+                host.Controls.Add(page)
+                host.Show()
                 page.StartRun(False)
                 Dim until As Date = Date.Now.AddSeconds(20)
                 Do While Not exitButton.Enabled AndAlso Date.Now < until
+                    Application.DoEvents()
                     Thread.Sleep(50)
                 Loop
                 Assert.True(exitButton.Enabled)

@@ -12,6 +12,7 @@ Namespace BatchRunner
 
         Private groupSet As GroupFileSet
         Private groupItems() As GroupFileItem
+        Private applyWorker As Thread
 
         ''' <summary>
         ''' GroupEnvironment.Initialize runs before Load. With no files, Count - 1 is -1 and the
@@ -39,6 +40,7 @@ Namespace BatchRunner
             T.JobQueue.Begin(Z.ResourceText.RegistryBase())
             btnApplyGroups.Enabled = False
             Dim worker As Thread = New Thread(AddressOf ApplyGroups)
+            applyWorker = worker
             worker.Start()
         End Sub
 
@@ -67,7 +69,7 @@ Namespace BatchRunner
                     If item.Apply() Then changed = True
                     Thread.Sleep(0)
                 Next
-                If (changed) Then btnExit.Enabled = True
+                If (changed) Then btnExit.BeginInvoke(New MethodInvoker(AddressOf EnableExit))
             Catch ex As Exception
                 ' The splash is closed before the error dialog. Finally closes it a second time.
                 Global.Forms.SplashForm.CloseSplash()
@@ -78,12 +80,13 @@ Namespace BatchRunner
         End Sub
 
         ''' <summary>
-        ''' BeginApply returns as soon as the worker starts, so saving, queuing and the shell
-        ''' command below may run while items are still being applied.
+        ''' BeginApply returns as soon as the worker starts; with finish, the worker is joined
+        ''' before saving, queuing and the shell command below.
         ''' </summary>
         Public Sub StartRun(ByVal finish As Boolean) Implements ICheckItemSource.StartRun
             BeginApply()
             If (finish) Then
+                applyWorker.Join()
                 Try
                     For Each item As GroupFileItem In groupItems
                         item.Save()
@@ -101,6 +104,10 @@ Namespace BatchRunner
 
         Private Shared Sub RunGroupInfo()
             Shell(Z.ResourceText.GroupInfoCommand(), AppWinStyle.Hide, False)
+        End Sub
+
+        Private Sub EnableExit()
+            btnExit.Enabled = True
         End Sub
 
         Private Sub btnApplyGroups_Click(ByVal sender As Object, ByVal e As EventArgs)
