@@ -37,7 +37,7 @@ Public Class FolderPathControl
     End Property
     Private Sub OnValueClicked(ByVal pSender As Object, ByVal pArgs As LinkLabelLinkClickedEventArgs)
         Try
-            Dim dlgFind As New FolderBrowserDialog()
+            Using dlgFind As New FolderBrowserDialog()
 
             dlgFind.SelectedPath = SelectedPath
             dlgFind.ShowNewFolderButton = True
@@ -49,6 +49,7 @@ Public Class FolderPathControl
             If Not (Me._sensor Is Nothing) Then Me._sensor.Value = dlgFind.SelectedPath
 
             SelectedPath = dlgFind.SelectedPath
+            End Using
 
 
         Catch ex As System.Exception

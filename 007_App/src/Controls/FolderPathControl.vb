@@ -46,7 +46,7 @@ Namespace Controls
         ''' </summary>
         Private Sub lnkPath_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
             Try
-                Dim dialog As FolderBrowserDialog = New FolderBrowserDialog()
+                Using dialog As FolderBrowserDialog = New FolderBrowserDialog()
                 dialog.SelectedPath = GetCurrentPath()
                 dialog.ShowNewFolderButton = True
                 dialog.Description = GetCaption()
@@ -59,6 +59,7 @@ Namespace Controls
                     End If
                     SetCurrentPath(dialog.SelectedPath)
                 End If
+                End Using
             Catch ex As Exception
                 ErrorReporter.ShowError(ex)
             End Try
