@@ -84,35 +84,56 @@ Implements IItemControl
     If pIsValue IsNot Nothing Then
       Me.Enabled = Not ItemHelpers.IsReadOnly(pIsValue)
 
-      ' With background load, LoadValue runs on a thread-pool thread; otherwise it runs here,
-      ' before SetItem returns.
-      If pIsLoadAsync Then
-        Threading.ThreadPool.QueueUserWorkItem(AddressOf LoadValue)
+      ' With background load and a UI context to post to, LoadValue reads the item on a
+      ' thread-pool thread and posts the result back; otherwise it runs here, before SetItem returns.
+      If pIsLoadAsync AndAlso TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+        Threading.ThreadPool.QueueUserWorkItem(AddressOf LoadValue, Threading.SynchronizationContext.Current)
       Else
         LoadValue(Nothing)
       End If
     End If
   End Sub
   Private Sub LoadValue(ByVal state As Object)
+    Dim ui As Threading.SynchronizationContext = TryCast(state, Threading.SynchronizationContext)
     Try
-      If pIsValue.Name IsNot Nothing Then
-        Me.Text = pIsValue.Name
-      End If
-
+      Dim name As String = pIsValue.Name
       Dim tmp As Boolean = pIsValue.Value
-      Checked = tmp
-      pPrevValue = tmp
-
-      If pIsValue.Description IsNot Nothing Then
-        pToolTip.SetToolTip(Me, pIsValue.Description)
+      Dim description As String = pIsValue.Description
+      If ui IsNot Nothing Then
+        ui.Post(AddressOf ApplyValue, New Object() {name, tmp, description})
+      Else
+        ApplyValue(New Object() {name, tmp, description})
       End If
-      ' The handler is attached only after the first Checked assignment, so loading the value
-      ' neither writes it back nor marks the control as changed.
-      AddHandler CheckedChanged, AddressOf OnValueChanged
 
-    Catch
-      Me.Enabled = False
+    Catch ex As Exception
+      ErrorReporter.WriteLog(ex)
+      If ui IsNot Nothing Then
+        ui.Post(AddressOf DisableControl, Nothing)
+      Else
+        DisableControl(Nothing)
+      End If
     End Try
+  End Sub
+  Private Sub ApplyValue(ByVal state As Object)
+    Dim values As Object() = CType(state, Object())
+    If values(0) IsNot Nothing Then
+      Me.Text = CStr(values(0))
+    End If
+
+    Dim tmp As Boolean = CBool(values(1))
+    RemoveHandler CheckedChanged, AddressOf OnValueChanged
+    Checked = tmp
+    pPrevValue = tmp
+
+    If values(2) IsNot Nothing Then
+      pToolTip.SetToolTip(Me, CStr(values(2)))
+    End If
+    ' The handler is attached only after the first Checked assignment, so loading the value
+    ' neither writes it back nor marks the control as changed.
+    AddHandler CheckedChanged, AddressOf OnValueChanged
+  End Sub
+  Private Sub DisableControl(ByVal state As Object)
+    Me.Enabled = False
   End Sub
 
   Public Sub RefreshFromItem()
