@@ -30,6 +30,11 @@ Implements IItemControl
   Public Sub LoadRange(ByVal Value As IIntervalSelecter)
     Try
       lblHeader.Text = Nothing
+      For Each oldLabel As LinkLabel In RadioButtons
+        flowLayoutPanel.Controls.Remove(oldLabel)
+        oldLabel.Dispose()
+      Next
+      RadioButtons.Clear()
       LinkLabelsCollection = Value
       Dim toolTip As New Windows.Forms.ToolTip
 
@@ -101,12 +106,12 @@ Implements IItemControl
         ' Highlights every label less than one Step away from the current value. Example: with
         ' Step 5 and value 7, both 5 and 10 are highlighted; with value 5, only 5 is.
         If (Math.Abs(currentValue - Convert.ToInt32(lnkLabel.Tag)) < LinkLabelsCollection.Step) Then
-          lnkLabel.Font = New Drawing.Font(lnkLabel.Font, FontStyle.Bold)
+          SetLinkFont(lnkLabel, FontStyle.Bold)
           lnkLabel.LinkColor = Drawing.Color.Red
           ' The highlighted label still raises LinkClicked; only its cursor changes.
           lnkLabel.Cursor = Cursors.Default
         Else
-          lnkLabel.Font = New Drawing.Font(lnkLabel.Font, FontStyle.Regular)
+          SetLinkFont(lnkLabel, FontStyle.Regular)
           lnkLabel.LinkColor = AppColors.LinkColor
           lnkLabel.Cursor = Cursors.Hand
         End If
@@ -114,6 +119,12 @@ Implements IItemControl
     Catch ex As Exception
       ErrorReporter.WriteLogS(ex)
     End Try
+  End Sub
+  Private Shared Sub SetLinkFont(ByVal lnkLabel As LinkLabel, ByVal style As FontStyle)
+    If lnkLabel.Font.Style = style Then Return
+    Dim oldFont As Drawing.Font = lnkLabel.Font
+    lnkLabel.Font = New Drawing.Font(oldFont, style)
+    If lnkLabel.Parent IsNot Nothing AndAlso oldFont IsNot lnkLabel.Parent.Font Then oldFont.Dispose()
   End Sub
 #End Region
 #Region "Short Description"
