@@ -121,7 +121,7 @@ Public Class FileScanner
         End If
         If StoredFlag.ReadStoredFlag("") Then
             Dim valuePath As String = DirectCast(Microsoft.Win32.Registry.GetValue("", "", ""), String)
-            If valuePath.Length > 1 Then
+            If valuePath IsNot Nothing AndAlso valuePath.Length > 1 Then
                 valuePath += ""
             End If
             SearchDynamic(valuePath, "")
@@ -161,6 +161,8 @@ Public Class FileScanner
                     Next
                 End If
             End If
+        Catch ex As PanelException
+            Throw
         Catch ex As System.Exception
             ErrorLogger.ReportException(ex)
         End Try
@@ -174,7 +176,9 @@ Public Class FileScanner
             If Me.diskRoot(0) = Environment.GetEnvironmentVariable("")(0) Then
                 Dim filePath As String = Environment.GetEnvironmentVariable("") + ""
                 Dim fileInfo As New FileInfo(filePath)
-                SetSIInfo(True, filePath, fileInfo.Length.ToString, "")
+                If fileInfo.Exists Then
+                    SetSIInfo(True, filePath, fileInfo.Length.ToString, "")
+                End If
                 Dim folderPath As String = Environment.GetEnvironmentVariable("") + ""
                 Dim folderInfo As New DirectoryInfo(folderPath)
                 If folderInfo.Exists Then
@@ -186,6 +190,8 @@ Public Class FileScanner
                     Next
                 End If
             End If
+        Catch ex As PanelException
+            Throw
         Catch ex As System.Exception
             ErrorLogger.ReportException(ex)
         End Try

@@ -72,6 +72,26 @@ Public Class ScanPagesTests
         Assert.False(File.Exists(junk))
     End Sub
 
+    ' A menu folder whose only file sits two levels down, in its first subfolder, with empty subfolders after it,
+    ' counts as having files, so it is not listed as an empty folder (whose cleanup would delete that file).
+    <Fact>
+    Public Sub AMenuFolderWithAFileDeeperDownCountsAsHavingFiles()
+        Dim menu As String = Path.Combine(Path.GetTempPath(), "scan_menu" & Guid.NewGuid().ToString("N"))
+        For Each name In {"a", "b", "c", "d"}
+            Directory.CreateDirectory(Path.Combine(menu, name))
+        Next
+        Dim deep As String = Directory.CreateDirectory(Path.Combine(Directory.GetDirectories(menu)(0), "sub")).FullName
+        File.WriteAllText(Path.Combine(deep, "app.lnk"), "x")
+        Dim scanner As New Dialogs.FileScanner(Path.GetTempPath())
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Try
+            GetType(Dialogs.FileScanner).GetMethod("FindFilesInSubfolders", flags).Invoke(scanner, {menu})
+            Assert.True(CBool(GetType(Dialogs.FileScanner).GetField("hasFiles", flags).GetValue(scanner)))
+        Finally
+            Directory.Delete(menu, True)
+        End Try
+    End Sub
+
     ' A value that is not a string is not reported with the missing path of a string read before it.
     <Fact>
     Public Sub ClassesRootScanReportsAMissingPathOnlyUnderItsOwnValue()

@@ -110,8 +110,10 @@ Namespace Dialogs
 						Me.AddItem(False, i.FullName, GetDirectorySize(i).ToString, (typDir + ResourceText.Restore_DirectoryFromTrash))
 					Next
 				End If
-			Catch exception3 As Exception
-				ErrorReporter.Report(exception3)
+			Catch exception3 As ScanAbortException
+				Throw
+			Catch exception4 As Exception
+				ErrorReporter.Report(exception4)
 			End Try
 		End Sub
 
@@ -130,11 +132,15 @@ Namespace Dialogs
 					Dim trashfile As FileInfo = New FileInfo(trashfiles(i))
 					Me.GetTipLabel().Text = trashfiles(i)
 					Me.CheckRunning()
-					Me.AddItem(True, trashfile.FullName, trashfile.Length.ToString, trashfiles((i + 1)))
+					If trashfile.Exists Then
+						Me.AddItem(True, trashfile.FullName, trashfile.Length.ToString, trashfiles((i + 1)))
+					End If
 					i += 2
 				Loop
-			Catch exception1 As Exception
-				ErrorReporter.Report(exception1)
+			Catch exception1 As ScanAbortException
+				Throw
+			Catch exception2 As Exception
+				ErrorReporter.Report(exception2)
 			End Try
 		End Sub
 
@@ -259,7 +265,7 @@ Namespace Dialogs
 		End Function
 
 		''' <summary>
-		''' Walks subfolders depth-first and stops at this level at the first subfolder that holds
+		''' Walks subfolders depth-first and stops, at every level, at the first subfolder that holds
 		''' counting files.
 		''' </summary>
 		Private Sub FindFilesInSubfolders(ByVal tempPath As String)
@@ -271,6 +277,9 @@ Namespace Dialogs
 							Return
 						End If
 						Me.FindFilesInSubfolders(dirrr)
+						If Me.hasFiles Then
+							Return
+						End If
 					Catch exception1 As ScanAbortException
 						Throw
 					Catch exception2 As Exception
@@ -285,14 +294,14 @@ Namespace Dialogs
 		End Sub
 
 		''' <summary>
-		''' GetFiles returns full paths, so the ignored-file value is compared with the whole
-		''' lowercased path. A folder holding only that file counts as having no files, while two or
+		''' GetFiles returns full paths, so the ignored-file value is compared with the lowercased
+		''' file name. A folder holding only that file counts as having no files, while two or
 		''' more files always count. On an error the result is False and hasFiles is left unchanged.
 		''' </summary>
 		Private Function HasFilesInFolder(ByVal path As String) As Boolean
 			Dim vysled As Boolean = False
 			Try
-				If ((Directory.GetFiles(path).Length = 1) AndAlso (Directory.GetFiles(path)(0).ToLower <> ResourceText.SomeTrash_IgnoredFile)) Then
+				If ((Directory.GetFiles(path).Length = 1) AndAlso (IO.Path.GetFileName(Directory.GetFiles(path)(0)).ToLower <> ResourceText.SomeTrash_IgnoredFile)) Then
 					Me.hasFiles = True
 					Return True
 				End If
@@ -349,7 +358,7 @@ Namespace Dialogs
 				Dim extension As String = IO.Path.GetExtension(fileName).ToLower
 				If (extension = ResourceText.LnkExtension) Then
 					Me.shortcut = New ShortcutFile(fileName)
-					If CStr(IO.Path.GetFileNameWithoutExtension(Me.shortcut.TargetPath)(0)) <> ResourceText.DriveNetwork AndAlso Not File.Exists(Me.shortcut.TargetPath) AndAlso Not File.Exists(CStr(fileName(0)) & Me.shortcut.TargetPath.Remove(0, 1)) Then
+					If CStr(Me.shortcut.TargetPath(0)) <> ResourceText.DriveNetwork AndAlso Not File.Exists(Me.shortcut.TargetPath) AndAlso Not Directory.Exists(Me.shortcut.TargetPath) AndAlso Not File.Exists(CStr(fileName(0)) & Me.shortcut.TargetPath.Remove(0, 1)) AndAlso Not Directory.Exists(CStr(fileName(0)) & Me.shortcut.TargetPath.Remove(0, 1)) Then
 						vysled = True
 					End If
 				End If
@@ -367,7 +376,7 @@ Namespace Dialogs
 		''' </summary>
 		Private Shared Function MatchesNames(ByVal filename As String) As Boolean
 			Dim vysled As Boolean = False
-			If (OptimizeTool.OptiToolSettings.Names.Count = 0) Then
+			If OptimizeTool.OptiToolSettings.Names Is Nothing OrElse (OptimizeTool.OptiToolSettings.Names.Count = 0) Then
 				Return False
 			End If
 			Try
@@ -501,10 +510,8 @@ Namespace Dialogs
 								' "a.tmp" gives "TMP". A file with no extension throws on Remove
 								' and is skipped.
 								Me.AddItem(True, fileName, FileHelper.GetFileSize(fileName), (System.IO.Path.GetExtension(fileName).ToUpper.Remove(0, 1) + ResourceText.Restore_FileFromTrash))
-							ElseIf OptimizeTool.OptiToolSettings.RemoveBrokenShortcuts Then
-								If Me.IsBrokenShortcut(fileName) Then
-									Me.AddItem(True, fileName, FileHelper.GetFileSize(fileName), ResourceText.Restore_BrokenShortcut)
-								End If
+							ElseIf OptimizeTool.OptiToolSettings.RemoveBrokenShortcuts AndAlso Me.IsBrokenShortcut(fileName) Then
+								Me.AddItem(True, fileName, FileHelper.GetFileSize(fileName), ResourceText.Restore_BrokenShortcut)
 							ElseIf OptimizeTool.OptiToolSettings.RemoveEmptyFiles AndAlso CDbl(FileHelper.GetFileSize(fileName)) = 0 AndAlso InStr(fileName.ToLower, ResourceText.Exclude_EmptyFile, CompareMethod.Binary) = 0 Then
 								Me.AddItem(True, fileName, ResourceText.Default_0, ResourceText.Restore_EmptyFile)
 							End If
@@ -535,7 +542,7 @@ Namespace Dialogs
 					Me.CheckRunning()
 					Try
 						If Me.IsRemovableFile(fileName) Then
-							Me.AddItem(True, fileName, FileHelper.GetFileSize(fileName), (System.IO.Path.GetExtension(fileName).ToUpper.Remove(0, 1) + ResourceText.Restore_FileFromTrash))
+							Me.AddItem(True, fileName, FileHelper.GetFileSize(fileName), (System.IO.Path.GetExtension(fileName).ToUpper.TrimStart("."c) + ResourceText.Restore_FileFromTrash))
 						End If
 					Catch exception1 As ScanAbortException
 						Throw
@@ -566,6 +573,7 @@ Namespace Dialogs
 				Throw
 			Catch exception2 As Exception
 				ErrorReporter.Report(exception2)
+				Me.folderIsEmpty = False
 			End Try
 			Try
 				Dim dirrr As String
@@ -737,7 +745,7 @@ Namespace Dialogs
 			End If
 			' The root is walked only for names or for one of these four switches. The other
 			' switches belong to ScanAll.
-			If OptimizeTool.OptiToolSettings.Names Is Nothing OrElse OptimizeTool.OptiToolSettings.Names.Count > 0 OrElse _
+			If (OptimizeTool.OptiToolSettings.Names IsNot Nothing AndAlso OptimizeTool.OptiToolSettings.Names.Count > 0) OrElse _
 			   OptimizeTool.OptiToolSettings.RemoveBrokenShortcuts OrElse OptimizeTool.OptiToolSettings.RemoveEmptyDirectories OrElse _
 			   OptimizeTool.OptiToolSettings.RemoveTempFolders OrElse OptimizeTool.OptiToolSettings.RemoveEmptyFiles Then
 				Me.ScanFolder(rootPath)
