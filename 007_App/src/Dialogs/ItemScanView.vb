@@ -19,8 +19,9 @@ Partial Public Class ItemScanView
         scheduleCheckBox.AssignItem(Me)
     End Sub
     Private Shared Sub SettingsButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim dialog As New SettingsDialog
-        dialog.ShowDialog()
+        Using dialog As New SettingsDialog
+            dialog.ShowDialog()
+        End Using
     End Sub
     Private Sub ItemScanView_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
         RemoveHandler Me.HandleCreated, AddressOf ItemScanView_HandleCreated
