@@ -38,6 +38,8 @@ Partial Class InfoForm
         Me.visitLink.TabStop = True
         Me.visitLink.Text = Global.Z.ResourceText.cf()
         AddHandler visitLink.LinkClicked, AddressOf VisitLink_LinkClicked
+        MyBase.Controls.Add(Me.visitLink)
+        MyBase.Controls.Add(Me.captionLabel)
         MyBase.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         MyBase.ClientSize = New System.Drawing.Size(531, 89)
         MyBase.Name = Global.Z.ResourceText.cg()

@@ -51,6 +51,9 @@ Partial Class CountdownForm
         Me.countDownTimer.Enabled = True
         Me.countDownTimer.Interval = 1000
         AddHandler countDownTimer.Tick, AddressOf CountDownTimer_Tick
+        MyBase.Controls.Add(Me.cancelLink)
+        MyBase.Controls.Add(Me.specifyLink)
+        MyBase.Controls.Add(Me.subtitleLabel)
         MyBase.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         MyBase.ClientSize = New System.Drawing.Size(372, 138)
         MyBase.Name = Global.Z.ResourceText.ex()

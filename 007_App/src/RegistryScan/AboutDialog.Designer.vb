@@ -43,6 +43,8 @@ Namespace RegistryScan
             '
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.ClientSize = New System.Drawing.Size(436, 129)
+            Me.Controls.Add(Me.LinkLabel1)
+            Me.Controls.Add(Me.Label1)
             Me.Name = Strings2.cwk
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
             Me.Text = Strings2.cwl
