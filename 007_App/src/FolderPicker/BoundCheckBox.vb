@@ -51,9 +51,10 @@ Namespace FolderPicker
                 _Option = value
                 If _Option IsNot Nothing Then
                     MyBase.Enabled = Not Contracts.Guards.IsReadOnly(_Option)
-                    ' With LoadAsync the setter returns at once, and the option is read on a
-                    ' thread-pool thread.
-                    If _LoadAsync Then
+                    ' With LoadAsync and a handle to post to, the setter returns at once, and the
+                    ' option is loaded once the queued work item posts back to the control's thread.
+                    ' Before the handle exists there is no thread to post to, so it loads here.
+                    If _LoadAsync AndAlso Me.IsHandleCreated Then
                         System.Threading.ThreadPool.QueueUserWorkItem(New System.Threading.WaitCallback(AddressOf LoadOption))
                         Return
                     End If
@@ -63,10 +64,15 @@ Namespace FolderPicker
         End Property
 
         Private Sub LoadOption(ByVal state As Object)
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New System.Threading.WaitCallback(AddressOf LoadOption), New Object() {state})
+                Return
+            End If
             Try
                 If _Option.Name IsNot Nothing Then
                     Me.Text = _Option.Name
                 End If
+                RemoveHandler Me.CheckedChanged, AddressOf CheckBox_CheckedChanged
                 _InitialValue = _Option.Value
                 ' Checked is set before the handler is attached, so loading neither marks a change
                 ' nor writes the value back.
@@ -75,8 +81,9 @@ Namespace FolderPicker
                     _ToolTip.SetToolTip(Me, _Option.Description)
                 End If
                 AddHandler Me.CheckedChanged, AddressOf CheckBox_CheckedChanged
-            Catch
-                ' Any failure while loading leaves the box disabled.
+            Catch ex As Exception
+                ' Any failure while loading is logged and leaves the box disabled.
+                d.Dialogs.LogError(ex)
                 MyBase.Enabled = False
             End Try
         End Sub
