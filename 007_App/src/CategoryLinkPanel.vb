@@ -22,8 +22,16 @@ Public Class CategoryLinkPanel : Inherits UserControl
         Try
             SingleChoiceLabel.Text = Nothing
             mGroup = value
+            For Each oldLabel As LinkLabel In currentLabels
+                ToolTip1.SetToolTip(oldLabel, Nothing)
+                oldLabel.Dispose()
+            Next
             currentLabels.Clear()
             If mGroup Is Nothing Then
+                Me.Enabled = True
+                CheckedSubTweak = Nothing
+                FlowLayoutPanel1.Controls.Add(AdditionalLabel)
+                FlowLayoutPanel1.Visible = True
                 AdditionalLabel.Visible = True
                 Exit Sub
             End If
@@ -43,10 +51,11 @@ Public Class CategoryLinkPanel : Inherits UserControl
             Next
 
             AdditionalLabel.Visible = mGroup.Values.Length = 0
-            FlowLayoutPanel1.Visible = mGroup.Values.Length > 0
+            FlowLayoutPanel1.Visible = True
             CheckedSubTweak = LinkLabelConnectivity()
 
             FlowLayoutPanel1.Controls.Clear()
+            FlowLayoutPanel1.Controls.Add(AdditionalLabel)
             FlowLayoutPanel1.Controls.AddRange(currentLabels.ToArray)
         Catch ex As Exception
             ErrorLogger.b(ex)
@@ -110,7 +119,7 @@ Public Class CategoryLinkPanel : Inherits UserControl
     End Function
 
     Public Sub ClearSelection() Implements IRestorable.Restore
-        CheckedSubTweak.Value = True
+        If CheckedSubTweak IsNot Nothing Then CheckedSubTweak.Value = True
     End Sub
 
     Public Sub UpdateLinks() Implements IRestorable.RefreshValue

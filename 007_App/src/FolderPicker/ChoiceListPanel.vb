@@ -42,6 +42,10 @@ Namespace FolderPicker
                     ' group.
                     _Label.Text = Nothing
                     Me._Items = value
+                    For Each old_Link In _LinksList
+                        _SystemToolTip.SetToolTip(old_Link, Nothing)
+                        old_Link.Dispose()
+                    Next
                     _LinksList.Clear()
 
                     If Me._Items IsNot Nothing Then
@@ -57,13 +61,17 @@ Namespace FolderPicker
                             _LinksList.Add(link_Item)
                         Next
                         _UnselectAllItem.Visible = (Me._Items.Values.Length = 0)
-                        _ValuesPanel.Visible = (Me._Items.Values.Length > 0)
+                        _ValuesPanel.Visible = True
                         ' Styles the links before they are placed in the panel. The returned
                         ' option is kept as the target for Restore.
                         _ValueForAllDefault = ApplyLinkStyle()
                         _ValuesPanel.Controls.Clear()
+                        _ValuesPanel.Controls.Add(_UnselectAllItem)
                         _ValuesPanel.Controls.AddRange(_LinksList.ToArray())
                     Else
+                        _ValueForAllDefault = Nothing
+                        _ValuesPanel.Controls.Add(_UnselectAllItem)
+                        _ValuesPanel.Visible = True
                         _UnselectAllItem.Visible = True
                     End If
                 Catch ex As Exception
@@ -121,12 +129,12 @@ Namespace FolderPicker
                 l.Text = value.Name
 
                 If valueOfCheckBox Then
-                    l.Font = New System.Drawing.Font(l.Font, System.Drawing.FontStyle.Bold)
+                    SetLinkFont(l, System.Drawing.FontStyle.Bold)
                     l.LinkColor = Color.Red
                     l.Cursor = Cursors.Default
                     valueForAllDefault = value
                 Else
-                    l.Font = New System.Drawing.Font(l.Font, FontStyle.Regular)
+                    SetLinkFont(l, FontStyle.Regular)
                     l.LinkColor = d.Palette.LinkColor
                     l.Cursor = Cursors.Hand
                 End If
@@ -136,6 +144,13 @@ Namespace FolderPicker
             Return valueForAllDefault
         End Function
 
+        Private Shared Sub SetLinkFont(ByVal l As LinkLabel, ByVal style As System.Drawing.FontStyle)
+            If l.Font.Style = style Then Return
+            Dim oldFont As System.Drawing.Font = l.Font
+            l.Font = New System.Drawing.Font(oldFont, style)
+            If l.Parent IsNot Nothing AndAlso oldFont IsNot l.Parent.Font Then oldFont.Dispose()
+        End Sub
+
 
         Public Function IsModified() As Boolean Implements Contracts.IEditableControl.IsModified
             Return _Modified
@@ -143,7 +158,9 @@ Namespace FolderPicker
 
         Public Sub Restore() Implements Contracts.IEditableControl.Restore
             ' Writes back the option captured when Group was set. _Modified is left as it is.
-            _ValueForAllDefault.Value = True
+            If _ValueForAllDefault IsNot Nothing Then
+                _ValueForAllDefault.Value = True
+            End If
         End Sub
 
     End Class
