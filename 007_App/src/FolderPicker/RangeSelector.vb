@@ -35,6 +35,12 @@ Namespace FolderPicker
             Set(ByVal value As Contracts.IRange)
                 Try
                     _Label.Text = Nothing
+                    For Each oldLink In _LinksList
+                        RemoveHandler oldLink.LinkClicked, AddressOf ValueLabel_LinkClicked
+                        _ValuesPanel.Controls.Remove(oldLink)
+                        oldLink.Dispose()
+                    Next
+                    _LinksList.Clear()
                     Me._Range = value
                     Dim toolTip As System.Windows.Forms.ToolTip = New System.Windows.Forms.ToolTip()
                     If Me._Range IsNot Nothing Then
@@ -96,11 +102,11 @@ Namespace FolderPicker
                     ' A link is marked when it lies less than one Step from the current value.
                     ' With Step 5 and value 7, both 5 and 10 are marked.
                     If Math.Abs(currentValue - Convert.ToInt32(l.Tag)) < _Range.Step Then
-                        l.Font = New System.Drawing.Font(l.Font, System.Drawing.FontStyle.Bold)
+                        SetLinkFont(l, System.Drawing.FontStyle.Bold)
                         l.LinkColor = Color.Red
                         l.Cursor = Cursors.Default
                     Else
-                        l.Font = New System.Drawing.Font(l.Font, FontStyle.Regular)
+                        SetLinkFont(l, FontStyle.Regular)
                         l.LinkColor = d.Palette.LinkColor
                         l.Cursor = Cursors.Hand
                     End If
@@ -108,6 +114,13 @@ Namespace FolderPicker
             Catch ex As Exception
                 d.Dialogs.LogError(ex)
             End Try
+        End Sub
+
+        Private Shared Sub SetLinkFont(ByVal l As LinkLabel, ByVal style As System.Drawing.FontStyle)
+            If l.Font.Style = style Then Return
+            Dim oldFont As System.Drawing.Font = l.Font
+            l.Font = New System.Drawing.Font(oldFont, style)
+            If l.Parent IsNot Nothing AndAlso oldFont IsNot l.Parent.Font Then oldFont.Dispose()
         End Sub
 
         Public Function IsModified() As Boolean Implements Contracts.IEditableControl.IsModified
