@@ -29,6 +29,42 @@ Public Class ScanPagesTests
         End Sub
     End Class
 
+    ' A scan whose runs wait at their gate before their first CheckRunning; it keeps the runs that reach their end.
+    Private Class GatedScan
+        Inherits ListViews.ScannerBase(Of EventArgs)
+        Public ReadOnly Gates As ManualResetEvent() = {New ManualResetEvent(False), New ManualResetEvent(False)}
+        Public ReadOnly Entered As New Semaphore(0, 2), Ended As New Semaphore(0, 2), Finished As New List(Of Integer)
+        Private runs As Integer
+        Public Sub New()
+            AddHandler Done, Sub(s, e) Ended.Release()
+        End Sub
+        Protected Overrides Sub StartScan()
+            Dim run As Integer = Interlocked.Increment(runs)
+            Entered.Release()
+            Gates(run - 1).WaitOne()
+            CheckRunning()
+            SyncLock Finished
+                Finished.Add(run)
+            End SyncLock
+        End Sub
+    End Class
+
+    ' Stop, then start again while the stopped run has not reached CheckRunning: the stopped run ends, the new one runs on.
+    <Fact>
+    Public Sub AScanStartedAgainAfterAStopIsNotEndedByTheStoppedRun()
+        Dim scan As New GatedScan()
+        scan.StartScanning()
+        Assert.True(scan.Entered.WaitOne(10000))
+        scan.StopScanning()
+        scan.StartScanning()
+        Assert.True(scan.Entered.WaitOne(10000))
+        scan.Gates(0).Set()
+        Assert.True(scan.Ended.WaitOne(10000))
+        scan.Gates(1).Set()
+        Assert.True(scan.Ended.WaitOne(10000))
+        Assert.Equal({2}, scan.Finished)
+    End Sub
+
     <Fact>
     Public Sub RegistryScanFindsAnOrphanedValueAndTheCleanupDeletesIt()
         Registry.CurrentUser.SetValue("ScanOrphan", "/no/such/dir/orphan.exe")

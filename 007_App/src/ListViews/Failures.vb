@@ -14,6 +14,7 @@ Namespace ListViews
 
         Private running As Boolean
         Private workerThread As Thread
+        Private runGeneration As Integer
         Private tipLabel As Label
         Protected useThreadPool As Boolean
 
@@ -38,26 +39,30 @@ Namespace ListViews
         Public Sub StartScanning() Implements Removal.ICheckItemSource(Of T).StartScanning
             If Not (running) Then
                 running = True
+                runGeneration += 1
+                workerThread = Nothing
                 If (useThreadPool) Then
                     ' RunScanLoop takes an Object so it fits both the pool callback and the thread
-                    ' start. Started without an argument, state is Nothing.
-                    ThreadPool.QueueUserWorkItem(AddressOf RunScanLoop)
+                    ' start. State carries the generation number of this run.
+                    ThreadPool.QueueUserWorkItem(AddressOf RunScanLoop, runGeneration)
                 Else
                     Dim th As New Thread(AddressOf RunScanLoop)
                     th.IsBackground = True
                     th.Priority = ThreadPriority.Normal
-                    th.Start()
+                    th.Start(runGeneration)
                 End If
             End If
         End Sub
 
         ''' <summary>
-        ''' Finally always unregisters the worker, clears the flag and raises Done, on the scanning
-        ''' thread. UI handlers must marshal to the UI thread themselves.
+        ''' Finally always unregisters the worker and raises Done, on the scanning thread; it clears
+        ''' the flag only if no newer run has started. UI handlers must marshal to the UI thread
+        ''' themselves.
         ''' </summary>
         Protected Sub RunScanLoop(ByVal state As Object)
             Try
-                workerThread = Thread.CurrentThread
+                ' A worker that starts after a newer run began does not take that run's place.
+                If (CInt(state) = runGeneration) Then workerThread = Thread.CurrentThread
                 WorkerRegistry.Register(Me)
                 ' Replaces any label given through SetTipLabel, so TipText reports this run's
                 ' label from here on.
@@ -76,8 +81,10 @@ Namespace ListViews
                 tipLabel.Text = Z.ResourceText.WorkTerminated()
             Finally
                 WorkerRegistry.Unregister(Me)
-                workerThread = Nothing
-                running = False
+                If (CInt(state) = runGeneration) Then
+                    workerThread = Nothing
+                    running = False
+                End If
                 RaiseEvent Done(Me, EventArgs.Empty)
             End Try
         End Sub
@@ -88,10 +95,11 @@ Namespace ListViews
 
         ''' <summary>
         ''' Cancellation is cooperative: StartScan must call this regularly. StopScanning only
-        ''' clears the flag, and the abort happens at the next call here.
+        ''' clears the flag, and the abort happens at the next call here, as it does for a run that a
+        ''' newer run has replaced.
         ''' </summary>
         Protected Sub CheckRunning()
-            If Not (running) Then Throw New Removal.ScanAbortException()
+            If Not (running) OrElse (workerThread IsNot Thread.CurrentThread) Then Throw New Removal.ScanAbortException()
             Thread.Sleep(0)
         End Sub
 
@@ -171,7 +179,7 @@ Namespace Scanning
         Protected Function IsDefaultOnlyKey(ByVal root As RegistryKey, ByVal subKeyName As String) As Boolean
             SyncLock GetType(RegistryRuleBase)
                 Try
-                    Dim key As RegistryKey = root.OpenSubKey(subKeyName, False)
+                    Using key As RegistryKey = root.OpenSubKey(subKeyName, False)
                     If (key Is Nothing) Then Return False
                     If ((key.ValueCount < 2) AndAlso (key.GetValue(Z.ResourceText.DataDefault(), Nothing) Is Nothing)) Then
                         For Each valueName As String In key.GetValueNames
@@ -180,6 +188,7 @@ Namespace Scanning
                         Return True
                     End If
                     Return False
+                    End Using
                 Catch ex As Removal.ScanAbortException
                     Throw
                 Catch ex As Exception

@@ -17,6 +17,8 @@ Public MustInherit Class ScanNotifier(Of T As EventArgs)
     Private statusLabel As Label
     Private scanThread As Thread
     Private useThreadPool As Boolean
+    Private runId As Integer
+    Private ReadOnly runLock As New Object
     
     Public ReadOnly Property TipText as String Implements IScanNotifier(Of T).TipText
     Get
@@ -36,26 +38,33 @@ Public MustInherit Class ScanNotifier(Of T As EventArgs)
     ''' If paralel is False, the whole scan runs on the caller's thread before this returns.
     ''' </summary>
     Public Sub StartScanning(paralel As Boolean) Implements IScanNotifier(Of T).StartScanning
-        scanning = True
+        Dim thisRun As Integer
+        SyncLock runLock
+            runId += 1
+            thisRun = runId
+            scanning = True
+        End SyncLock
 
         If paralel Then
 
             If useThreadPool Then
-                ThreadPool.QueueUserWorkItem(AddressOf RunScan)
+                ThreadPool.QueueUserWorkItem(AddressOf RunScan, thisRun)
             Else
                 ' A background thread does not keep the process alive after the forms close.
                 Dim worker As New Thread(AddressOf RunScan) With {.IsBackground = True, .Priority = ThreadPriority.Normal}
-                worker.Start()
+                worker.Start(thisRun)
             End If            
         Else
-            RunScan(Nothing)
+            RunScan(thisRun)
         End If
     End Sub
 
     ''' <summary>
-    ''' The unused parameter matches the WaitCallback signature that QueueUserWorkItem needs.
+    ''' The parameter, as QueueUserWorkItem's WaitCallback needs it, carries the number of this run.
     ''' </summary>
     Protected Sub RunScan(pool As Object)            
+        Dim thisRun As Integer = runId
+        If TypeOf pool Is Integer Then thisRun = CInt(pool)
         Try
             
             scanThread = Thread.CurrentThread
@@ -74,12 +83,15 @@ Public MustInherit Class ScanNotifier(Of T As EventArgs)
         Catch stopex As ControlFlowException
             statusLabel.Text = Strings2.ScanStoppedText()
         Finally
-            ' Runs on success, on stop and on any other exception, so Done is always raised and
-            ' the scan is always unregistered.
-            BusyScans.Remove(Me)
-            
-            scanThread = Nothing
-            scanning = False
+            ' Runs on success, on stop and on any other exception, so Done is always raised; a run
+            ' that a newer run has replaced leaves the registration, thread and flag to that run.
+            SyncLock runLock
+                If thisRun = runId Then
+                    BusyScans.Remove(Me)
+                    scanThread = Nothing
+                    scanning = False
+                End If
+            End SyncLock
 
             RaiseEvent Done(Me, EventArgs.Empty)
         End Try

@@ -469,10 +469,13 @@ Namespace Scanning
                     Me.CheckRunning()
 
                     Try
+                        ' Checked before the key is opened: under Mono, closing a key (as IsDefaultOnlyKey
+                        ' does) also ends any other open key of the same path.
+                        Dim defaultOnly As Boolean = Me.IsDefaultOnlyKey(Registry.CurrentUser, ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithListSuffix())
                         tmpRegKey = Registry.CurrentUser.OpenSubKey(ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithListSuffix())
                         If tmpRegKey Is Nothing Then
                             bOpenWithListChecked = False
-                        ElseIf Me.IsDefaultOnlyKey(Registry.CurrentUser, ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithListSuffix()) Then
+                        ElseIf defaultOnly Then
                             bOpenWithListChecked = False
                         Else
                             bOpenWithListChecked = True
@@ -504,10 +507,11 @@ Namespace Scanning
                     End Try
 
                     Try
+                        Dim defaultOnly As Boolean = Me.IsDefaultOnlyKey(Registry.CurrentUser, ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithProgidsSuffix())
                         tmpRegKey = Registry.CurrentUser.OpenSubKey(ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithProgidsSuffix())
                         If tmpRegKey Is Nothing Then
                             bProgidsChecked = False
-                        ElseIf Me.IsDefaultOnlyKey(Registry.CurrentUser, ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithProgidsSuffix()) Then
+                        ElseIf defaultOnly Then
                             bProgidsChecked = False
                         Else
                             bProgidsChecked = True

@@ -41,6 +41,8 @@ Namespace App.Scanning
         ''' constructor sets it to False.
         ''' </summary>
         Protected isBackground As Boolean
+        Private runId As Integer
+        Private ReadOnly runLock As New Object
 
 #Region " Property "
 
@@ -78,23 +80,28 @@ Namespace App.Scanning
         ''' <remarks></remarks>
         Public Sub StartScanning(ByVal paralel As Boolean) Implements IScanner(Of T).StartScanning
             ' Oznaceni ze je to spusteny
-            isScanRunning = True
+            Dim thisRun As Integer
+            SyncLock runLock
+                runId += 1
+                thisRun = runId
+                isScanRunning = True
+            End SyncLock
             Dim workerThread As Thread
             ' The running flag is set before any thread starts, so StopScanning called right after
             ' StartScanning is still seen. A non-parallel run blocks the caller until Done has
             ' been raised.
             If paralel = False Then
-                ScanWorker(Nothing)
+                ScanWorker(thisRun)
                 Exit Sub
             End If
             If isBackground = True Then
-                System.Threading.ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf ScanWorker))
+                System.Threading.ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf ScanWorker), thisRun)
             Else
                 workerThread = New Thread(New ParameterizedThreadStart(AddressOf ScanWorker))
                 ' A background thread, so an unfinished scan does not keep the process alive.
                 workerThread.IsBackground = True
                 workerThread.Priority = ThreadPriority.Normal
-                workerThread.Start()
+                workerThread.Start(thisRun)
             End If
 
         End Sub
@@ -105,6 +112,8 @@ Namespace App.Scanning
         ''' <param name="state"></param>
         ''' <remarks></remarks>
         Protected Sub ScanWorker(ByVal state As Object)
+            Dim thisRun As Integer = runId
+            If TypeOf state Is Integer Then thisRun = CInt(state)
             Try
                 ' Zapamatovani si threadu pro dalsi operace
                 scanThread = System.Threading.Thread.CurrentThread
@@ -121,12 +130,15 @@ Namespace App.Scanning
                 ' Reached when StopScanning cleared the flag and a later ThrowIfStopped threw.
                 statusLabel.Text = ResourceText.ScanAborted()
             Finally
-                ' Tohle se musi stat vzdy..
-                ActiveScans.Unregister(Me)
-                ' Kept in Finally so the scan is always unregistered and Done is always raised,
-                ' whatever way the scan ends.
-                scanThread = Nothing
-                isScanRunning = False
+                ' Done is always raised, whatever way the scan ends; a run that a newer run has
+                ' replaced leaves the registration, thread and flag to that newer run.
+                SyncLock runLock
+                    If thisRun = runId Then
+                        ActiveScans.Unregister(Me)
+                        scanThread = Nothing
+                        isScanRunning = False
+                    End If
+                End SyncLock
                 ' Informovani o konci scanovani
                 RaiseEvent Done(Me, EventArgs.Empty)
             End Try
