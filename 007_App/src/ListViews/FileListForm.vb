@@ -18,7 +18,7 @@ Partial Public Class FileListForm
         End Sub
 
         Public Function Compare(ByVal x As Object, ByVal y As [Object]) As Integer Implements System.Collections.IComparer.Compare
-            Dim multiplicator As Integer = If(invertOrder, 1, -1)
+            Dim multiplicator As Integer = If(invertOrder, -1, 1)
             Return multiplicator * String.Compare(DirectCast(x, System.Windows.Forms.ListViewItem).SubItems(column).Text, DirectCast(y, System.Windows.Forms.ListViewItem).SubItems(column).Text)
         End Function
     End Class
@@ -46,8 +46,8 @@ Partial Public Class FileListForm
                 Return multiplicator * If(xValue > yValue, -1, If(xValue < yValue, 1, 0))
             Catch
                 ' If either cell fails Double.Parse under the current culture, both cells are
-                ' compared as ordinal text with the same sign.
-                Return multiplicator * String.Compare(DirectCast(x, System.Windows.Forms.ListViewItem).SubItems(column).Text, DirectCast(y, System.Windows.Forms.ListViewItem).SubItems(column).Text, StringComparison.Ordinal)
+                ' compared as ordinal text in the same direction.
+                Return -multiplicator * String.Compare(DirectCast(x, System.Windows.Forms.ListViewItem).SubItems(column).Text, DirectCast(y, System.Windows.Forms.ListViewItem).SubItems(column).Text, StringComparison.Ordinal)
             End Try
         End Function
     End Class
