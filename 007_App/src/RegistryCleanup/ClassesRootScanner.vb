@@ -30,9 +30,9 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 
 			' The ID counts as missing only when all three lookups return Nothing. AndAlso stops
 			' at the first tree that has it.
-			If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.ClassKeyPrefix() & FileName) Is Nothing AndAlso _
-				Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.InterfaceKeyPrefix() & FileName) Is Nothing AndAlso _
-				Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.TypeLibKeyPrefix() & FileName) Is Nothing Then Return False
+			If Not ClassesRootKeyExists(ResourceStrings.ClassKeyPrefix() & FileName) AndAlso _
+				Not ClassesRootKeyExists(ResourceStrings.InterfaceKeyPrefix() & FileName) AndAlso _
+				Not ClassesRootKeyExists(ResourceStrings.TypeLibKeyPrefix() & FileName) Then Return False
 			bRet = True
 		Catch cancelled As ScanCancelException
 			Throw
@@ -40,6 +40,24 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			MessageForm.LogException(ex)
 		End Try
 		Return bRet
+	End Function
+
+	Private Function ClassesRootKeyExists(ByVal KeyName As String) As Boolean
+		Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName)
+			Return Key IsNot Nothing
+		End Using
+	End Function
+
+	Private Function ReadDefaultValue(ByVal KeyName As String) As String
+		Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False)
+			Return CStr(Key.GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+		End Using
+	End Function
+
+	Private Function ReadSubKeyNames(ByVal KeyName As String) As String()
+		Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False)
+			Return Key.GetSubKeyNames()
+		End Using
 	End Function
 
 #End Region
@@ -54,7 +72,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 		GetTipLabel().Text = ResourceStrings.ScanningClassesRootText()
 		ThrowIfCancelled()
 		Try
-			Dim saFileExtensionSubKeys As String() = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.ClassKeyName()).GetSubKeyNames()
+			Dim saFileExtensionSubKeys As String() = ReadSubKeyNames(ResourceStrings.ClassKeyName())
 			For index As Integer = 0 To saFileExtensionSubKeys.Length - 1
 				' CurrentName is shared state, and each loop overwrites it with the entry being
 				' scanned.
@@ -83,7 +101,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 		End Try
 
 		Try
-			Dim saApplicationSubKeys As String() = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.TypeLibKeyName()).GetSubKeyNames()
+			Dim saApplicationSubKeys As String() = ReadSubKeyNames(ResourceStrings.TypeLibKeyName())
 			For index As Integer = 0 To saApplicationSubKeys.Length - 1
 				CurrentName = saApplicationSubKeys(index)
 				GetTipLabel().Text = ResourceStrings.ScanningTypeLibText() & CurrentName
@@ -105,7 +123,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 		End Try
 
 		Try
-			Dim saAllFilesSubKeys As String() = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.InterfaceKeyName()).GetSubKeyNames()
+			Dim saAllFilesSubKeys As String() = ReadSubKeyNames(ResourceStrings.InterfaceKeyName())
 			For index As Integer = 0 To saAllFilesSubKeys.Length - 1
 				CurrentName = saAllFilesSubKeys(index)
 				GetTipLabel().Text = ResourceStrings.ScanningInterfaceText() & CurrentName
@@ -150,7 +168,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 					' A missing value falls back to EmptyValue, so it compares equal and is
 					' treated as not set. A value that CStr cannot convert throws and is only
 					' logged.
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					If ExtensionKey <> ResourceStrings.EmptyValue() Then
 						If ExtensionKey.StartsWith(ResourceStrings.GuidStart()) AndAlso ExtensionKey.EndsWith(ResourceStrings.GuidEnd()) Then
 							If Not AnonymousFile(ExtensionKey) Then AddResult(ResourceStrings.ClassesRootName(), ResourceStrings.ClassKeyPrefix() & ClassId, ResourceStrings.EmptyValue(), ExtensionKey, ResourceStrings.MissingServerText(), ResourceStrings.KeySection())
@@ -171,7 +189,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' exist as a key under HKEY_CLASSES_ROOT.
 			If KeyName.ToLower.EndsWith(ResourceStrings.ProgIdSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyProgIdText(), ResourceStrings.KeySection())
@@ -179,7 +197,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 						If Not AnonymousFile(ExtensionKey) Then AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ExtensionKey, ResourceStrings.MissingProgIdText(), ResourceStrings.KeySection())
 					Else
 						Try
-							If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ExtensionKey, False) Is Nothing Then
+							If Not ClassesRootKeyExists(ExtensionKey) Then
 								AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ExtensionKey, ResourceStrings.MissingProgIdText(), ResourceStrings.KeySection())
 							End If
 						Catch cancelled As ScanCancelException
@@ -198,7 +216,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 
 			If KeyName.ToLower.EndsWith(ResourceStrings.IndependentProgIdSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyIndependentProgIdText(), ResourceStrings.KeySection())
@@ -206,7 +224,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 						If Not AnonymousFile(ExtensionKey) Then AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ExtensionKey, ResourceStrings.InvalidReferenceText(), ResourceStrings.KeySection())
 					Else
 						Try
-							If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ExtensionKey, False) Is Nothing Then
+							If Not ClassesRootKeyExists(ExtensionKey) Then
 								AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ExtensionKey, ResourceStrings.InvalidReferenceText(), ResourceStrings.KeySection())
 							End If
 						Catch cancelled As ScanCancelException
@@ -226,7 +244,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' as it is.
 			If KeyName.ToLower.EndsWith(ResourceStrings.TypeLibSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyTypeLibText(), ResourceStrings.KeySection())
@@ -243,7 +261,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' Server, icon and handler entries are checked only as paths, never as IDs.
 			If KeyName.ToLower.EndsWith(ResourceStrings.LocalServerSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyLocalServerText(), ResourceStrings.KeySection())
@@ -259,7 +277,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 
 			If KeyName.ToLower.EndsWith(ResourceStrings.DefaultIconSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyDefaultIconText(), ResourceStrings.KeySection())
@@ -275,7 +293,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 
 			If KeyName.ToLower.EndsWith(ResourceStrings.HandlerSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyHandlerText(), ResourceStrings.KeySection())
@@ -292,7 +310,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' As with TypeLib, TreatAs checks only braced values.
 			If KeyName.ToLower.EndsWith(ResourceStrings.TreatAsSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyTreatAsText(), ResourceStrings.KeySection())
@@ -310,7 +328,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' anything else must be a valid path.
 			If KeyName.ToLower.EndsWith(ResourceStrings.AutoConvertSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyAutoConvertText(), ResourceStrings.KeySection())
@@ -340,7 +358,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 	''' </summary>
 	Private Sub ScanClassKey(ByVal ClassId As String, ByVal KeyName As String)
 		Try
-			For Each SubKeyName As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName).GetSubKeyNames
+			For Each SubKeyName As String In ReadSubKeyNames(KeyName)
 				Try
 					CheckClassKey(ClassId, KeyName & ResourceStrings.Backslash() & SubKeyName)
 					ScanClassKey(ClassId, KeyName & ResourceStrings.Backslash() & SubKeyName)
@@ -367,13 +385,13 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			Dim ExtensionKey As String
 			If KeyName.ToLower.EndsWith(ResourceStrings.TypeLibSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyTypeLibText(), ResourceStrings.KeySection())
 					ElseIf ExtensionKey.StartsWith(ResourceStrings.GuidStart()) AndAlso ExtensionKey.EndsWith(ResourceStrings.GuidEnd()) Then
 						Try
-							If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ResourceStrings.TypeLibKeyPrefix() & ExtensionKey, False) Is Nothing Then
+							If Not ClassesRootKeyExists(ResourceStrings.TypeLibKeyPrefix() & ExtensionKey) Then
 								AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ExtensionKey, ResourceStrings.MissingTypeLibText(), ResourceStrings.KeySection())
 							End If
 						Catch ex As Exception
@@ -388,7 +406,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' ProxyStub IDs may be registered in any of the three trees.
 			If KeyName.ToLower.EndsWith(ResourceStrings.ProxyStubSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyProxyStubText(), ResourceStrings.KeySection())
@@ -415,7 +433,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 	Private Sub ScanInterfaceKey(ByVal KeyName As String)
 		Try
 			Try
-				For Each SubKeyName As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetSubKeyNames
+				For Each SubKeyName As String In ReadSubKeyNames(KeyName)
 					CheckInterfaceKey(KeyName & ResourceStrings.Backslash() & SubKeyName)
 					ScanInterfaceKey(KeyName & ResourceStrings.Backslash() & SubKeyName)
 					ThrowIfCancelled()
@@ -437,7 +455,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			Dim ExtensionKey As String
 			If KeyName.ToLower.EndsWith(ResourceStrings.LibraryPathSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyLibraryPathText(), ResourceStrings.KeySection())
@@ -461,7 +479,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 			' HelpDir values are checked only as paths.
 			If KeyName.ToLower.EndsWith(ResourceStrings.HelpDirSuffix()) Then
 				Try
-					ExtensionKey = CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetValue(ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue()))
+					ExtensionKey = ReadDefaultValue(KeyName)
 					''-- The default value is not set
 					If ExtensionKey = ResourceStrings.EmptyValue() Then
 						AddResult(ResourceStrings.ClassesRootName(), KeyName, ResourceStrings.EmptyValue(), ResourceStrings.EmptyValue(), ResourceStrings.EmptyHelpDirText(), ResourceStrings.KeySection())
@@ -485,7 +503,7 @@ Friend Class ClassesRootScanner : Inherits RegistryScannerBase
 	''' </summary>
 	Private Sub ScanTypeLibKey(ByVal KeyName As String)
 		Try
-			For Each SubKeyName As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyName, False).GetSubKeyNames
+			For Each SubKeyName As String In ReadSubKeyNames(KeyName)
 				CheckTypeLibKey(KeyName & ResourceStrings.Backslash() & SubKeyName)
 				ScanTypeLibKey(KeyName & ResourceStrings.Backslash() & SubKeyName)
 				ThrowIfCancelled()
