@@ -11,7 +11,7 @@ Namespace RegistryCleanup
         ''' </summary>
         Private Function scanMuiCache(ByVal keyPath As String) As Boolean
             Try
-                If Registry.ClassesRoot.OpenSubKey(ResourceStrings.bmp() & keyPath) Is Nothing Then
+                If Not ClassesKeyExists(ResourceStrings.bmp() & keyPath) Then
                     Return False
                 Else
                     Return True
@@ -22,6 +22,24 @@ Namespace RegistryCleanup
                 MessageForm.LogException(ex)
                 Return False
             End Try
+        End Function
+
+        Private Function ClassesKeyExists(ByVal keyPath As String) As Boolean
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath)
+                Return key IsNot Nothing
+            End Using
+        End Function
+
+        Private Function GetClassesSubKeyNames(ByVal keyPath As String) As String()
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath)
+                Return key.GetSubKeyNames()
+            End Using
+        End Function
+
+        Private Function GetClassesDefaultValue(ByVal keyPath As String) As String
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath)
+                Return CStr(key.GetValue(ResourceStrings.bkp(), ResourceStrings.bkp()))
+            End Using
         End Function
 
         Private Sub scanClassesSubKey(ByVal keyPath As String)
@@ -53,6 +71,8 @@ Namespace RegistryCleanup
                 Throw
             Catch ex As Exception
                 MessageForm.LogException(ex)
+            Finally
+                If Me.rp IsNot Nothing Then Me.rp.Close()
             End Try
         End Sub
 
@@ -61,7 +81,7 @@ Namespace RegistryCleanup
                 ' The Try wraps the whole loop, so a failure in one child stops the remaining
                 ' siblings at this level. ScanCancelException is rethrown in every handler so
                 ' cancellation reaches StartScan's caller.
-                For Each subKey As String In Registry.ClassesRoot.OpenSubKey(keyPath).GetSubKeyNames()
+                For Each subKey As String In GetClassesSubKeyNames(keyPath)
                     ' Each child is examined before its own descendants, giving a depth-first
                     ' walk.
                     scanClassesSubKey(keyPath & ResourceStrings.bkk() & subKey)
@@ -109,7 +129,7 @@ Namespace RegistryCleanup
                 ' cannot be read as a string, because that failure is only logged.
                 Dim keyValue As String = ResourceStrings.bkp()
                 Try
-                    keyValue = CStr(Registry.ClassesRoot.OpenSubKey(keyPath).GetValue(ResourceStrings.bkp(), ResourceStrings.bkp()))
+                    keyValue = GetClassesDefaultValue(keyPath)
                 Catch ex As Exception
                     MessageForm.LogException(ex)
                 End Try
@@ -136,7 +156,7 @@ Namespace RegistryCleanup
                     If keyPath.ToLower().EndsWith(ResourceStrings.bmd()) Then
                         If keyValue = ResourceStrings.bkp() Then
                             MyBase.AddResult(ResourceStrings.bll(), keyPath, ResourceStrings.bkp(), ResourceStrings.bkp(), ResourceStrings.bme())
-                        ElseIf Registry.ClassesRoot.OpenSubKey(keyValue) Is Nothing Then
+                        ElseIf Not ClassesKeyExists(keyValue) Then
                             MyBase.AddResult(ResourceStrings.bll(), keyPath, ResourceStrings.bkp(), keyValue, ResourceStrings.bmf())
                         End If
                     End If
@@ -160,22 +180,22 @@ Namespace RegistryCleanup
                     ' An exception on one subkey leaves this loop through the surrounding Try, so
                     ' the remaining subkeys of this key are not checked.
                     If keyPath.ToLower().EndsWith(ResourceStrings.bmo()) Then
-                        For Each subKey As String In Registry.ClassesRoot.OpenSubKey(keyPath).GetSubKeyNames()
+                        For Each subKey As String In GetClassesSubKeyNames(keyPath)
                             ' Subkey names shaped like bma()...bmb() are checked directly under
                             ' bmp(). Other subkeys are checked through their default value, which
                             ' is tested for the same shape.
                             If subKey.StartsWith(ResourceStrings.bma()) AndAlso subKey.EndsWith(ResourceStrings.bmb()) Then
-                                If Registry.ClassesRoot.OpenSubKey(ResourceStrings.bmp() & subKey) Is Nothing Then
+                                If Not ClassesKeyExists(ResourceStrings.bmp() & subKey) Then
                                     MyBase.AddResult(ResourceStrings.bll(), keyPath & ResourceStrings.bkk() & subKey, ResourceStrings.bkp(), ResourceStrings.bkp(), ResourceStrings.bmq())
                                 End If
                             Else
                                 ' This overwrites keyValue, the key's own default value, so every
                                 ' suffix check above must run before this loop.
-                                keyValue = CStr(Registry.ClassesRoot.OpenSubKey(keyPath & ResourceStrings.bkk() & subKey).GetValue(ResourceStrings.bkp(), ResourceStrings.bkp()))
+                                keyValue = GetClassesDefaultValue(keyPath & ResourceStrings.bkk() & subKey)
 
                                 If keyValue = ResourceStrings.bkp() Then
                                     MyBase.AddResult(ResourceStrings.bll(), keyPath & ResourceStrings.bkk() & subKey, ResourceStrings.bkp(), ResourceStrings.bkp(), ResourceStrings.bmq())
-                                ElseIf keyValue.StartsWith(ResourceStrings.bma()) AndAlso keyValue.EndsWith(ResourceStrings.bmb()) AndAlso Registry.ClassesRoot.OpenSubKey(ResourceStrings.bmp() & keyValue) Is Nothing Then
+                                ElseIf keyValue.StartsWith(ResourceStrings.bma()) AndAlso keyValue.EndsWith(ResourceStrings.bmb()) AndAlso Not ClassesKeyExists(ResourceStrings.bmp() & keyValue) Then
                                     MyBase.AddResult(ResourceStrings.bll(), keyPath & ResourceStrings.bkk() & subKey, ResourceStrings.bkp(), keyValue, ResourceStrings.bmr())
                                 End If
                             End If
@@ -213,12 +233,14 @@ Namespace RegistryCleanup
                 Throw
             Catch ex As Exception
                 MessageForm.LogException(ex)
+            Finally
+                If Me.rp IsNot Nothing Then Me.rp.Close()
             End Try
         End Sub
 
         Private Sub scanClassesSubKeys_2(ByVal clssKeyPath As String)
             Try
-                For Each subKey As String In Registry.ClassesRoot.OpenSubKey(clssKeyPath).GetSubKeyNames()
+                For Each subKey As String In GetClassesSubKeyNames(clssKeyPath)
                     scanClassesSubKey_2(clssKeyPath & ResourceStrings.bkk() & subKey)
                     scanClassesSubKeys_2(clssKeyPath & ResourceStrings.bkk() & subKey)
                     MyBase.ThrowIfCancelled()
@@ -258,7 +280,7 @@ Namespace RegistryCleanup
                                 ' A non-empty default value is treated as a reference to another
                                 ' ClassesRoot key. Only an empty one leads to the tree walk below.
                                 If Me.rp.GetValue(ResourceStrings.bkp(), ResourceStrings.bkp()) <> ResourceStrings.bkp() Then
-                                    If Registry.ClassesRoot.OpenSubKey(CStr(Me.rp.GetValue(ResourceStrings.bkp(), ResourceStrings.bkp()))) Is Nothing Then
+                                    If Not ClassesKeyExists(CStr(Me.rp.GetValue(ResourceStrings.bkp(), ResourceStrings.bkp()))) Then
                                         MyBase.AddResult(ResourceStrings.bll(), rq, ResourceStrings.bkp(), CStr(Me.rp.GetValue(ResourceStrings.bkp(), ResourceStrings.bkp())), ResourceStrings.bky())
                                     End If
                                 Else
@@ -340,7 +362,7 @@ Namespace RegistryCleanup
             Try
                 Me.rp = Registry.CurrentUser.OpenSubKey(ResourceStrings.bks())
                 For Each rq In Me.rp.GetSubKeyNames()
-                    Dim userKey As RegistryKey
+                    Dim userKey As RegistryKey = Nothing
                     Dim hasFirstSubKey As Boolean = False
                     Dim hasSecondSubKey As Boolean = False
                     MyBase.GetTipLabel().Text = ResourceStrings.bkt() & rq
@@ -364,7 +386,7 @@ Namespace RegistryCleanup
                                         keyValue = CStr(userKey.GetValue(valueName, ResourceStrings.bkp()))
                                         If keyValue = ResourceStrings.bkp() Then
                                             MyBase.AddResult(ResourceStrings.bkx(), ResourceStrings.bku() & rq & ResourceStrings.bkv(), valueName, ResourceStrings.bkp(), ResourceStrings.bky())
-                                        ElseIf Registry.ClassesRoot.OpenSubKey(ResourceStrings.bkz() & keyValue) Is Nothing Then
+                                        ElseIf Not ClassesKeyExists(ResourceStrings.bkz() & keyValue) Then
                                             MyBase.AddResult(ResourceStrings.bkx(), ResourceStrings.bku() & rq & ResourceStrings.bkv(), valueName, keyValue, ResourceStrings.bky())
                                         End If
                                     End If
@@ -379,6 +401,8 @@ Namespace RegistryCleanup
                         Throw
                     Catch ex As Exception
                         MessageForm.LogException(ex)
+                    Finally
+                        If userKey IsNot Nothing Then userKey.Close()
                     End Try
 
                     Try
@@ -393,7 +417,7 @@ Namespace RegistryCleanup
                                 Try
                                     ' Here the value names themselves, not their data, are taken
                                     ' as ClassesRoot key names.
-                                    If Registry.ClassesRoot.OpenSubKey(valueName) Is Nothing Then
+                                    If Not ClassesKeyExists(valueName) Then
                                         MyBase.AddResult(ResourceStrings.bkx(), ResourceStrings.bku() & rq & ResourceStrings.bla(), valueName, ResourceStrings.bkp(), ResourceStrings.bky())
                                     End If
                                 Catch ex As ScanCancelException
@@ -407,6 +431,8 @@ Namespace RegistryCleanup
                         Throw
                     Catch ex As Exception
                         MessageForm.LogException(ex)
+                    Finally
+                        If userKey IsNot Nothing Then userKey.Close()
                     End Try
 
                     ' The parent key is reported when neither subkey exists or holds more than a
@@ -419,6 +445,8 @@ Namespace RegistryCleanup
                 Throw
             Catch ex As Exception
                 MessageForm.LogException(ex)
+            Finally
+                If Me.rp IsNot Nothing Then Me.rp.Close()
             End Try
         End Sub
 

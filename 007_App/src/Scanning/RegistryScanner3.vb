@@ -55,7 +55,7 @@ Namespace Scanning
             ' Any failure opening the key counts as not registered, so the caller records the
             ' reference as missing rather than skipping it.
             Try
-                If Registry.ClassesRoot.OpenSubKey(ResourceText.ClsidKeyPrefix() & aClsID) Is Nothing Then
+                If Not ClassesKeyExists(ResourceText.ClsidKeyPrefix() & aClsID) Then
                     Return False
                 Else
                     Return True
@@ -66,6 +66,24 @@ Namespace Scanning
                 ErrorReporter.LogException(ex)
                 Return False
             End Try
+        End Function
+
+        Private Function ClassesKeyExists(ByVal aKeyName As String) As Boolean
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(aKeyName)
+                Return key IsNot Nothing
+            End Using
+        End Function
+
+        Private Function GetSubKeyNames(ByVal aRoot As RegistryKey, ByVal aKeyName As String) As String()
+            Using key As RegistryKey = aRoot.OpenSubKey(aKeyName)
+                Return key.GetSubKeyNames()
+            End Using
+        End Function
+
+        Private Function GetClassesDefaultValue(ByVal aKeyName As String) As String
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(aKeyName)
+                Return CStr(key.GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()))
+            End Using
         End Function
 
         ''' <summary>
@@ -112,6 +130,8 @@ Namespace Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.LogException(ex)
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
         End Sub
 
@@ -121,7 +141,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub CheckShellSubKeysRecursive(ByVal aKeyName As String)
             Try
-                For Each strSubKey As String In Registry.ClassesRoot.OpenSubKey(aKeyName).GetSubKeyNames()
+                For Each strSubKey As String In GetSubKeyNames(Registry.ClassesRoot, aKeyName)
                     CheckShellSubKey(aKeyName & ResourceText.KeySeparator() & strSubKey)
 
                     ' Recursion!
@@ -149,7 +169,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub CheckUserSubKeysRecursive(ByVal aKeyName As String)
             Try
-                For Each strSubKey As String In Registry.CurrentUser.OpenSubKey(aKeyName).GetSubKeyNames()
+                For Each strSubKey As String In GetSubKeyNames(Registry.CurrentUser, aKeyName)
                     If Not mbAllDefaultOnly Then
                         Return
                     End If
@@ -182,7 +202,7 @@ Namespace Scanning
                 ' A failure here leaves strValue empty, so the rules below treat the key as having
                 ' no default value.
                 Try
-                    strValue = CStr(Registry.ClassesRoot.OpenSubKey(aKeyName).GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()))
+                    strValue = GetClassesDefaultValue(aKeyName)
                 Catch ex As Exception
                     ErrorReporter.LogException(ex)
                 End Try
@@ -209,7 +229,7 @@ Namespace Scanning
                     If aKeyName.ToLower().EndsWith(ResourceText.ProgIdRefSuffix()) Then
                         If strValue = ResourceText.EmptyText() Then
                             Me.AddRecord(ResourceText.ClassesRootCategory(), aKeyName, ResourceText.EmptyText(), ResourceText.EmptyText(), ResourceText.EmptyProgIdRefReason())
-                        ElseIf Registry.ClassesRoot.OpenSubKey(strValue) Is Nothing Then
+                        ElseIf Not ClassesKeyExists(strValue) Then
                             Me.AddRecord(ResourceText.ClassesRootCategory(), aKeyName, ResourceText.EmptyText(), strValue, ResourceText.MissingProgIdReason())
                         End If
                     End If
@@ -234,21 +254,21 @@ Namespace Scanning
                     ' Check handler subkeys
                     If aKeyName.ToLower().EndsWith(ResourceText.HandlerListSuffix()) Then
                         ' It is possible to find subkeys with no default values
-                        For Each strSub As String In Registry.ClassesRoot.OpenSubKey(aKeyName).GetSubKeyNames()
+                        For Each strSub As String In GetSubKeyNames(Registry.ClassesRoot, aKeyName)
                             ' A handler subkey may be named by the class identifier itself or
                             ' carry it in its default value; both forms are checked.
                             If strSub.StartsWith(ResourceText.ClsidOpenBrace()) AndAlso strSub.EndsWith(ResourceText.ClsidCloseBrace()) Then
-                                If Registry.ClassesRoot.OpenSubKey(ResourceText.ClsidKeyPrefix() & strSub) Is Nothing Then
+                                If Not ClassesKeyExists(ResourceText.ClsidKeyPrefix() & strSub) Then
                                     Me.AddRecord(ResourceText.ClassesRootCategory(), aKeyName & ResourceText.KeySeparator() & strSub, ResourceText.EmptyText(), ResourceText.EmptyText(), ResourceText.MissingHandlerReason())
                                 End If
                             Else
                                 ' Reuses strValue; the key's own default is not read again after
                                 ' the rules above. An empty default is recorded as a missing
                                 ' handler, a braced one only when that class is unregistered.
-                                strValue = CStr(Registry.ClassesRoot.OpenSubKey(aKeyName & ResourceText.KeySeparator() & strSub).GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()))
+                                strValue = GetClassesDefaultValue(aKeyName & ResourceText.KeySeparator() & strSub)
                                 If strValue = ResourceText.EmptyText() Then
                                     Me.AddRecord(ResourceText.ClassesRootCategory(), aKeyName & ResourceText.KeySeparator() & strSub, ResourceText.EmptyText(), ResourceText.EmptyText(), ResourceText.MissingHandlerReason())
-                                ElseIf strValue.StartsWith(ResourceText.ClsidOpenBrace()) AndAlso strValue.EndsWith(ResourceText.ClsidCloseBrace()) AndAlso Registry.ClassesRoot.OpenSubKey(ResourceText.ClsidKeyPrefix() & strValue) Is Nothing Then
+                                ElseIf strValue.StartsWith(ResourceText.ClsidOpenBrace()) AndAlso strValue.EndsWith(ResourceText.ClsidCloseBrace()) AndAlso Not ClassesKeyExists(ResourceText.ClsidKeyPrefix() & strValue) Then
                                     ' The referenced class is not registered
                                     Me.AddRecord(ResourceText.ClassesRootCategory(), aKeyName & ResourceText.KeySeparator() & strSub, ResourceText.EmptyText(), strValue, ResourceText.MissingHandlerClsidReason())
                                 End If
@@ -293,6 +313,8 @@ Namespace Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.LogException(ex)
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
         End Sub
 
@@ -302,7 +324,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub CheckShellSubKeys2Rec(ByVal aKeyName As String)
             Try
-                For Each strSubKey As String In Registry.ClassesRoot.OpenSubKey(aKeyName).GetSubKeyNames()
+                For Each strSubKey As String In GetSubKeyNames(Registry.ClassesRoot, aKeyName)
                     CheckShellSubKeys(aKeyName & ResourceText.KeySeparator() & strSubKey)
                     ' Recursion!
                     CheckShellSubKeys2Rec(aKeyName & ResourceText.KeySeparator() & strSubKey)
@@ -362,10 +384,12 @@ Namespace Scanning
                                 CurrentKey = Registry.ClassesRoot.OpenSubKey(CurrentName)
                                 If CurrentKey.GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()) <> ResourceText.EmptyText() Then
                                     ' The default value must name an existing class
-                                    If Registry.ClassesRoot.OpenSubKey(CStr(CurrentKey.GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()))) Is Nothing Then
+                                    If Not ClassesKeyExists(CStr(CurrentKey.GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()))) Then
                                         Me.AddRecord(ResourceText.ClassesRootCategory(), CurrentName, ResourceText.EmptyText(), CStr(CurrentKey.GetValue(ResourceText.EmptyText(), ResourceText.EmptyText())), ResourceText.OrphanReferenceReason())
                                     End If
+                                    CurrentKey.Close()
                                 Else
+                                    CurrentKey.Close()
                                     ' Reset before each extension, since CheckShellSubKey only
                                     ' ever sets the flag to True.
                                     mbExtensionValueFound = False
@@ -458,7 +482,7 @@ Namespace Scanning
                 CurrentKey = Registry.CurrentUser.OpenSubKey(ResourceText.FileExtsKey())
                 Dim SubKeyNames As String() = CurrentKey.GetSubKeyNames()
                 For Each SubKeyName As String In SubKeyNames
-                    Dim tmpRegKey As RegistryKey
+                    Dim tmpRegKey As RegistryKey = Nothing
                     ' Both flags start False for each extension; an extension is recorded when
                     ' neither subkey exists with values beyond its default.
                     Dim bOpenWithListChecked As Boolean = False
@@ -489,7 +513,7 @@ Namespace Scanning
                                         strValue = CStr(tmpRegKey.GetValue(ValName, ResourceText.EmptyText()))
                                         If strValue = ResourceText.EmptyText() Then
                                             Me.AddRecord(ResourceText.UserFileExtsCategory(), ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithListSuffix(), ValName, ResourceText.EmptyText(), ResourceText.OrphanReferenceReason())
-                                        ElseIf Registry.ClassesRoot.OpenSubKey(ResourceText.ApplicationsKeyPrefix() & strValue) Is Nothing Then
+                                        ElseIf Not ClassesKeyExists(ResourceText.ApplicationsKeyPrefix() & strValue) Then
                                             Me.AddRecord(ResourceText.UserFileExtsCategory(), ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithListSuffix(), ValName, strValue, ResourceText.OrphanReferenceReason())
                                         End If
                                     End If
@@ -504,6 +528,8 @@ Namespace Scanning
                         Throw
                     Catch ex As Exception
                         ErrorReporter.LogException(ex)
+                    Finally
+                        If tmpRegKey IsNot Nothing Then tmpRegKey.Close()
                     End Try
 
                     Try
@@ -520,7 +546,7 @@ Namespace Scanning
                                     ' For the ProgID list only the value names matter: each must
                                     ' exist as a key under the classes root, and the value data is
                                     ' not read.
-                                    If Registry.ClassesRoot.OpenSubKey(ValName) Is Nothing Then
+                                    If Not ClassesKeyExists(ValName) Then
                                         Me.AddRecord(ResourceText.UserFileExtsCategory(), ResourceText.FileExtsKeyPrefix() & CurrentName & ResourceText.OpenWithProgidsSuffix(), ValName, ResourceText.EmptyText(), ResourceText.OrphanReferenceReason())
                                     End If
                                 Catch ex As ScanAbortException
@@ -534,6 +560,8 @@ Namespace Scanning
                         Throw
                     Catch ex As Exception
                         ErrorReporter.LogException(ex)
+                    Finally
+                        If tmpRegKey IsNot Nothing Then tmpRegKey.Close()
                     End Try
 
                     ' A failure opening either subkey leaves its flag False, so that subkey counts
@@ -546,6 +574,8 @@ Namespace Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.LogException(ex)
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
         End Sub
 
