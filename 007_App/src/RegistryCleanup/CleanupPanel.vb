@@ -47,8 +47,9 @@ Namespace RegistryCleanup
         Private Sub tippedimage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
             Try
                 If Not Privileges.IsAdministrator() Then
-                    Dim frmConfirm As New ConfirmationForm()
-                    frmConfirm.ShowDialog()
+                    Using frmConfirm As New ConfirmationForm()
+                        frmConfirm.ShowDialog()
+                    End Using
                 Else
                     If NorlaRia.Base.MessageForm.Question(ResourceStrings.GetRestoreQuestion()) = System.Windows.Forms.DialogResult.Yes Then
                         Try
