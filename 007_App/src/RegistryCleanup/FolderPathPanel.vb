@@ -46,7 +46,7 @@ Partial Public Class FolderPathPanel
 
     Private Sub llSelPath_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llSelPath.LinkClicked
         Try
-            Dim fbd As New FolderBrowserDialog
+            Using fbd As New FolderBrowserDialog
             fbd.SelectedPath = Me.FolderPath
             fbd.ShowNewFolderButton = True
             fbd.Description = Me.Caption
@@ -61,6 +61,7 @@ Partial Public Class FolderPathPanel
                 End If
                 Me.FolderPath = fbd.SelectedPath
             End If
+            End Using
         Catch ex As Exception
             MessageForm.ShowException(ex)
         End Try
