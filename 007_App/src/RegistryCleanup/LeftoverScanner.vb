@@ -112,6 +112,8 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
             For Each subFolder As System.IO.DirectoryInfo In subFolders
                 AddResult(False, subFolder.FullName, GetFolderSize(subFolder).ToString, ResourceStrings.bsj())
             Next
+        Catch Ex As ScanCancelException
+            Throw
         Catch Ex As Exception
             NorlaRia.Base.MessageForm.LogException(Ex)
         End Try
@@ -232,7 +234,7 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
 
     ''' <summary>
     ''' Depth-first search below inFolderPath for a folder that HasContent accepts. Exit Sub leaves
-    ''' only this level; the caller's loop continues with the next sibling.
+    ''' only this level; the caller's loop then stops too once folderHasContent is True.
     ''' </summary>
     Private Sub FindContentInSubfolders(ByVal inFolderPath As String)
         Try
@@ -240,6 +242,7 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
                 Try
                     If HasContent(subFolder) Then Exit Sub
                     FindContentInSubfolders(subFolder)
+                    If folderHasContent Then Exit Sub
                 Catch Ex As ScanCancelException
                     Throw
                 Catch Ex As Exception
@@ -255,14 +258,14 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
 
     ''' <summary>
     ''' Subfolders are not counted. Content means more than one file, or exactly one file whose
-    ''' lower-cased full path differs from bsb. GetFiles returns full paths, so bsb is compared with
-    ''' the whole path, not the name. No files gives False. On an exception, False is returned and
-    ''' folderHasContent keeps its previous value.
+    ''' lower-cased name differs from bsb. GetFiles returns full paths, so the name is taken from
+    ''' the path. No files gives False. On an exception, False is returned and folderHasContent
+    ''' keeps its previous value.
     ''' </summary>
     Private Function HasContent(ByVal inFolderPath As String) As Boolean
         Dim result As Boolean = False
         Try
-            If System.IO.Directory.GetFiles(inFolderPath).Length = 1 AndAlso System.IO.Directory.GetFiles(inFolderPath)(0).ToLower <> ResourceStrings.bsb() Then
+            If System.IO.Directory.GetFiles(inFolderPath).Length = 1 AndAlso System.IO.Path.GetFileName(System.IO.Directory.GetFiles(inFolderPath)(0)).ToLower <> ResourceStrings.bsb() Then
                 folderHasContent = True
                 Return True
             End If
@@ -308,18 +311,17 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
 
     ''' <summary>
     ''' Only files with extension bry, compared in lower case, are read. A shortcut counts as broken
-    ''' when three things hold: its target name does not start with brz, the target does not exist,
-    ''' and it still does not exist with its first character replaced by the shortcut's own drive
-    ''' letter. For example, a shortcut on D: pointing to C:\x\a.exe is also checked as D:\x\a.exe.
-    ''' File.Exists is False for directories, so a shortcut to a folder counts as missing. An empty
-    ''' target name throws on Chars(0), which is logged and gives False.
+    ''' when three things hold: its target does not start with brz, the target does not exist as a
+    ''' file or a folder, and it still does not exist with its first character replaced by the
+    ''' shortcut's own drive letter. For example, a shortcut on D: pointing to C:\x\a.exe is also
+    ''' checked as D:\x\a.exe. An empty target throws on Chars(0), which is logged and gives False.
     ''' </summary>
     Private Function IsBrokenShortcut(ByVal inFilePath As String) As Boolean
         Dim result As Boolean = False
         Try
             If System.IO.Path.GetExtension(inFilePath).ToLower = ResourceStrings.bry() Then
                 currentShortcut = New ShortcutReader(inFilePath)
-                If CStr(System.IO.Path.GetFileNameWithoutExtension(currentShortcut.bdx()).Chars(0)) <> ResourceStrings.brz() AndAlso Not System.IO.File.Exists(currentShortcut.bdx()) AndAlso Not System.IO.File.Exists(CStr(inFilePath.Chars(0)) & currentShortcut.bdx().Remove(0, 1)) Then
+                If CStr(currentShortcut.bdx().Chars(0)) <> ResourceStrings.brz() AndAlso Not System.IO.File.Exists(currentShortcut.bdx()) AndAlso Not System.IO.Directory.Exists(currentShortcut.bdx()) AndAlso Not System.IO.File.Exists(CStr(inFilePath.Chars(0)) & currentShortcut.bdx().Remove(0, 1)) AndAlso Not System.IO.Directory.Exists(CStr(inFilePath.Chars(0)) & currentShortcut.bdx().Remove(0, 1)) Then
                     result = True
                 End If
             End If
@@ -336,9 +338,9 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
     ''' </summary>
     Private Function MatchesFilePattern(ByVal inFileName As String) As Boolean
         ' Tests the lower-cased file name with Like against each lower-cased bfn pattern; the
-        ' first match wins. bfn must not be Nothing, because the Count check sits outside the Try.
+        ' first match wins. A bfn that is Nothing or empty gives False.
         Dim result As Boolean = False
-        If ScanContext.bfh.bfn.Count = 0 Then Return False
+        If ScanContext.bfh.bfn Is Nothing OrElse ScanContext.bfh.bfn.Count = 0 Then Return False
         Try
             For Each pattern As String In ScanContext.bfh.bfn
                 Try
@@ -453,7 +455,7 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
     ''' <summary>
     ''' Only files matching the search pattern brt are checked. The branches are exclusive: a bfn
     ''' pattern match wins, the shortcut test runs only when bfp is set, and the zero-byte test runs
-    ''' only when bfp is off.
+    ''' when bfq is set and no broken shortcut was reported.
     ''' </summary>
     Private Sub ScanMatchingFiles(ByVal inFolderPath As String)
         Try
@@ -467,8 +469,8 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
                             ' brs; "a.tmp" gives "TMP" then brs. A file without an extension makes
                             ' Remove throw, which is logged, and the file is not reported.
                             AddResult(True, filePath, ScanContext.AUF.Kc(filePath), String.Concat(System.IO.Path.GetExtension(filePath).ToUpper.Remove(0, 1), ResourceStrings.brs()))
-                        ElseIf ScanContext.bfh.bfp Then
-                            If IsBrokenShortcut(filePath) Then AddResult(True, filePath, ScanContext.AUF.Kc(filePath), ResourceStrings.bru())
+                        ElseIf ScanContext.bfh.bfp AndAlso IsBrokenShortcut(filePath) Then
+                            AddResult(True, filePath, ScanContext.AUF.Kc(filePath), ResourceStrings.bru())
                         ElseIf ScanContext.bfh.bfq Then
                             ' Reported when Kc gives 0 and the lower-cased path does not contain
                             ' brv.
@@ -491,8 +493,8 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
 
     ''' <summary>
     ''' Takes every file in the folder, filtered only by IsCleanable, and checks cancellation before
-    ''' and after each one. As in ScanMatchingFiles, files without an extension are logged and
-    ''' skipped.
+    ''' and after each one. Unlike ScanMatchingFiles, a file without an extension is reported with
+    ''' brs alone as its type.
     ''' </summary>
     Private Sub ScanAllFiles(ByVal inFolderPath As String)
         Try
@@ -500,7 +502,7 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
                 GetTipLabel().Text = filePath
                 ThrowIfCancelled()
                 Try
-                    If IsCleanable(filePath) Then AddResult(True, filePath, ScanContext.AUF.Kc(filePath), String.Concat(System.IO.Path.GetExtension(filePath).ToUpper.Remove(0, 1), ResourceStrings.brs()))
+                    If IsCleanable(filePath) Then AddResult(True, filePath, ScanContext.AUF.Kc(filePath), String.Concat(System.IO.Path.GetExtension(filePath).ToUpper.TrimStart("."c), ResourceStrings.brs()))
                 Catch Ex As ScanCancelException
                     Throw
                 Catch Ex As Exception
@@ -529,6 +531,7 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
         Catch Ex As ScanCancelException
             Throw
         Catch Ex As Exception
+            folderEmpty = False
             NorlaRia.Base.MessageForm.LogException(Ex)
         End Try
         Try
@@ -700,7 +703,7 @@ Public Class LeftoverScanner : Inherits ScannerBase(Of ScanEntry) 'delete unnece
         If ScanContext.bfh.bfn Is Nothing OrElse ScanContext.bfh.bfn.Count = 0 Then If Not ScanContext.bfh.bfu AndAlso Not ScanContext.bfh.bfp AndAlso Not ScanContext.bfh.bft AndAlso Not ScanContext.bfh.bfv AndAlso Not ScanContext.bfh.bfr AndAlso Not ScanContext.bfh.bfs AndAlso Not ScanContext.bfh.bfq Then Exit Sub
         ' bfu, bfv and bfr on their own do not start the drive walk; ScanSystemLocations handles
         ' them.
-        If (ScanContext.bfh.bfn Is Nothing) OrElse (ScanContext.bfh.bfn.Count > 0) OrElse (ScanContext.bfh.bfp = True) OrElse (ScanContext.bfh.bft = True) OrElse (ScanContext.bfh.bfs = True) OrElse (ScanContext.bfh.bfq = True) Then ScanFolder(inDir)
+        If (ScanContext.bfh.bfn IsNot Nothing AndAlso ScanContext.bfh.bfn.Count > 0) OrElse (ScanContext.bfh.bfp = True) OrElse (ScanContext.bfh.bft = True) OrElse (ScanContext.bfh.bfs = True) OrElse (ScanContext.bfh.bfq = True) Then ScanFolder(inDir)
     End Sub
 
     Public Sub ScanSystemLocations()
