@@ -100,11 +100,11 @@ Public Class CategoryLinkPanel : Inherits UserControl
             End Try
             uncheckedLink.Text = currentTweak.Name
             If Not oldstate Then
-                uncheckedLink.Font = New Font(uncheckedLink.Font, FontStyle.Regular)
+                SetLinkFont(uncheckedLink, FontStyle.Regular)
                 uncheckedLink.LinkColor = Theme.t
                 uncheckedLink.Cursor = Cursors.Hand
             Else
-                uncheckedLink.Font = New Font(uncheckedLink.Font, System.Drawing.FontStyle.Bold)
+                SetLinkFont(uncheckedLink, System.Drawing.FontStyle.Bold)
                 uncheckedLink.LinkColor = Color.Red
                 uncheckedLink.Cursor = Cursors.Default
                 appliedTweak = currentTweak
@@ -113,6 +113,12 @@ Public Class CategoryLinkPanel : Inherits UserControl
 
         Return appliedTweak
     End Function
+
+    Private Sub SetLinkFont(ByVal link As LinkLabel, ByVal style As FontStyle)
+        Dim oldFont As Font = link.Font
+        link.Font = New Font(oldFont, style)
+        If oldFont IsNot Control.DefaultFont Then oldFont.Dispose()
+    End Sub
 
     Public Function GetLinkClicked() As Boolean Implements IRestorable.IsModified
         Return wasClicked

@@ -25,6 +25,10 @@ Namespace RegistryCleanup
                 Try
                     lblTitle.Text = Nothing
                     m_Item = value
+                    For Each oldLink As LinkLabel In m_Links
+                        m_ToolTip.SetToolTip(oldLink, Nothing)
+                        oldLink.Dispose()
+                    Next
                     m_Links.Clear()
                     If m_Item IsNot Nothing Then
                         ' A locked item disables the whole panel.
@@ -40,18 +44,22 @@ Namespace RegistryCleanup
                             AddHandler link.LinkClicked, AddressOf Link_LinkClicked
                             m_Links.Add(link)
                         Next
-                        ' An empty Options array shows the no-options label and hides the link
+                        ' An empty Options array shows the no-options label, which sits in the link
                         ' panel.
                         lblNoOptions.Visible = m_Item.Options.Length = 0
-                        flowOptions.Visible = m_Item.Options.Length > 0
+                        flowOptions.Visible = True
                         ' Records the option that was selected when the item was assigned, before
                         ' any click, so that ApplySelection can select it again. This is Nothing
                         ' when no option was selected.
                         m_InitialOption = UpdateLinks()
                         ' The links are styled by UpdateLinks before they are added to the panel.
                         flowOptions.Controls.Clear()
+                        flowOptions.Controls.Add(lblNoOptions)
                         flowOptions.Controls.AddRange(m_Links.ToArray())
                     Else
+                        m_InitialOption = Nothing
+                        flowOptions.Controls.Add(lblNoOptions)
+                        flowOptions.Visible = True
                         lblNoOptions.Visible = True
                     End If
                 Catch ex As Exception
@@ -104,12 +112,12 @@ Namespace RegistryCleanup
                 link.Text = opt.DisplayName
                 ' When several options report selected, the last one is returned.
                 If isSelected Then
-                    link.Font = New Font(link.Font, FontStyle.Bold)
+                    SetLinkFont(link, FontStyle.Bold)
                     link.LinkColor = Color.Red
                     link.Cursor = Cursors.Default
                     selected = opt
                 Else
-                    link.Font = New Font(link.Font, FontStyle.Regular)
+                    SetLinkFont(link, FontStyle.Regular)
                     link.LinkColor = NorlaRia.Base.CONSTS.LINK_COLOR
                     link.Cursor = Cursors.Hand
                 End If
@@ -117,12 +125,22 @@ Namespace RegistryCleanup
             Return selected
         End Function
 
+        Private Sub SetLinkFont(ByVal link As LinkLabel, ByVal style As FontStyle)
+            Dim oldFont As Font = link.Font
+            link.Font = New Font(oldFont, style)
+            If oldFont IsNot Control.DefaultFont Then
+                oldFont.Dispose()
+            End If
+        End Sub
+
         Public Function HasUserChanged() As Boolean Implements IOptionPanel.HasUserChanged
             Return m_UserChanged
         End Function
 
         Public Sub ApplySelection() Implements IOptionPanel.ApplySelection
-            m_InitialOption.IsSelected = True
+            If m_InitialOption IsNot Nothing Then
+                m_InitialOption.IsSelected = True
+            End If
         End Sub
     End Class
 End Namespace
