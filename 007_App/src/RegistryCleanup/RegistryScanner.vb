@@ -158,7 +158,7 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 	''' </summary>
 	Private Sub ScanEmptyKeys(ByVal BaseKey As Microsoft.Win32.RegistryKey, ByVal OutKey As String)
 		Try
-			For Each SubKeyName As String In BaseKey.OpenSubKey(OutKey, False).GetSubKeyNames
+			For Each SubKeyName As String In ReadSubKeyNames(BaseKey.OpenSubKey(OutKey, False))
 				Try
 					CheckEmptyKey(BaseKey, OutKey & ResourceStrings.Backslash() & SubKeyName)
 					ScanEmptyKeys(BaseKey, OutKey & ResourceStrings.Backslash() & SubKeyName)
@@ -192,7 +192,7 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 
 	Private Sub ScanDefaultValues(ByVal BaseKey As Microsoft.Win32.RegistryKey, ByVal OutKey As String)
 		Try
-			For Each SubKeyName As String In BaseKey.OpenSubKey(OutKey, False).GetSubKeyNames
+			For Each SubKeyName As String In ReadSubKeyNames(BaseKey.OpenSubKey(OutKey, False))
 				Try
 					CheckDefaultValue(BaseKey, OutKey & ResourceStrings.Backslash() & SubKeyName)
 					ScanDefaultValues(BaseKey, OutKey & ResourceStrings.Backslash() & SubKeyName)
@@ -206,9 +206,16 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 			Throw
 		Catch ex As Exception
 			MessageForm.LogException(ex)
+			OnlyDefaultValues = False
 		End Try
 	End Sub
 
+
+	Private Shared Function ReadSubKeyNames(ByVal Key As Microsoft.Win32.RegistryKey) As String()
+		Using Key
+			Return Key.GetSubKeyNames()
+		End Using
+	End Function
 
 	''' <summary>
 	''' Reports at most one result per value. The value name is tested as a path first, and the data
@@ -217,6 +224,7 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 	Private Sub CheckKeyValues(ByVal BaseKey As Microsoft.Win32.RegistryKey, ByVal OutKey As String)
 		Try
 			GetTipLabel().Text = ResourceStrings.ScanningKeyText() & OutKey
+			If CurrentKey IsNot Nothing Then CurrentKey.Close()
 			CurrentKey = BaseKey.OpenSubKey(OutKey, False)
 
 			For Each ValueName As String In CurrentKey.GetValueNames
@@ -244,6 +252,8 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 						AddResult(BaseKey.Name, OutKey, ValueName, CurrentValue, ResourceStrings.InvalidPathText(), ResourceStrings.ValueSection())
 						ThrowIfCancelled()
 					End If
+				Catch cancelled As ScanCancelException
+					Throw
 				Catch ex As Exception
 					MessageForm.LogException(ex)
 				End Try
@@ -262,9 +272,9 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 	''' </summary>
 	Private Sub ScanSubKeys(ByVal BaseKey As Microsoft.Win32.RegistryKey, ByVal OutKey As String)
 		Try
-			' Opens with write access. If that is refused, the exception is logged and this
-			' subtree is skipped.
-			For Each SubKeyName As String In BaseKey.OpenSubKey(OutKey, True).GetSubKeyNames
+			' Opens for reading. If that is refused, the exception is logged and this subtree is
+			' skipped.
+			For Each SubKeyName As String In ReadSubKeyNames(BaseKey.OpenSubKey(OutKey, False))
 				Try
 					If Not IsSkippedKey(OutKey & ResourceStrings.Backslash() & SubKeyName) Then
 						GetTipLabel().Text = ResourceStrings.ScanningKeyText() & OutKey & ResourceStrings.Backslash() & SubKeyName
@@ -321,7 +331,7 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 		ThrowIfCancelled()
 
 		Try
-			CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.SoftwareKeyName(), True)
+			CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.SoftwareKeyName(), False)
 			For Each ProductName As String In CurrentKey.GetSubKeyNames
 				CurrentName = ProductName
 				GetTipLabel().Text = ResourceStrings.ScanningProductText() & CurrentName
@@ -345,7 +355,7 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 		ThrowIfCancelled()
 
 		Try
-			CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.MachineClassesKeyName(), True)
+			CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.MachineClassesKeyName(), False)
 			For Each ClassName As String In CurrentKey.GetSubKeyNames
 				CurrentName = ClassName
 				GetTipLabel().Text = ResourceStrings.ScanningMachineClassText() & CurrentName
@@ -365,6 +375,7 @@ Partial Public Class RegistryScanner : Inherits RegistryScannerBase
 	''' </summary>
 	Public Sub CheckValueNames(ByVal BaseKey As Microsoft.Win32.RegistryKey, ByVal OutKey As String)
 		Try
+			If CurrentKey IsNot Nothing Then CurrentKey.Close()
 			CurrentKey = BaseKey.OpenSubKey(OutKey, True)
 			For Each ValueName As String In CurrentKey.GetValueNames
 				CurrentName = ValueName
