@@ -53,7 +53,7 @@ Namespace RegistryCleanup
         Protected Function HasOnlyDefaultValue(ByVal parentKey As RegistryKey, ByVal subKeyName As String) As Boolean
             SyncLock GetType(RegistryScannerBase)
                 Try
-                    Dim subKey As RegistryKey = parentKey.OpenSubKey(subKeyName, False)
+                    Using subKey As RegistryKey = parentKey.OpenSubKey(subKeyName, False)
                     If subKey Is Nothing Then
                         Return False
                     End If
@@ -66,6 +66,7 @@ Namespace RegistryCleanup
                         Return True
                     End If
                     Return False
+                    End Using
                 Catch ex As ScanCancelException
                     Throw
                 Catch ex As Exception
