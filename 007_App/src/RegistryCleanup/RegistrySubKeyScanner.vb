@@ -25,6 +25,7 @@ Namespace RegistryCleanup
             Catch cancel As ScanCancelException
                 Throw
             Catch ex As Exception
+                m_IsEmpty = False
                 NorlaRia.Base.MessageForm.LogException(ex)
             End Try
         End Sub
@@ -38,7 +39,7 @@ Namespace RegistryCleanup
                 If String.Equals(keyName, ResourceStrings.GetSkippedKeyName()) Then
                     Return
                 End If
-                Dim subKey As RegistryKey = parentKey.OpenSubKey(keyName)
+                Using subKey As RegistryKey = parentKey.OpenSubKey(keyName)
                 If subKey Is Nothing Then
                     Return
                 End If
@@ -57,6 +58,7 @@ Namespace RegistryCleanup
                         NorlaRia.Base.MessageForm.LogException(ex)
                     End Try
                 Next
+                End Using
             Catch cancel As ScanCancelException
                 Throw
             Catch ex As Exception
@@ -97,6 +99,8 @@ Namespace RegistryCleanup
                 Throw
             Catch machineEx As Exception
                 NorlaRia.Base.MessageForm.LogException(machineEx)
+            Finally
+                If m_RegKey IsNot Nothing Then m_RegKey.Close()
             End Try
             ' The CurrentUser pass runs even when the LocalMachine pass failed. Only cancellation
             ' stops both passes.
@@ -119,6 +123,8 @@ Namespace RegistryCleanup
                 Throw
             Catch ex
                 NorlaRia.Base.MessageForm.LogException(ex)
+            Finally
+                If m_RegKey IsNot Nothing Then m_RegKey.Close()
             End Try
         End Sub
 
