@@ -44,7 +44,7 @@ Public Class SettingCheckBox
 
             Me.Enabled = Not VistaOnlyAttribute.IsDisabled(Me._sensor)
 
-            If Not Me._release Then
+            If Not Me._release OrElse Not Me.IsHandleCreated Then
                 RefreshValueFromSensor(Nothing)
             Else
                 ThreadPool.QueueUserWorkItem(AddressOf RefreshValueFromSensor)
@@ -61,6 +61,10 @@ Public Class SettingCheckBox
 
 
     Private Sub RefreshValueFromSensor(ByVal pObj As Object)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New WaitCallback(AddressOf RefreshValueFromSensor), New Object() {pObj})
+            Return
+        End If
         Me._bIgnoreCheckedChangedEvent = True
         Try
             If Not (Me._sensor.Name Is Nothing) Then Me.Text = Me._sensor.Name
@@ -74,6 +78,7 @@ Public Class SettingCheckBox
                 SettingCheckBox.oTooltip.SetToolTip(Me, Me._sensor.Description)
             End If
 
+            RemoveHandler Me.CheckedChanged, AddressOf OnCheckedChanged
             AddHandler Me.CheckedChanged, AddressOf OnCheckedChanged
         Catch ex As System.Exception
             ErrorLogger.DebugMessage(String.Format("The specified value from '{0}' cannot be dumped for the following reason: [{1}]", Me._sensor.Name, ex))

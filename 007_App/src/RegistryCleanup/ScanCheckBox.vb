@@ -50,9 +50,10 @@ Partial Public Class ScanCheckBox
             m_item = value
             If Not m_item Is Nothing Then
                 Me.Enabled = Not ItemStatus.IsForbidden(m_item)
-                ' With DeferLoad the item is read on a thread-pool thread; otherwise it is read
-                ' synchronously inside the setter.
-                If m_deferLoad Then
+                ' With DeferLoad and a handle to post to, the item is read once the queued work
+                ' item posts back to the control's thread; otherwise it is read synchronously
+                ' inside the setter.
+                If m_deferLoad AndAlso Me.IsHandleCreated Then
                     Call ThreadPool.QueueUserWorkItem(AddressOf RunAsync)
                 Else
                     RunAsync(Nothing)
@@ -70,11 +71,16 @@ Partial Public Class ScanCheckBox
     End Sub
 
     Private Sub RunAsync(ByVal state As Object)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New WaitCallback(AddressOf RunAsync), state)
+            Return
+        End If
         Try
 
             If (m_item.Title) Is Nothing = False Then
                 Me.Text = m_item.Title
             End If
+            RemoveHandler CheckedChanged, AddressOf CheckBox_CheckedChanged
             m_initValue = m_item.Value
             ' The handler is attached only after this initial assignment, so loading never counts
             ' as a change or writes back to the item.
