@@ -53,8 +53,9 @@ Partial Public MustInherit Class ScanPanelBase(Of T As {EventArgs, ICheckableIte
 
     Private Sub ClearAllLinkClicked(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not FeatureAccess.CanClear() Then
-            Dim dialog As New ConfirmationForm
-            dialog.ShowDialog()
+            Using dialog As New ConfirmationForm
+                dialog.ShowDialog()
+            End Using
             Return
         End If
         For Each item As CheckBoxItem(Of T) In m_checkBoxes
@@ -117,6 +118,7 @@ Partial Public MustInherit Class ScanPanelBase(Of T As {EventArgs, ICheckableIte
 
     Protected Overridable Sub StartScan()
         If Not IsAnyItemChecked() Then
+            m_scanStarted = False
             Return
         End If
         ' Each id gets the current time written to settings and a notification before the scan
@@ -144,9 +146,7 @@ Partial Public MustInherit Class ScanPanelBase(Of T As {EventArgs, ICheckableIte
     Private Sub RunAsync(ByVal state As Object)
         ' Sequential scans keep the checkboxes disabled until every item has been updated.
         If Not GetScanInParalel() Then
-            For Each item As CheckBoxItem(Of T) In m_checkBoxes
-                item.GetCheckBox().Enabled = False
-            Next
+            If Me.InvokeRequired Then Me.Invoke(New Action(Of Boolean)(AddressOf SetCheckBoxesEnabled), False) Else SetCheckBoxesEnabled(False)
         End If
         For Each item As CheckBoxItem(Of T) In m_checkBoxes
             If item.GetCheckBox().Checked Then
@@ -161,13 +161,21 @@ Partial Public MustInherit Class ScanPanelBase(Of T As {EventArgs, ICheckableIte
             item.UpdateState(Me.GetScanInParalel())
         Next
         If Not GetScanInParalel() Then
-            For Each item As CheckBoxItem(Of T) In m_checkBoxes
-                item.GetCheckBox().Enabled = True
-            Next
+            If Me.InvokeRequired Then Me.Invoke(New Action(Of Boolean)(AddressOf SetCheckBoxesEnabled), True) Else SetCheckBoxesEnabled(True)
         End If
 
-        UpdateClearAllString()
+        If Me.InvokeRequired Then Me.Invoke(New MethodInvoker(AddressOf RefreshClearAllLink)) Else UpdateClearAllString()
 
+    End Sub
+
+    Private Sub SetCheckBoxesEnabled(ByVal enabled As Boolean)
+        For Each item As CheckBoxItem(Of T) In m_checkBoxes
+            item.GetCheckBox().Enabled = enabled
+        Next
+    End Sub
+
+    Private Sub RefreshClearAllLink()
+        UpdateClearAllString()
     End Sub
 
     ''' <summary>
