@@ -12,6 +12,8 @@ Namespace RegistryCleanup
         Private m_TipLabel As Label
         Private scanningThread As System.Threading.Thread
         Protected m_UseThreadPool As Boolean
+        Private m_RunId As Integer
+        Private ReadOnly m_RunLock As New Object
 
         Public Event Done As EventHandler Implements IScanEvents(Of T).Done
 
@@ -46,24 +48,31 @@ Namespace RegistryCleanup
         ''' this call blocks until the scan and Done have finished.
         ''' </summary>
         Public Sub StartScanning(ByVal paralel As Boolean) Implements IScanEvents(Of T).StartScanning
-            m_IsRunning = True
+            Dim runId As Integer
+            SyncLock m_RunLock
+                m_RunId += 1
+                runId = m_RunId
+                m_IsRunning = True
+            End SyncLock
             If paralel Then
                 If m_UseThreadPool Then
-                    System.Threading.ThreadPool.QueueUserWorkItem(AddressOf ScanWorker)
+                    System.Threading.ThreadPool.QueueUserWorkItem(AddressOf ScanWorker, runId)
                 Else
                     Dim workerThread As New System.Threading.Thread(AddressOf ScanWorker)
                     ' Background, so a running scan does not keep the process alive at exit.
                     workerThread.IsBackground = True
                     workerThread.Priority = Threading.ThreadPriority.Normal
-                    workerThread.Start()
+                    workerThread.Start(runId)
                 End If
 
             Else
-                ScanWorker(Nothing)
+                ScanWorker(runId)
             End If
         End Sub
 
         Protected Sub ScanWorker(ByVal stateInfo As Object)
+            Dim runId As Integer = m_RunId
+            If TypeOf stateInfo Is Integer Then runId = CInt(stateInfo)
             Try
                 Try
                     scanningThread = System.Threading.Thread.CurrentThread
@@ -79,9 +88,13 @@ Namespace RegistryCleanup
                     Return
                 End Try
             Finally
-                ScanTracker.Remove(Me)
-                scanningThread = Nothing
-                m_IsRunning = False
+                SyncLock m_RunLock
+                    If runId = m_RunId Then
+                        ScanTracker.Remove(Me)
+                        scanningThread = Nothing
+                        m_IsRunning = False
+                    End If
+                End SyncLock
                 RaiseEvent Done(Me, EventArgs.Empty)
             End Try
         End Sub
