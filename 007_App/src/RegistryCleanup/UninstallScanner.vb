@@ -58,6 +58,8 @@ Namespace RegistryCleanup
                 Throw
             Catch ex As Exception
                 MessageForm.LogException(ex)
+            Finally
+                If rp IsNot Nothing Then rp.Close()
             End Try
             ' Same logic for the second key; a change to either block must be mirrored in the
             ' other.
@@ -93,6 +95,8 @@ Namespace RegistryCleanup
                 Throw
             Catch ex As Exception
                 MessageForm.LogException(ex)
+            Finally
+                If rp IsNot Nothing Then rp.Close()
             End Try
         End Sub
 
