@@ -12,8 +12,9 @@ Namespace RegistryScan
         ''' Modal, so the call blocks until the dialog closes.
         ''' </summary>
         Public Shared Sub ShowAbout()
-            Dim about As New AboutForm
-            about.ShowDialog()
+            Using about As New AboutForm
+                about.ShowDialog()
+            End Using
         End Sub
     End Class
 End Namespace
