@@ -116,7 +116,7 @@ Partial Public Class AutorunScanner
 
     Private Sub ScanEmptySubKeys(ByVal rootKey As Microsoft.Win32.RegistryKey, ByVal keyPath As String)
         Try
-            For Each STRsubKeys As String In rootKey.OpenSubKey(keyPath, False).GetSubKeyNames
+            For Each STRsubKeys As String In ReadSubKeyNames(rootKey, keyPath, False)
                 ' Errors are caught per subkey, so one unreadable subkey is logged and its
                 ' siblings are still scanned.
                 Try
@@ -150,7 +150,7 @@ Partial Public Class AutorunScanner
 
     Private Sub ScanNoValues(ByVal rootKey As Microsoft.Win32.RegistryKey, ByVal keyPath As String)
         Try
-            For Each STRsubKeys As String In rootKey.OpenSubKey(keyPath, False).GetSubKeyNames
+            For Each STRsubKeys As String In ReadSubKeyNames(rootKey, keyPath, False)
                 Try
                     'Process:
                     CheckNoValues(rootKey, keyPath & Strings2.bhb & STRsubKeys)
@@ -165,6 +165,7 @@ Partial Public Class AutorunScanner
             Throw
         Catch ex As Exception
             ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+            Me.if_reg_cleaned = False
         End Try
     End Sub
 
@@ -199,6 +200,8 @@ Partial Public Class AutorunScanner
                         MyBase.AddResult(rootKey.Name, keyPath, valueName, MyBase.tmp_text, Strings2.bjj, Strings2.bjk)
                         MyBase.CheckRunning()
                     End If
+                Catch ex As ControlFlowException
+                    Throw
                 Catch ex As Exception
                     ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
                 End Try
@@ -207,14 +210,22 @@ Partial Public Class AutorunScanner
             Throw
         Catch ex As Exception
             ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+        Finally
+            If MyBase.timer_broker IsNot Nothing Then MyBase.timer_broker.Close()
         End Try
     End Sub
 
+    Private Shared Function ReadSubKeyNames(ByVal rootKey As Microsoft.Win32.RegistryKey, ByVal keyPath As String, ByVal writable As Boolean) As String()
+        Using key As Microsoft.Win32.RegistryKey = rootKey.OpenSubKey(keyPath, writable)
+            Return key.GetSubKeyNames
+        End Using
+    End Function
+
     Private Sub ScanSubKeys(ByVal rootKey As Microsoft.Win32.RegistryKey, ByVal keyPath As String)
         Try
-            ' Opened for writing, so denied write access logs one error and skips every subkey at
-            ' this level.
-            For Each STRsubKeys As String In rootKey.OpenSubKey(keyPath, True).GetSubKeyNames 'WRITE
+            ' Opened for reading. If that fails, one error is logged and every subkey at this
+            ' level is skipped.
+            For Each STRsubKeys As String In ReadSubKeyNames(rootKey, keyPath, False)
                 Try
                     ' A skipped key is neither read nor descended into, so its whole subtree is
                     ' left out.
@@ -270,7 +281,7 @@ Partial Public Class AutorunScanner
         MyBase.CheckRunning()
 
         Try
-            MyBase.timer_broker = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Strings2.bjm, True)
+            MyBase.timer_broker = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Strings2.bjm, False)
             'Process:
             For Each STRsubKeys As String In MyBase.timer_broker.GetSubKeyNames
                 MyBase.nn_broker = STRsubKeys
@@ -296,7 +307,7 @@ Partial Public Class AutorunScanner
         MyBase.CheckRunning()
 
         Try
-            MyBase.timer_broker = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Strings2.bjt, True)
+            MyBase.timer_broker = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Strings2.bjt, False)
 
             'Process:
             For Each STRsubKeys As String In MyBase.timer_broker.GetSubKeyNames
@@ -338,6 +349,8 @@ Partial Public Class AutorunScanner
             Throw
         Catch ex As Exception
             ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+        Finally
+            If MyBase.timer_broker IsNot Nothing Then MyBase.timer_broker.Close()
         End Try
     End Sub
 
