@@ -26,9 +26,9 @@ Namespace RegistryScan
                 ' Strings2.brt() is accepted without any lookup.
                 If targerValue = Strings2.brt() Then Return True
 
-                If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(String.Concat(Strings2.bqo(), targerValue)) Is Nothing Then
-                    If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(String.Concat(Strings2.brs(), targerValue)) Is Nothing Then
-                        If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(String.Concat(Strings2.bqh(), targerValue)) Is Nothing Then
+                If Not ClassesRootKeyExists(String.Concat(Strings2.bqo(), targerValue)) Then
+                    If Not ClassesRootKeyExists(String.Concat(Strings2.brs(), targerValue)) Then
+                        If Not ClassesRootKeyExists(String.Concat(Strings2.bqh(), targerValue)) Then
                             Return False
                         Else
                             result = True
@@ -49,6 +49,24 @@ Namespace RegistryScan
             End Try
 
             Return result
+        End Function
+
+        Private Function ClassesRootKeyExists(ByVal path As String) As Boolean
+            Using k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(path, False)
+                Return k IsNot Nothing
+            End Using
+        End Function
+
+        Private Function ReadClassesRootDefault(ByVal path As String) As String
+            Using k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(path, False)
+                Return CType(k.GetValue(Strings2.bhd(), Strings2.bhd()), String)
+            End Using
+        End Function
+
+        Private Function ReadClassesRootSubKeyNames(ByVal path As String) As String()
+            Using k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(path, False)
+                Return k.GetSubKeyNames()
+            End Using
         End Function
 
 #End Region
@@ -173,7 +191,7 @@ Namespace RegistryScan
                         ' fallback, so absent values and values equal to it take the same branch.
                         ' The key is opened read-only; if it has gone, OpenSubKey returns Nothing
                         ' and the exception is logged by the Catch below.
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString <> Strings2.bhd() Then
                             ' Text that starts with Strings2.bqf() and ends with Strings2.bqg() is
                             ' treated as a reference and checked with TargetExists; anything else
@@ -197,7 +215,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.bqq()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqr(), Strings2.bjr())
                         ElseIf pathString.StartsWith(Strings2.bqf()) AndAlso pathString.EndsWith(Strings2.bqg()) Then
@@ -208,7 +226,7 @@ Namespace RegistryScan
                             Try
                                 ' For this suffix, a value not in reference form is treated as a
                                 ' ClassesRoot subkey path, not a file path.
-                                If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(pathString, False) Is Nothing Then
+                                If Not ClassesRootKeyExists(pathString) Then
                                     AddResult(Strings2.bpx(), value, Strings2.bhd(), pathString, Strings2.bqs(), Strings2.bjr())
                                 End If
                             Catch ex As ControlFlowException
@@ -226,7 +244,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.bqt()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqu(), Strings2.bjr())
                         ElseIf pathString.StartsWith(Strings2.bqf()) AndAlso pathString.EndsWith(Strings2.bqg()) Then
@@ -235,7 +253,7 @@ Namespace RegistryScan
                             End If
                         Else
                             Try
-                                If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(pathString, False) Is Nothing Then
+                                If Not ClassesRootKeyExists(pathString) Then
                                     AddResult(Strings2.bpx(), value, Strings2.bhd(), pathString, Strings2.bqv(), Strings2.bjr())
                                 End If
                             Catch ex As ControlFlowException
@@ -255,7 +273,7 @@ Namespace RegistryScan
                 ' Strings2.brf() below.
                 If value.ToLower.EndsWith(Strings2.bqd()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqe(), Strings2.bjr())
                         ElseIf pathString.StartsWith(Strings2.bqf()) AndAlso pathString.EndsWith(Strings2.bqg()) Then
@@ -274,7 +292,7 @@ Namespace RegistryScan
                 ' only, with no reference lookup.
                 If value.ToLower.EndsWith(Strings2.bqw()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqx(), Strings2.bjr())
                         ElseIf PathChecker.Vv(pathString) Then
@@ -289,7 +307,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.bqz()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bra(), Strings2.bjr())
                         ElseIf PathChecker.Vv(pathString) Then
@@ -304,7 +322,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.brc()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.brd(), Strings2.bjr())
                         ElseIf PathChecker.Vv(pathString) Then
@@ -319,7 +337,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.brf()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.brg(), Strings2.bjr())
                         ElseIf pathString.StartsWith(Strings2.bqf()) AndAlso pathString.EndsWith(Strings2.bqg()) Then
@@ -338,7 +356,7 @@ Namespace RegistryScan
                 ' PathChecker.Vv; both are reported with the same message.
                 If value.ToLower.EndsWith(Strings2.bri()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.brj(), Strings2.bjr())
                         ElseIf pathString.StartsWith(Strings2.bqf()) AndAlso pathString.EndsWith(Strings2.bqg()) Then
@@ -368,7 +386,7 @@ Namespace RegistryScan
             ' depth follows key nesting. key is passed unchanged to every level. A child that
             ' fails is logged and its siblings are still visited.
             Try
-                For Each valueB As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value).GetSubKeyNames()
+                For Each valueB As String In ReadClassesRootSubKeyNames(value)
                     Try
                         CheckAppIdKey(key, String.Concat(value, Strings2.bhb(), valueB))
                         WalkAppIdKeys(key, String.Concat(value, Strings2.bhb(), valueB))
@@ -400,7 +418,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.bqd()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
 
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqe(), Strings2.bjr())
@@ -409,7 +427,7 @@ Namespace RegistryScan
                                 ' For Strings2.bqd() the reference is looked up only under
                                 ' Strings2.bqh(). CheckAppIdKey, by contrast, accepts it under any
                                 ' of the three prefixes through TargetExists.
-                                If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(String.Concat(Strings2.bqh(), pathString), False) Is Nothing Then
+                                If Not ClassesRootKeyExists(String.Concat(Strings2.bqh(), pathString)) Then
                                     AddResult(Strings2.bpx(), value, Strings2.bhd(), pathString, Strings2.bqi(), Strings2.bjr())
                                 End If
                             Catch ex As Exception
@@ -423,7 +441,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.bqj()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
 
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqk(), Strings2.bjr())
@@ -451,7 +469,7 @@ Namespace RegistryScan
         Private Sub WalkTypeLibKeys(ByVal value As String)
             Try
                 Try
-                    For Each vaueB As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetSubKeyNames()
+                    For Each vaueB As String In ReadClassesRootSubKeyNames(value)
                         CheckTypeLibKey(String.Concat(value, Strings2.bhb(), vaueB))
                         WalkTypeLibKeys(String.Concat(value, Strings2.bhb(), vaueB))
                         CheckRunning()
@@ -479,7 +497,7 @@ Namespace RegistryScan
 
                 If value.ToLower.EndsWith(Strings2.bpw()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
 
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bpy(), Strings2.bjr())
@@ -504,7 +522,7 @@ Namespace RegistryScan
                 ' This suffix uses PathChecker.Vv only; the reference form is not recognised.
                 If value.ToLower.EndsWith(Strings2.bqa()) Then
                     Try
-                        pathString = CType(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetValue(Strings2.bhd(), Strings2.bhd()), String)
+                        pathString = ReadClassesRootDefault(value)
 
                         If pathString = Strings2.bhd() Then
                             AddResult(Strings2.bpx(), value, Strings2.bhd(), Strings2.bhd(), Strings2.bqb(), Strings2.bjr())
@@ -528,7 +546,7 @@ Namespace RegistryScan
             Try
                 ' The key is opened read-only. A missing key gives Nothing, and the resulting
                 ' exception is logged and ends only this level.
-                For Each valueB As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(value, False).GetSubKeyNames()
+                For Each valueB As String In ReadClassesRootSubKeyNames(value)
                     CheckInterfaceKey(String.Concat(value, Strings2.bhb(), valueB))
                     WalkInterfaceKeys(String.Concat(value, Strings2.bhb(), valueB))
                     CheckRunning()
