@@ -65,7 +65,7 @@ Namespace RegistryScan
             Dim thirdFolder As String = DirectCast(Registry.GetValue(Strings2.bid(), Strings2.biv(), Strings2.bif()), String)
             ' A suffix is added only to values longer than one character; a single character goes
             ' through as read.
-            If thirdFolder.Length > 1 Then
+            If thirdFolder IsNot Nothing AndAlso thirdFolder.Length > 1 Then
                 thirdFolder &= Strings2.biw()
             End If
             Me.ScanTempFolder(thirdFolder, Strings2.bix())
@@ -87,9 +87,8 @@ Namespace RegistryScan
                             Try
                                 Me.GetStatusLabel().Text = fileItem.FullName
                                 Me.CheckRunning()
-                                ' A ControlFlowException is rethrown past this file, and the outer
-                                ' handler then logs it and ends this folder. Any other error skips
-                                ' only this file.
+                                ' A ControlFlowException is rethrown past this file and out of
+                                ' this folder. Any other error skips only this file.
                                 Me.AddItem(True, fileItem.FullName, fileItem.Length.ToString, description & Strings2.bhf())
                             Catch ex As ControlFlowException
                                 Throw
@@ -105,6 +104,8 @@ Namespace RegistryScan
                         Next
                     End If
                 End If
+            Catch ex As ControlFlowException
+                Throw
             Catch ex As Exception
                 ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
             End Try
@@ -115,10 +116,10 @@ Namespace RegistryScan
                 ' Runs only when the scan root is on the same drive as the environment folder.
                 If Me.rootPath.Chars(0) = Environment.GetEnvironmentVariable(Strings2.bhv()).Chars(0) Then
                     Dim extraFile As String = Environment.GetEnvironmentVariable(Strings2.bhv()) & Strings2.bhw()
-                    ' FileInfo.Length throws when the file is missing, and the handler then logs
-                    ' it and skips the folder below as well.
                     Dim extraInfo As New FileInfo(extraFile)
-                    Me.AddItem(True, extraFile, extraInfo.Length.ToString, Strings2.bhx())
+                    If extraInfo.Exists Then
+                        Me.AddItem(True, extraFile, extraInfo.Length.ToString, Strings2.bhx())
+                    End If
                     Dim extraFolder As String = Environment.GetEnvironmentVariable(Strings2.bhv()) & Strings2.bhy()
                     Dim folder As New DirectoryInfo(extraFolder)
                     If folder.Exists Then
@@ -130,6 +131,8 @@ Namespace RegistryScan
                         Next
                     End If
                 End If
+            Catch ex As ControlFlowException
+                Throw
             Catch ex As Exception
                 ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
             End Try
@@ -246,7 +249,7 @@ Namespace RegistryScan
         End Function
 
         ''' <summary>
-        ''' Depth-first; stops this level at the first subfolder that HasFiles accepts.
+        ''' Depth-first; stops every level at the first subfolder that HasFiles accepts.
         ''' </summary>
         Private Sub SearchSubfolders(ByVal folderPath As String)
             Try
@@ -254,6 +257,7 @@ Namespace RegistryScan
                     Try
                         If Me.HasFiles(subFolder) Then Return
                         Me.SearchSubfolders(subFolder)
+                        If Me.foundFiles Then Return
                     Catch ex As ControlFlowException
                         Throw
                     Catch ex As Exception
@@ -268,15 +272,15 @@ Namespace RegistryScan
         End Sub
 
         ''' <summary>
-        ''' A folder has files when it holds two or more, or exactly one whose lowered full path
-        ''' differs from bho. GetFiles returns full paths, so bho is compared against the full path.
+        ''' A folder has files when it holds two or more, or exactly one whose lowered file name
+        ''' differs from bho. GetFiles returns full paths, so the file name is taken from the path.
         ''' foundFiles is set to the same answer; on error it is left unchanged and False is
         ''' returned.
         ''' </summary>
         Private Function HasFiles(ByVal folderPath As String) As Boolean
             Dim result As Boolean = False
             Try
-                If (Directory.GetFiles(folderPath).Length = 1) AndAlso (Directory.GetFiles(folderPath)(0).ToLower <> Strings2.bho()) Then
+                If (Directory.GetFiles(folderPath).Length = 1) AndAlso (Path.GetFileName(Directory.GetFiles(folderPath)(0)).ToLower <> Strings2.bho()) Then
                     Me.foundFiles = True
                     Return True
                 End If
@@ -319,17 +323,17 @@ Namespace RegistryScan
         End Sub
 
         ''' <summary>
-        ''' Broken means three things: the target's name does not start with bhm, the target is
-        ''' missing, and it is also missing with its first character replaced by the shortcut's own
-        ''' first character. An empty target name throws on index 0, which is logged and counts as
-        ''' not broken.
+        ''' Broken means three things: the target does not start with bhm, the target is missing as
+        ''' a file and as a folder, and it is also missing with its first character replaced by the
+        ''' shortcut's own first character. An empty target throws on index 0, which is logged and
+        ''' counts as not broken.
         ''' </summary>
         Private Function IsBrokenShortcut(ByVal filePath As String) As Boolean
             Dim broken As Boolean = False
             Try
                 If Path.GetExtension(filePath).ToLower = Strings2.bhl() Then
                     Me.shortcut = New ShortcutFile(filePath)
-                    If (Path.GetFileNameWithoutExtension(Me.shortcut.HR())(0) <> Strings2.bhm()) AndAlso (Not File.Exists(Me.shortcut.HR())) AndAlso (Not File.Exists(filePath.Chars(0) & Me.shortcut.HR().Remove(0, 1))) Then
+                    If (Me.shortcut.HR()(0) <> Strings2.bhm()) AndAlso (Not File.Exists(Me.shortcut.HR())) AndAlso (Not Directory.Exists(Me.shortcut.HR())) AndAlso (Not File.Exists(filePath.Chars(0) & Me.shortcut.HR().Remove(0, 1))) AndAlso (Not Directory.Exists(filePath.Chars(0) & Me.shortcut.HR().Remove(0, 1))) Then
                         broken = True
                     End If
                 End If
@@ -343,8 +347,8 @@ Namespace RegistryScan
 
         Private Shared Function MatchesFilePattern(ByVal filePath As String) As Boolean
             Dim matched As Boolean = False
-            ' An empty pattern list short-circuits before enumeration.
-            If Utilities.ScanOptions.bat.Count = 0 Then Return False
+            ' A Nothing or empty pattern list short-circuits before enumeration.
+            If Utilities.ScanOptions.bat Is Nothing OrElse Utilities.ScanOptions.bat.Count = 0 Then Return False
             Try
                 Dim enumerator As IEnumerator = Utilities.ScanOptions.bat.GetEnumerator
                 Do While enumerator.MoveNext
@@ -460,8 +464,7 @@ Namespace RegistryScan
 
         ''' <summary>
         ''' Each file is checked in priority order: pattern match, then broken shortcut when bav is
-        ''' on, then zero length when baw is on. With bav on, the zero-length branch is never
-        ''' reached, even for files that are not shortcuts.
+        ''' on, then zero length when baw is on.
         ''' </summary>
         Private Sub ScanMatchingFiles(ByVal folderPath As String)
             Try
@@ -476,10 +479,8 @@ Namespace RegistryScan
                                 ' extension makes Remove throw, which is logged and skips the
                                 ' file.
                                 Me.AddItem(True, filePath, Utilities.PathHelper.Hu(filePath), Path.GetExtension(filePath).ToUpper.Remove(0, 1) & Strings2.bhf())
-                            ElseIf Utilities.ScanOptions.bav Then
-                                If Me.IsBrokenShortcut(filePath) Then
-                                    Me.AddItem(True, filePath, Utilities.PathHelper.Hu(filePath), Strings2.bhh())
-                                End If
+                            ElseIf Utilities.ScanOptions.bav AndAlso Me.IsBrokenShortcut(filePath) Then
+                                Me.AddItem(True, filePath, Utilities.PathHelper.Hu(filePath), Strings2.bhh())
                             ElseIf Utilities.ScanOptions.baw AndAlso (CDbl(Utilities.PathHelper.Hu(filePath)) = 0) AndAlso (InStr(filePath.ToLower, Strings2.bhi()) = 0) Then
                                 Me.AddItem(True, filePath, Strings2.bgw(), Strings2.bhj())
                             End If
@@ -508,7 +509,7 @@ Namespace RegistryScan
                     Me.GetStatusLabel().Text = filePath
                     Me.CheckRunning()
                     Try
-                        If Me.IsFileAllowed(filePath) Then Me.AddItem(True, filePath, Utilities.PathHelper.Hu(filePath), Path.GetExtension(filePath).ToUpper.Remove(0, 1) & Strings2.bhf())
+                        If Me.IsFileAllowed(filePath) Then Me.AddItem(True, filePath, Utilities.PathHelper.Hu(filePath), Path.GetExtension(filePath).ToUpper.TrimStart("."c) & Strings2.bhf())
                     Catch ex As ControlFlowException
                         Throw
                     Catch ex As Exception
@@ -525,8 +526,7 @@ Namespace RegistryScan
 
         ''' <summary>
         ''' emptyFolder ends True only if no file was found in the tree, and descent stops once one
-        ''' is found. An error in GetFiles leaves the previous value, so the caller must reset or
-        ''' read the field right after.
+        ''' is found. An error in GetFiles sets it False.
         ''' </summary>
         Private Sub CheckEmptyFolder(ByVal folderPath As String)
             Try
@@ -539,6 +539,7 @@ Namespace RegistryScan
                 Throw
             Catch ex As Exception
                 ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+                Me.emptyFolder = False
             End Try
             Try
                 For Each subFolder As String In Directory.GetDirectories(folderPath)
@@ -705,7 +706,7 @@ Namespace RegistryScan
                     Return
                 End If
             End If
-            If (Utilities.ScanOptions.bat Is Nothing) OrElse (Utilities.ScanOptions.bat.Count > 0) OrElse Utilities.ScanOptions.bav OrElse Utilities.ScanOptions.baz OrElse Utilities.ScanOptions.bay OrElse Utilities.ScanOptions.baw Then
+            If (Utilities.ScanOptions.bat IsNot Nothing AndAlso Utilities.ScanOptions.bat.Count > 0) OrElse Utilities.ScanOptions.bav OrElse Utilities.ScanOptions.baz OrElse Utilities.ScanOptions.bay OrElse Utilities.ScanOptions.baw Then
                 Me.ScanDrive(location)
             End If
         End Sub
