@@ -133,6 +133,8 @@ Public Class MachineScanner
             Throw
         Catch ex As Exception
             ExceptionHook(ex)
+        Finally
+            If RegKeyFromExtScan IsNot Nothing Then RegKeyFromExtScan.Close()
         End Try
         ' Same checks as the Run pass. The RegKeyFromExtScan and ValueNameFromExtScan fields are
         ' overwritten here, so anything read from them after the first pass sees RunOnce data.
@@ -164,6 +166,8 @@ Public Class MachineScanner
             Throw
         Catch ex As Exception
             ExceptionHook(ex)
+        Finally
+            If RegKeyFromExtScan IsNot Nothing Then RegKeyFromExtScan.Close()
         End Try
     End Sub
 
@@ -190,9 +194,9 @@ Friend Class ClassesRootScanner
             If String.Equals(Key, ScanStrings.KnownClassId) Then
                 Return True
             Else
-                If Registry.ClassesRoot.OpenSubKey(ScanStrings.FirstRootPrefix + Key) Is Nothing Then
-                    If Registry.ClassesRoot.OpenSubKey(ScanStrings.ThirdRootPrefix + Key) Is Nothing Then
-                        If Registry.ClassesRoot.OpenSubKey(ScanStrings.SecondRootPrefix + Key) Is Nothing Then
+                If Not ClassesKeyExists(ScanStrings.FirstRootPrefix + Key) Then
+                    If Not ClassesKeyExists(ScanStrings.ThirdRootPrefix + Key) Then
+                        If Not ClassesKeyExists(ScanStrings.SecondRootPrefix + Key) Then
                             Return False
                         Else
                             Result = True
@@ -292,7 +296,7 @@ Friend Class ClassesRootScanner
                 ' An empty key is reported, and the default value is still examined afterwards.
                 If Me.IsEmptyRegistryKey(Registry.ClassesRoot, KeyPath) Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.InprocServerEmptyKey, ScanStrings.AutorunsCategory)
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     ' Unlike the other handlers, an unset default value here produces no report of
                     ' its own.
                     If ValueName <> ScanStrings.DefaultValue Then
@@ -315,7 +319,7 @@ Friend Class ClassesRootScanner
             End If
             If KeyPath.ToLower.EndsWith(ScanStrings.InprocHandlerSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.InprocHandlerUnset, ScanStrings.AutorunsCategory)
                     Else
@@ -325,7 +329,7 @@ Friend Class ClassesRootScanner
                             Try
                                 ' Non-system data is treated as a ClassesRoot subkey name, and the
                                 ' entry is reported when that key does not exist.
-                                If Registry.ClassesRoot.OpenSubKey(ValueName, False) Is Nothing Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.InprocHandlerInvalid, ScanStrings.AutorunsCategory)
+                                If Not ClassesKeyExists(ValueName) Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.InprocHandlerInvalid, ScanStrings.AutorunsCategory)
                             Catch ex As StopException
                                 Throw
                             Catch ex As Exception
@@ -341,7 +345,7 @@ Friend Class ClassesRootScanner
             End If
             If KeyPath.ToLower.EndsWith(ScanStrings.LocalServerSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.LocalServerUnset, ScanStrings.AutorunsCategory)
                     Else
@@ -349,7 +353,7 @@ Friend Class ClassesRootScanner
                             If Not IsKeyOfIE(ValueName) Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.LocalServerInvalid, ScanStrings.AutorunsCategory)
                         Else
                             Try
-                                If Registry.ClassesRoot.OpenSubKey(ValueName, False) Is Nothing Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.LocalServerInvalid, ScanStrings.AutorunsCategory)
+                                If Not ClassesKeyExists(ValueName) Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.LocalServerInvalid, ScanStrings.AutorunsCategory)
                             Catch ex As StopException
                                 Throw
                             Catch ex As Exception
@@ -367,7 +371,7 @@ Friend Class ClassesRootScanner
             ' reported. Any other data is not checked further.
             If KeyPath.ToLower.EndsWith(ScanStrings.BrowserHelperSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.BrowserHelperUnset, ScanStrings.AutorunsCategory)
                     ElseIf ValueName.StartsWith(ScanStrings.SystemFolderPrefix) AndAlso ValueName.EndsWith(ScanStrings.OleAutomationSuffix) AndAlso Not IsKeyOfIE(ValueName) Then
@@ -384,7 +388,7 @@ Friend Class ClassesRootScanner
             ' passed straight to the path check.
             If KeyPath.ToLower.EndsWith(ScanStrings.ColumnHandlerSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.ColumnHandlerUnset, ScanStrings.AutorunsCategory)
                     ElseIf PathValidator.OK(ValueName) Then
@@ -398,7 +402,7 @@ Friend Class ClassesRootScanner
             End If
             If KeyPath.ToLower.EndsWith(ScanStrings.CopyHookSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.CopyHookUnset, ScanStrings.AutorunsCategory)
                     ElseIf PathValidator.OK(ValueName) Then
@@ -412,7 +416,7 @@ Friend Class ClassesRootScanner
             End If
             If KeyPath.ToLower.EndsWith(ScanStrings.DragDropSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.DragDropUnset, ScanStrings.AutorunsCategory)
                     ElseIf PathValidator.OK(ValueName) Then
@@ -426,7 +430,7 @@ Friend Class ClassesRootScanner
             End If
             If KeyPath.ToLower.EndsWith(ScanStrings.PropSheetSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.PropSheetUnset, ScanStrings.AutorunsCategory)
                     ElseIf ValueName.StartsWith(ScanStrings.SystemFolderPrefix) AndAlso ValueName.EndsWith(ScanStrings.OleAutomationSuffix) AndAlso Not IsKeyOfIE(ValueName) Then
@@ -442,7 +446,7 @@ Friend Class ClassesRootScanner
             ' IsKeyOfIE, and anything else goes to the path check.
             If KeyPath.ToLower.EndsWith(ScanStrings.LinkHandlerSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.LinkHandlerUnset, ScanStrings.AutorunsCategory)
                     ElseIf ValueName.StartsWith(ScanStrings.SystemFolderPrefix) AndAlso ValueName.EndsWith(ScanStrings.OleAutomationSuffix) Then
@@ -463,6 +467,24 @@ Friend Class ClassesRootScanner
         End Try
     End Sub
 
+    Private Function GetClassesSubKeyNames(ByVal KeyPath As String) As String()
+        Using Key As RegistryKey = Registry.ClassesRoot.OpenSubKey(KeyPath)
+            Return Key.GetSubKeyNames()
+        End Using
+    End Function
+
+    Private Function GetClassesDefaultValue(ByVal KeyPath As String) As String
+        Using Key As RegistryKey = Registry.ClassesRoot.OpenSubKey(KeyPath, False)
+            Return Key.GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+        End Using
+    End Function
+
+    Private Function ClassesKeyExists(ByVal KeyPath As String) As Boolean
+        Using Key As RegistryKey = Registry.ClassesRoot.OpenSubKey(KeyPath, False)
+            Return Key IsNot Nothing
+        End Using
+    End Function
+
     ''' <summary>
     ''' Depth-first walk: each subkey is checked and then descended into. KeyName stays unchanged at
     ''' every depth, and a leaf with no subkeys ends the recursion.
@@ -470,7 +492,7 @@ Friend Class ClassesRootScanner
     Private Sub CheckCLSIDKeys(ByVal KeyName As String, ByVal RootPath As String)
         Dim SubKeyName As String
         Try
-            For Each SubKeyName In Registry.ClassesRoot.OpenSubKey(RootPath).GetSubKeyNames
+            For Each SubKeyName In GetClassesSubKeyNames(RootPath)
                 ' The try around each child means a failure in one subtree is logged and its
                 ' siblings are still walked.
                 Try
@@ -499,14 +521,14 @@ Friend Class ClassesRootScanner
         Try
             If KeyPath.ToLower.EndsWith(ScanStrings.BrowserHelperSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.BrowserHelperUnset, ScanStrings.AutorunsCategory)
                     ElseIf ValueName.StartsWith(ScanStrings.SystemFolderPrefix) AndAlso ValueName.EndsWith(ScanStrings.OleAutomationSuffix) Then
                         Try
                             ' Browser-helper data is checked for a key under SecondRootPrefix
                             ' directly, rather than through IsKeyOfIE.
-                            If Registry.ClassesRoot.OpenSubKey(ScanStrings.SecondRootPrefix + ValueName, False) Is Nothing Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.BrowserHelperMissingClass, ScanStrings.AutorunsCategory)
+                            If Not ClassesKeyExists(ScanStrings.SecondRootPrefix + ValueName) Then ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ValueName, ScanStrings.BrowserHelperMissingClass, ScanStrings.AutorunsCategory)
                         Catch ex As Exception
                             ExceptionHook(ex)
                         End Try
@@ -517,7 +539,7 @@ Friend Class ClassesRootScanner
             End If
             If KeyPath.ToLower.EndsWith(ScanStrings.ShellExtensionSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.ShellExtensionUnset, ScanStrings.AutorunsCategory)
                     ElseIf ValueName.StartsWith(ScanStrings.SystemFolderPrefix) AndAlso ValueName.EndsWith(ScanStrings.OleAutomationSuffix) AndAlso Not IsKeyOfIE(ValueName) Then
@@ -542,7 +564,7 @@ Friend Class ClassesRootScanner
         Dim SubKeyName As String
         Try
             Try
-                For Each SubKeyName In Registry.ClassesRoot.OpenSubKey(RootPath, False).GetSubKeyNames
+                For Each SubKeyName In GetClassesSubKeyNames(RootPath)
                     ActiveXBHO_CheckCLSIDKey(RootPath + ScanStrings.KeySeparator + SubKeyName)
                     ActiveXBHO_CheckCLSIDKeys(RootPath + ScanStrings.KeySeparator + SubKeyName)
                     Me.CheckCancelled()
@@ -566,7 +588,7 @@ Friend Class ClassesRootScanner
     Private Sub CheckCLSIDKeysForFileExistance(ByVal RootPath As String)
         Dim SubKeyName As String
         Try
-            For Each SubKeyName In Registry.ClassesRoot.OpenSubKey(RootPath, False).GetSubKeyNames
+            For Each SubKeyName In GetClassesSubKeyNames(RootPath)
                 CheckCLSIDKey_FileExistance(RootPath + ScanStrings.KeySeparator + SubKeyName)
                 CheckCLSIDKeysForFileExistance(RootPath + ScanStrings.KeySeparator + SubKeyName)
                 Me.CheckCancelled()
@@ -583,7 +605,7 @@ Friend Class ClassesRootScanner
         Try
             If KeyPath.ToLower.EndsWith(ScanStrings.LinkInfoSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.LinkInfoUnset, ScanStrings.AutorunsCategory)
                     Else
@@ -600,7 +622,7 @@ Friend Class ClassesRootScanner
             ' PathValidator.OK returns True.
             If KeyPath.ToLower.EndsWith(ScanStrings.UntrustedDllSuffix) Then
                 Try
-                    ValueName = Registry.ClassesRoot.OpenSubKey(KeyPath, False).GetValue(ScanStrings.DefaultValue, ScanStrings.DefaultValue)
+                    ValueName = GetClassesDefaultValue(KeyPath)
                     If ValueName = ScanStrings.DefaultValue Then
                         ReportEntry(ScanStrings.ClassesResultName, KeyPath, ScanStrings.DefaultValue, ScanStrings.DefaultValue, ScanStrings.UntrustedDllUnset, ScanStrings.AutorunsCategory)
                     ElseIf PathValidator.OK(ValueName) Then
