@@ -78,6 +78,8 @@ Namespace RegistryScan
                 Throw
             Catch ex As Exception
                 ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+            Finally
+                If ob IsNot Nothing Then ob.Close()
             End Try
 
 
@@ -126,6 +128,8 @@ Namespace RegistryScan
                 Throw
             Catch ex As Exception
                 ErrorLogger.__n6b86b273ff34fce19d6b804e(ex)
+            Finally
+                If ob IsNot Nothing Then ob.Close()
             End Try
 
         End Sub
