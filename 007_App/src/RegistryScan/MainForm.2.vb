@@ -74,7 +74,7 @@ Public Class MainForm
             Next
 
             If found Then
-                fixLink.Enabled = True
+                Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() fixLink.Enabled = True))
             End If
             
         Catch ex As Exception
@@ -83,6 +83,7 @@ Public Class MainForm
         Finally
             ' Runs on every path, so the progress log is always closed.
             ProgressLog.Finish()
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() removeLink.Enabled = True))
         End Try
     End Sub
     
