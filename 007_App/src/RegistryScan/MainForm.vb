@@ -64,7 +64,7 @@ Public Class MainForm
                 Thread.Sleep(0)
             Next
             If l_LogsFound Then
-                Me.m_LinkShow.Enabled = True
+                Me.m_LinkShow.BeginInvoke(New MethodInvoker(AddressOf Me.EnableShowLink))
             End If
         Catch l_Exception As Exception
             ' Progress is closed before the error box is shown. Finally calls Finish again
@@ -73,7 +73,16 @@ Public Class MainForm
             MessageHelper.Show(l_Exception)
         Finally
             ProgressDisplay.Finish()
+            Me.m_LinkClear.BeginInvoke(New MethodInvoker(AddressOf Me.EnableClearLink))
         End Try
+    End Sub
+
+    Private Sub EnableShowLink()
+        Me.m_LinkShow.Enabled = True
+    End Sub
+
+    Private Sub EnableClearLink()
+        Me.m_LinkClear.Enabled = True
     End Sub
 
     Private Sub m_LinkShow_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
@@ -291,7 +300,7 @@ Public MustInherit Class RegistryScannerBase
     Protected Function HasOnlyDefaultValue(ByVal parent As Microsoft.Win32.RegistryKey, ByVal key As String) As Boolean
         SyncLock (GetType(RegistryScannerBase))
             Try
-                Dim l_Key As Microsoft.Win32.RegistryKey = parent.OpenSubKey(key, False)
+                Using l_Key As Microsoft.Win32.RegistryKey = parent.OpenSubKey(key, False)
                 If l_Key Is Nothing Then
                     Return False
                 Else
@@ -307,6 +316,7 @@ Public MustInherit Class RegistryScannerBase
                         Return False
                     End If
                 End If
+                End Using
             Catch l_Cancel As StopException
                 Throw
             Catch l_Exception As Exception
@@ -380,6 +390,8 @@ Public Class RegistryValueScanner
         Catch l_Exception As Exception
             ' If the key cannot be read, the whole scan ends here with a log entry.
             MessageHelper.Log(l_Exception)
+        Finally
+            If Not (m_CurrentRegistryKey Is Nothing) Then m_CurrentRegistryKey.Close()
         End Try
     End Sub
 
@@ -417,7 +429,7 @@ Public Class RegistryKeyScanner
         Try
             If paKey = ScanStrings.SkippedKeyPath() Then Return ' Vyber jenom jine nez standardni moznosti
 
-            Dim l_Key As Microsoft.Win32.RegistryKey = parent.OpenSubKey(paKey)
+            Using l_Key As Microsoft.Win32.RegistryKey = parent.OpenSubKey(paKey)
             If l_Key Is Nothing Then Return
 
             Dim l_ExtensionSubKey As String
@@ -436,6 +448,7 @@ Public Class RegistryKeyScanner
                     MessageHelper.Log(l_Exception)
                 End Try
             Next
+            End Using
         Catch l_Cancel As StopException
             Throw
         Catch l_Exception As Exception
@@ -458,6 +471,7 @@ Public Class RegistryKeyScanner
         Me.CheckCancelled()
         ' Zkuseni local machine
         Try
+            Me.CommonExtensionMapping = True
             m_CurrentRegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ScanStrings.KeyScanPath())
             ' Projit vsechny vetve
             Dim l_FriendlyName As String
@@ -483,8 +497,11 @@ Public Class RegistryKeyScanner
             Throw
         Catch l_Exception As Exception
             MessageHelper.Log(l_Exception)
+        Finally
+            If Not (m_CurrentRegistryKey Is Nothing) Then m_CurrentRegistryKey.Close()
         End Try
         Try
+            Me.CommonExtensionMapping = True
             m_CurrentRegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(ScanStrings.KeyScanPath())
             ' Projit vsechny vetve
             Dim l_FriendlyName As String
@@ -506,6 +523,8 @@ Public Class RegistryKeyScanner
             Throw
         Catch l_Exception As Exception
             MessageHelper.Log(l_Exception)
+        Finally
+            If Not (m_CurrentRegistryKey Is Nothing) Then m_CurrentRegistryKey.Close()
         End Try
     End Sub
 
