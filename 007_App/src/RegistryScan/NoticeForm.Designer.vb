@@ -43,6 +43,8 @@ Namespace RegistryScan
             '
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.ClientSize = New System.Drawing.Size(436, 129)
+            Me.Controls.Add(Me.lnkClose)
+            Me.Controls.Add(Me.progressDisplay)
             Me.Name = ScanStrings.NoticeFormName()
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
             Me.Text = ScanStrings.NoticeFormTitle()
