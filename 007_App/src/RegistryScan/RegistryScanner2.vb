@@ -243,7 +243,11 @@ Namespace RegistryScan
             Try
 
                 Dim subKeyName As String
-                For Each subKeyName In root.OpenSubKey(path, False).GetSubKeyNames()
+                Dim subKeyNames As String()
+                Using parentKey As RegistryKey = root.OpenSubKey(path, False)
+                    subKeyNames = parentKey.GetSubKeyNames()
+                End Using
+                For Each subKeyName In subKeyNames
                     Try
 
                         CheckEmptyKey(root, path + ScanStrings.Divider + subKeyName)
@@ -296,7 +300,11 @@ Namespace RegistryScan
             Try
 
                 Dim subKeyName As String
-                For Each subKeyName In root.OpenSubKey(path, False).GetSubKeyNames()
+                Dim subKeyNames As String()
+                Using parentKey As RegistryKey = root.OpenSubKey(path, False)
+                    subKeyNames = parentKey.GetSubKeyNames()
+                End Using
+                For Each subKeyName In subKeyNames
                     Try
 
                         UpdateEmptyState(root, path + ScanStrings.Divider + subKeyName)
@@ -320,6 +328,7 @@ Namespace RegistryScan
             Catch exc As Exception
 
                 GeneralError(exc)
+                KeyIsEmpty = False
 
             End Try
         End Sub
@@ -362,6 +371,10 @@ Namespace RegistryScan
 
                         End If
 
+                    Catch ex As StopException
+
+                        Throw
+
                     Catch ex As Exception
 
                         GeneralError(ex)
@@ -377,6 +390,10 @@ Namespace RegistryScan
 
                 GeneralError(exc)
 
+            Finally
+
+                If Reg IsNot Nothing Then Reg.Close()
+
             End Try
 
         End Sub
@@ -385,9 +402,13 @@ Namespace RegistryScan
             Try
 
                 Dim subKeyName As String
-                ' The key is opened for writing. If it is missing or cannot be opened, the error
+                Dim subKeyNames As String()
+                ' The key is opened for reading. If it is missing or cannot be opened, the error
                 ' is logged and its subtree is not scanned.
-                For Each subKeyName In root.OpenSubKey(path, True).GetSubKeyNames()
+                Using parentKey As RegistryKey = root.OpenSubKey(path, False)
+                    subKeyNames = parentKey.GetSubKeyNames()
+                End Using
+                For Each subKeyName In subKeyNames
                     Try
 
                         If IsExcludedKey(path + ScanStrings.Divider + subKeyName) = False Then
@@ -470,7 +491,7 @@ Namespace RegistryScan
 
             Try
 
-                Reg = Registry.LocalMachine.OpenSubKey(ScanStrings.SessionManagerFolder, True)
+                Reg = Registry.LocalMachine.OpenSubKey(ScanStrings.SessionManagerFolder, False)
 
                 Dim subKeyName As String
                 ' For Each takes the subkey list once, so the later reassignments of Reg inside
@@ -514,7 +535,7 @@ Namespace RegistryScan
 
             Try
 
-                Reg = Registry.LocalMachine.OpenSubKey(ScanStrings.ControlSet, True)
+                Reg = Registry.LocalMachine.OpenSubKey(ScanStrings.ControlSet, False)
 
                 Dim subKeyName As String
                 For Each subKeyName In Reg.GetSubKeyNames()
@@ -579,6 +600,10 @@ Namespace RegistryScan
             Catch exc As Exception
 
                 GeneralError(exc)
+
+            Finally
+
+                If Reg IsNot Nothing Then Reg.Close()
 
             End Try
 
