@@ -46,6 +46,8 @@ Namespace RegistryCleanup
                 Throw
             Catch ex
                 NorlaRia.Base.MessageForm.LogException(ex)
+            Finally
+                If m_RegKey IsNot Nothing Then m_RegKey.Close()
             End Try
         End Sub
 

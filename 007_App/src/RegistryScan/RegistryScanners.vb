@@ -60,6 +60,8 @@ Public Class MachineValueScanner
             Throw
         Catch ex1 As Exception
             ErrorLogger.Log(ex1)
+        Finally
+            If currentKey IsNot Nothing Then currentKey.Close()
         End Try
     End Sub
 End Class
@@ -97,7 +99,7 @@ Public Class UninstallKeyScanner
             ' The whole branch is skipped when its name contains SkippedSubKey.
             If subKeyName.Contains(Strings2.SkippedSubKey()) Then Return
             
-            Dim subkey = startKey.OpenSubKey(subKeyName)
+            Using subkey = startKey.OpenSubKey(subKeyName)
             
             If subkey Is Nothing Then Return
 
@@ -118,6 +120,7 @@ Public Class UninstallKeyScanner
                     ErrorLogger.Log(ex)
                 End Try
             Next
+            End Using
         Catch ex As ControlFlowException
             Throw
         Catch ex As Exception
@@ -137,6 +140,7 @@ Public Class UninstallKeyScanner
     Private currentKey As RegistryKey
     Private currentName As String
     Public Sub ScanUninstallKeys()
+        foundAny = True
         GetStatusLabel().Text = Strings2.UninstallScanStatus()
         GetStatusLabel().Refresh()
 
@@ -176,6 +180,8 @@ Public Class UninstallKeyScanner
             Throw
         Catch ex As Exception
             ErrorLogger.Log(ex)
+        Finally
+            If currentKey IsNot Nothing Then currentKey.Close()
         End Try
                     
         ' The HKCU pass runs even when the HKLM pass failed and was logged.
@@ -208,6 +214,8 @@ Public Class UninstallKeyScanner
             Throw
         Catch ex As Exception
             ErrorLogger.Log(ex)
+        Finally
+            If currentKey IsNot Nothing Then currentKey.Close()
         End Try
     End Sub
 End Class

@@ -52,6 +52,8 @@ Public Class RegistryScanner
             Throw
         Catch ex As Exception
             __n6b86b273ff34fce19d6b804e.ErrorReporter.Wh(ex)
+        Finally
+            If bb IsNot Nothing Then bb.Close()
         End Try
     End Sub
 End Class
