@@ -28,10 +28,9 @@ Namespace RegistryScan
         ''' </summary>
         Private Function isValidKey(ByVal keyname As String) As Boolean
             Try
-                If Registry.ClassesRoot.OpenSubKey(Strings2.bqo + keyname) Is Nothing Then
-                    Return False
-                End If
-                Return True
+                Using idKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(Strings2.bqo + keyname)
+                    Return idKey IsNot Nothing
+                End Using
             Catch ex As ControlFlowException
                 Throw
             Catch ex As Exception
@@ -78,6 +77,8 @@ Namespace RegistryScan
                 Throw
             Catch ex As Exception
                 ErrorLogger.OnDebug(ex)
+            Finally
+                If key IsNot Nothing Then key.Close()
             End Try
         End Sub
 
@@ -87,11 +88,13 @@ Namespace RegistryScan
         ''' </summary>
         Private Sub checkSubKeys(ByVal keyname As String)
             Try
-                For Each k As String In Registry.ClassesRoot.OpenSubKey(keyname).GetSubKeyNames
-                    isAffectedList(keyname + Strings2.bhb + k)
-                    checkSubKeys(keyname + Strings2.bhb + k)
-                    CheckRunning()
-                Next
+                Using subKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyname)
+                    For Each k As String In subKey.GetSubKeyNames
+                        isAffectedList(keyname + Strings2.bhb + k)
+                        checkSubKeys(keyname + Strings2.bhb + k)
+                        CheckRunning()
+                    Next
+                End Using
             Catch ex As ControlFlowException
                 Throw
             Catch ex As Exception
@@ -142,7 +145,9 @@ Namespace RegistryScan
                 Try
                     ' A missing key or unreadable default leaves str as Strings2.bhd, which the
                     ' tests below treat as an empty default.
-                    str = Registry.ClassesRoot.OpenSubKey(keyname).GetValue(Strings2.bhd, Strings2.bhd)
+                    Using defaultKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyname)
+                        str = defaultKey.GetValue(Strings2.bhd, Strings2.bhd)
+                    End Using
                 Catch ex As Exception
                     ErrorLogger.OnDebug(ex)
                 End Try
@@ -267,6 +272,8 @@ Namespace RegistryScan
                 Throw
             Catch ex As Exception
                 ErrorLogger.OnDebug(ex)
+            Finally
+                If key IsNot Nothing Then key.Close()
             End Try
         End Sub
 
@@ -275,11 +282,13 @@ Namespace RegistryScan
         ''' </summary>
         Private Sub checkSubKeys2(ByVal keyname As String)
             Try
-                For Each k As String In Registry.ClassesRoot.OpenSubKey(keyname).GetSubKeyNames
-                    isAffected(keyname + Strings2.bhb + k)
-                    checkSubKeys2(keyname + Strings2.bhb + k)
-                    CheckRunning()
-                Next
+                Using subKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyname)
+                    For Each k As String In subKey.GetSubKeyNames
+                        isAffected(keyname + Strings2.bhb + k)
+                        checkSubKeys2(keyname + Strings2.bhb + k)
+                        CheckRunning()
+                    Next
+                End Using
             Catch ex As ControlFlowException
                 Throw
             Catch ex As Exception
