@@ -58,6 +58,7 @@ Public MustInherit Class ScanBase
                 ' A missing key is never counted as having no values.
                 If subkey Is Nothing Then Return False
                 
+                Try
                 If subkey.ValueCount < 2 AndAlso subkey.GetValue(Strings2.DefaultValueName(), Nothing) Is Nothing Then
                     For Each valname As String In subkey.GetValueNames
                         If valname <> Strings2.DefaultValueName() Then Return false
@@ -67,6 +68,9 @@ Public MustInherit Class ScanBase
                 Else
                     Return false
                 End If
+                Finally
+                    subkey.Dispose
+                End Try
             
             Catch ex As ControlFlowException
                 Throw
