@@ -22,15 +22,17 @@ Namespace RegistryScan
         ''' colon of the third line, trimmed and lowercased, is compared with the enabled state.
         ''' </summary>
         Public Function IsApplied() As Boolean Implements ITweak.IsApplied
+            Dim proc As Process = Nothing
+            Dim reader As StreamReader = Nothing
             Try
-                Dim proc As New Process()
+                proc = New Process()
                 proc.StartInfo.UseShellExecute = False
                 proc.StartInfo.RedirectStandardOutput = True
                 proc.StartInfo.CreateNoWindow = True
                 proc.StartInfo.FileName = Environment.SystemDirectory.ToString() & ScanStrings.StateToolFile()
                 proc.StartInfo.Arguments = ScanStrings.StateToolArguments()
                 proc.Start()
-                Dim reader As StreamReader = proc.StandardOutput
+                reader = proc.StandardOutput
                 While (Not reader.EndOfStream)
                     If (reader.ReadLine.Contains(ScanStrings.StateSectionMarker())) Then
                         Dim count As Int16 = 0
@@ -47,6 +49,9 @@ Namespace RegistryScan
                 reader.Close()
                 proc.Close()
             Catch
+            Finally
+                If reader IsNot Nothing Then reader.Close()
+                If proc IsNot Nothing Then proc.Close()
             End Try
             Return False
         End Function

@@ -30,8 +30,8 @@ Namespace RegistryScan
         ''' </summary>
         Public Property IsInstalled() As Boolean Implements IRegistryItem.Enabled
             Get
-                Dim sp As Process
-                Dim stdOutput As IO.StreamReader
+                Dim sp As Process = Nothing
+                Dim stdOutput As IO.StreamReader = Nothing
                 Try
                     sp = New Process()
                     sp.StartInfo.UseShellExecute = False
@@ -60,6 +60,9 @@ Namespace RegistryScan
                     sp.Close()
                 Catch
 
+                Finally
+                    If stdOutput IsNot Nothing Then stdOutput.Close()
+                    If sp IsNot Nothing Then sp.Close()
                 End Try
                 ' Reached when no line matched or anything in the run threw.
                 Return False
