@@ -5,8 +5,8 @@ using System.Windows.Forms;
 namespace RegistryCleaner
 {
     /// <summary>
-    /// Deletes the checked items and reports every item, whether or not it was checked. The task
-    /// cannot be cancelled.
+    /// Deletes the checked items and reports each of them; unchecked items stay in the list. The
+    /// task cannot be cancelled.
     /// </summary>
     internal class CleanupTask<T> : ScanTaskBase<T> where T : EventArgs, IDeletableItem
     {
@@ -47,11 +47,9 @@ namespace RegistryCleaner
                         {
                             ErrorLogger.Log(ex);
                         }
+                        this.items.Remove(item);
+                        this.ReportItem(item);
                     }
-                    // Unchecked items are removed too, so the list is always empty once the loop
-                    // finishes without an error.
-                    this.items.Remove(item);
-                    this.ReportItem(item);
                     this.CheckForStop();
                 }
             }

@@ -1,6 +1,6 @@
 Namespace RegistryScan
     ''' <summary>
-    ''' Deletes the checked items and drops every item from the list, whether it was checked or not.
+    ''' Deletes the checked items and drops them from the list; unchecked items stay.
     ''' </summary>
     Friend Class ItemRemover(Of T As {EventArgs, IDeletable})
         Inherits RegistryScannerBase2(Of T)
@@ -33,9 +33,9 @@ Namespace RegistryScan
                         Catch ex As Exception
                             Log.WriteException(ex)
                         End Try
+                        items.Remove(item)
+                        Me.RaiseResultFound(item)
                     End If
-                    items.Remove(item)
-                    Me.RaiseResultFound(item)
                     Me.CheckCancelled()
                 Next
             Catch wException As StopException

@@ -1,7 +1,7 @@
 Namespace RegistryScan
     ''' <summary>
-    ''' Deletes checked items and raises ResultFound for every item, checked or not, as it leaves
-    ''' the list.
+    ''' Deletes checked items and raises ResultFound for each of them as it leaves the list;
+    ''' unchecked items stay.
     ''' </summary>
     Friend Class RemovalScanner(Of T As {EventArgs, IDeletableItem})
         Inherits ScanNotifier(Of T)
@@ -26,11 +26,11 @@ Namespace RegistryScan
                         Catch ex As Exception
                             ErrorLogger.OnDebug(ex)
                         End Try
+                        ' Removed and raised even when Delete threw, so a failed deletion still
+                        ' drops out of the list.
+                        items.Remove(item)
+                        RaiseResultFound(item)
                     End If
-                    ' Removed and raised even when Delete threw, so a failed deletion still drops
-                    ' out of the list.
-                    items.Remove(item)
-                    RaiseResultFound(item)
                     CheckRunning()
                 Next
             Catch ex As ControlFlowException

@@ -28,9 +28,9 @@ Friend Class CheckedItemRemover(Of T As {EventArgs, Global.ListViews.ICheckableI
                     Catch ex As Exception
                         __n6b86b273ff34fce19d6b804e.ErrorReporter.Wh(ex)
                     End Try
+                    items.Remove(item)
+                    RaiseFoundOrRemoved(item)
                 End If
-                items.Remove(item)
-                RaiseFoundOrRemoved(item)
                 CheckRunning()
             Next
         Catch ex As ScanAbortException

@@ -26,11 +26,11 @@ Namespace App.Settings
 						Catch exception1 As Exception
 							ErrorLogger.Log(exception1)
 						End Try
+						' A checked item leaves the list and is reported even when Delete failed
+						' and was only logged; unchecked items stay.
+						pendingItems.Remove(item)
+						ItemProcessed(item)
 					End If
-					' Every item leaves the list and is reported, checked or not, even when Delete
-					' failed and was only logged.
-					pendingItems.Remove(item)
-					ItemProcessed(item)
 					ProcessEvents()
 				Next item
 			Catch ex As FatalException
