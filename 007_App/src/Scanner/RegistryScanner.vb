@@ -58,6 +58,8 @@ Namespace Scanner
                 Throw
             Catch ex As Exception
                 __n5feceb66ffc86f38d952786c.__n4978fd031fb47e797a7e3464.__n6b86b273ff34fce19d6b804e(ex)
+            Finally
+                If registryKey IsNot Nothing Then registryKey.Close() : registryKey = Nothing
             End Try
             ' The second key repeats the same steps and reports under its own key name.
             Try
@@ -85,6 +87,8 @@ Namespace Scanner
                 Throw
             Catch ex As Exception
                 __n5feceb66ffc86f38d952786c.__n4978fd031fb47e797a7e3464.__n6b86b273ff34fce19d6b804e(ex)
+            Finally
+                If registryKey IsNot Nothing Then registryKey.Close() : registryKey = Nothing
             End Try
 
         End Sub
