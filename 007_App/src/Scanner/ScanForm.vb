@@ -253,8 +253,9 @@ Namespace Scanner
             ' While ap.yG is false, the link opens the dialog instead of scanning. Otherwise it
             ' toggles between start and km().
             If Not ap.yG Then
-                Dim dialog As New Oa
-                dialog.ShowDialog()
+                Using dialog As New Oa
+                    dialog.ShowDialog()
+                End Using
             ElseIf Not isScanning Then
                 BeginScan()
             Else
