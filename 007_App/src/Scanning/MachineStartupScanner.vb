@@ -78,6 +78,8 @@ Namespace Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.LogException(ex)
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
 
             Try
@@ -114,6 +116,8 @@ Namespace Scanning
                 Throw
             Catch ex As Exception
                 ErrorReporter.LogException(ex)
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
         End Sub
 
