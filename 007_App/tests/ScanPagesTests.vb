@@ -74,6 +74,22 @@ Public Class ScanPagesTests
         Assert.Null(Registry.CurrentUser.GetValue("ScanOrphan"))
     End Sub
 
+    ' A stop asked for while a finding is reported ends the scan, so the values after it are not reported.
+    <Fact>
+    Public Sub RegistryScanStopsAtTheFindingWhereItWasStopped()
+        Dim names As String() = {"ScanStop1", "ScanStop2", "ScanStop3"}
+        For Each name In names
+            Registry.CurrentUser.SetValue(name, "/no/such/dir/" & name & ".exe")
+        Next
+        Dim scanner As New Scanning.RegistryDecodingScanner()
+        AddHandler scanner.FoundOrRemoved, Sub(s, e) If names.Contains(e.ValueName) Then scanner.StopScanning()
+        Dim found = Run(scanner).Where(Function(i) names.Contains(i.ValueName)).ToList()
+        For Each name In names
+            Registry.CurrentUser.DeleteValue(name)
+        Next
+        Assert.Single(found)
+    End Sub
+
     <Fact>
     Public Sub CleanupKeepsAnUncheckedItem()
         Registry.CurrentUser.SetValue("ScanKept", "/no/such/dir/kept.exe")

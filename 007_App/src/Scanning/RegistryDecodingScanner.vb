@@ -157,6 +157,11 @@ Namespace Scanning
                 ErrorReporter.LogError(ex)
             End Try
         End Sub
+        Private Shared Function GetChildKeyNames(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String) As String()
+            Using ParentKey As Microsoft.Win32.RegistryKey = subKey.OpenSubKey(KeyPath, False)
+                Return ParentKey.GetSubKeyNames
+            End Using
+        End Function
         ''' <summary>
         ''' Pre-order walk: each child is checked before its own children. A key that is missing or
         ''' cannot be opened throws here and is logged. A failing child is logged and its siblings
@@ -164,7 +169,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub ScanDriversRecursion(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String)
             Try
-                For Each RegSubKeyName As String In subKey.OpenSubKey(KeyPath, False).GetSubKeyNames
+                For Each RegSubKeyName As String In GetChildKeyNames(subKey, KeyPath)
                     Try
                         Me.ScanDrivers(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
                         Me.ScanDriversRecursion(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
@@ -197,7 +202,7 @@ Namespace Scanning
         End Sub
         Private Sub CheckKeyEmptyRecursion(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String)
             Try
-                For Each RegSubKeyName As String In subKey.OpenSubKey(KeyPath, False).GetSubKeyNames
+                For Each RegSubKeyName As String In GetChildKeyNames(subKey, KeyPath)
                     Try
                         Me.CheckKeyEmpty(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
                         Me.CheckKeyEmptyRecursion(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
@@ -212,6 +217,7 @@ Namespace Scanning
                 Throw
             Catch ex As System.Exception
                 ErrorReporter.LogError(ex)
+                Me.AllKeysEmpty = False
                 Return
             End Try
         End Sub
@@ -244,6 +250,8 @@ Namespace Scanning
                             Me.AddRecordWithFlag(subKey.Name, KeyPath, RegValueName, CurrentValue, ResourceText.GuidReferenceCategory, ResourceText.GuidReferenceDescription)
                             Me.CheckRunning()
                         End If
+                    Catch ex As ScanAbortException
+                        Throw
                     Catch ex As System.Exception
                         ErrorReporter.LogError(ex)
                     End Try
@@ -253,6 +261,8 @@ Namespace Scanning
             Catch ex As System.Exception
                 ErrorReporter.LogError(ex)
                 Return
+            Finally
+                If CurrentSubKey IsNot Nothing Then CurrentSubKey.Close()
             End Try
         End Sub
         ''' <summary>
@@ -262,7 +272,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub OSSearchRecursion(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String)
             Try
-                For Each RegSubKeyName As String In subKey.OpenSubKey(KeyPath, True).GetSubKeyNames
+                For Each RegSubKeyName As String In GetChildKeyNames(subKey, KeyPath)
                     Try
                         ' Skipping here leaves out the protected key together with its whole
                         ' subtree.
@@ -310,7 +320,7 @@ Namespace Scanning
             GetTipLabel().Text = ResourceText.ScanMachineKeysText
             CheckRunning()
             Try
-                CurrentSubKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.MachineKeysPath, True)
+                CurrentSubKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.MachineKeysPath, False)
                 For Each CurrentName In CurrentSubKey.GetSubKeyNames
                     GetTipLabel().Text = ResourceText.LookingIntoKeyText & CurrentName
                     CheckRunning()
@@ -332,7 +342,7 @@ Namespace Scanning
             GetTipLabel().Text = ResourceText.ScanDevicesText
             CheckRunning()
             Try
-                CurrentSubKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.DevicesKeyPath, True)
+                CurrentSubKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceText.DevicesKeyPath, False)
                 For Each CurrentName In CurrentSubKey.GetSubKeyNames
                     GetTipLabel().Text = ResourceText.LookingIntoDeviceText & CurrentName
                     CheckRunning()
@@ -371,6 +381,8 @@ Namespace Scanning
                 Throw
             Catch ex As System.Exception
                 ErrorReporter.LogError(ex)
+            Finally
+                If CurrentSubKey IsNot Nothing Then CurrentSubKey.Close()
             End Try
         End Sub
     End Class
