@@ -35,16 +35,20 @@ Namespace Scanning
                     Return
                 End If
                 Dim KeyName As String
-                For Each KeyName In subkey.GetSubKeyNames
-                    Try
-                        CheckKeyEmpty(registryHive, key & ResourceText.PathSeparator & KeyName)
-                        SearchKeyCycle(registryHive, key & ResourceText.PathSeparator & KeyName)
-                    Catch ex As ScanAbortException
-                        Throw
-                    Catch ex As System.Exception
-                        ErrorReporter.LogError(ex)
-                    End Try
-                Next KeyName
+                Try
+                    For Each KeyName In subkey.GetSubKeyNames
+                        Try
+                            CheckKeyEmpty(registryHive, key & ResourceText.PathSeparator & KeyName)
+                            SearchKeyCycle(registryHive, key & ResourceText.PathSeparator & KeyName)
+                        Catch ex As ScanAbortException
+                            Throw
+                        Catch ex As System.Exception
+                            ErrorReporter.LogError(ex)
+                        End Try
+                    Next KeyName
+                Finally
+                    subkey.Close()
+                End Try
             Catch ex As ScanAbortException
                 Throw
             Catch ex As System.Exception
@@ -82,6 +86,10 @@ Namespace Scanning
                 Throw
             Catch ex As System.Exception
                 ErrorReporter.LogError(ex)
+            Finally
+                If CurrentSubKey IsNot Nothing Then
+                    CurrentSubKey.Close()
+                End If
             End Try
             ' Runs even when the machine-hive pass failed, since each hive has its own handler.
             Try
@@ -104,6 +112,10 @@ Namespace Scanning
                 Throw
             Catch ex As System.Exception
                 ErrorReporter.LogError(ex)
+            Finally
+                If CurrentSubKey IsNot Nothing Then
+                    CurrentSubKey.Close()
+                End If
             End Try
         End Sub
     End Class
