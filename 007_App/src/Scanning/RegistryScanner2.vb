@@ -31,12 +31,31 @@ Friend Class RegistryScanner2
                     End If
                 End If
             End If
+            subKey.Close()
             result = True
         Catch errorException As Removal.ScanCancelledException
             Throw
         Catch ex As Exception
         End Try
         Return result
+    End Function
+
+    Private Function ReadDefaultValue(ByVal KeyPath As String) As String
+        Using ValueKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyPath, False)
+            Return ValueKey.GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+        End Using
+    End Function
+
+    Private Function KeyExists(ByVal KeyPath As String) As Boolean
+        Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyPath, False)
+            Return Key IsNot Nothing
+        End Using
+    End Function
+
+    Private Function ReadSubKeyNames(ByVal KeyPath As String) As String()
+        Using ParentKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyPath)
+            Return ParentKey.GetSubKeyNames
+        End Using
     End Function
 #End Region
 
@@ -128,7 +147,7 @@ Friend Class RegistryScanner2
                     ' The lookup opens read-only. A missing value falls back to EmptyText, so
                     ' absent and EmptyText compare equal. A value that can't convert to String
                     ' throws here and this one check is skipped.
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     ' Under this suffix a value equal to EmptyText produces no record; only the
                     ' empty-key test above can report it. Every other suffix below reports an
                     ' EmptyText value.
@@ -151,7 +170,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix2()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage2(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -163,7 +182,7 @@ Friend Class RegistryScanner2
                         ' ClassesRoot and must exist there. If OpenSubKey throws on a malformed
                         ' name, nothing is recorded.
                         Try
-                            If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Value, False) Is Nothing Then
+                            If Not KeyExists(Value) Then
                                 AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.ClsidInvalidMessage2(), Z.ResourceText.ComRecordFlag())
                             End If
                         Catch errorException As Removal.ScanCancelledException
@@ -178,7 +197,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix3()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage3(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -187,7 +206,7 @@ Friend Class RegistryScanner2
                         End If
                     Else
                         Try
-                            If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Value, False) Is Nothing Then
+                            If Not KeyExists(Value) Then
                                 AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.ClsidInvalidMessage3(), Z.ResourceText.ComRecordFlag())
                             End If
                         Catch errorException As Removal.ScanCancelledException
@@ -202,7 +221,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibSuffix()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -217,7 +236,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix4()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage4(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -230,7 +249,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix5()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage5(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -243,7 +262,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix6()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage6(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -256,7 +275,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix7()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage7(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -271,7 +290,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix8()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage8(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -299,7 +318,7 @@ Friend Class RegistryScanner2
     ''' </summary>
     Private Sub GetCLSID(ByVal CLSIDKeyString As String, ByVal CompleteKeyPath As String)
         Try
-            For Each SubKey As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath).GetSubKeyNames
+            For Each SubKey As String In ReadSubKeyNames(CompleteKeyPath)
                 ' Per-subkey Try lets one failing branch be skipped while its siblings are still
                 ' walked.
                 Try
@@ -323,26 +342,30 @@ Friend Class RegistryScanner2
             ' A TypeLib value that is non-empty but has no braces is not reported.
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibSuffix()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
                         Try
                             ' Here the braced value must exist under the TypeLib prefix itself.
                             ' CLSIDIsValid would also accept a class or interface key.
-                            If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Z.ResourceText.TypeLibKeyPrefix() & Value, False) Is Nothing Then
+                            If Not KeyExists(Z.ResourceText.TypeLibKeyPrefix() & Value) Then
                                 AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.TypeLibMissingMessage(), Z.ResourceText.ComRecordFlag())
                             End If
+                        Catch errorException As Removal.ScanCancelledException
+                            Throw
                         Catch ex As Exception
                         End Try
                     End If
+                Catch errorException As Removal.ScanCancelledException
+                    Throw
                 Catch ex As Exception
                 End Try
             End If
             ' Only braced values are checked here; other non-empty values pass.
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.InterfaceClsidSuffix()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.InterfaceClsidEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -350,6 +373,8 @@ Friend Class RegistryScanner2
                             AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.InterfaceClsidInvalidMessage(), Z.ResourceText.ComRecordFlag())
                         End If
                     End If
+                Catch errorException As Removal.ScanCancelledException
+                    Throw
                 Catch ex As Exception
                 End Try
             End If
@@ -366,7 +391,7 @@ Friend Class RegistryScanner2
     Private Sub GetCLSIDInterface(ByVal CompleteKeyPath As String)
         Try
             Try
-                For Each SubKey As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetSubKeyNames
+                For Each SubKey As String In ReadSubKeyNames(CompleteKeyPath)
                     CheckCLSIDInterfaceValue(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                     GetCLSIDInterface(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                     CheckRunning()
@@ -390,7 +415,7 @@ Friend Class RegistryScanner2
             Dim Value As String
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibFileSuffix()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibFileEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     Else
@@ -405,17 +430,21 @@ Friend Class RegistryScanner2
                             AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.TypeLibFileMissingMessage(), Z.ResourceText.ComRecordFlag())
                         End If
                     End If
+                Catch errorException As Removal.ScanCancelledException
+                    Throw
                 Catch ex As Exception
                 End Try
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibHelpSuffix()) Then
                 Try
-                    Value = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
+                    Value = ReadDefaultValue(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibHelpEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.TypeLibHelpMissingMessage(), Z.ResourceText.ComRecordFlag())
                     End If
+                Catch errorException As Removal.ScanCancelledException
+                    Throw
                 Catch ex As Exception
                 End Try
             End If
@@ -430,7 +459,7 @@ Friend Class RegistryScanner2
     ''' </summary>
     Private Sub GetCLSIDTypeLib(ByVal CompleteKeyPath As String)
         Try
-            For Each SubKey As String In Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(CompleteKeyPath, False).GetSubKeyNames
+            For Each SubKey As String In ReadSubKeyNames(CompleteKeyPath)
                 CheckCLSIDTypeLibValue(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                 GetCLSIDTypeLib(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                 CheckRunning()
