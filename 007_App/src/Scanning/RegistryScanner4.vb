@@ -26,7 +26,7 @@ Public Class RegistryScanner4
                     ' equals zero are recorded, with 0 as the data.
                     If Removal.FileHelper.Ur(valueName) Then
                         AddRecordWithFlag(ResourceText.fi(), ResourceText.he(), valueName, valueData, ResourceText.hg(), ResourceText.asl())
-                    ElseIf valueData = 0 Then
+                    ElseIf IsNumeric(valueData) AndAlso valueData = 0 Then
                         AddRecordWithFlag(ResourceText.fi(), ResourceText.he(), valueName, 0, ResourceText.hg(), ResourceText.asl())
                     End If
                 Catch ex As Removal.ScanAbortException
@@ -42,6 +42,8 @@ Public Class RegistryScanner4
             Throw
         Catch ex As Exception
             ErrorReporter.Wh(ex)
+        Finally
+            If scanKey IsNot Nothing Then scanKey.Close()
         End Try
     End Sub
 #End Region
