@@ -16,8 +16,9 @@ Namespace Scanning
         End Sub
         Private Shadows Sub LinkLabel_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
             ' Shown modally, so the page waits until the form closes.
-            Dim sFrm = New AdditionalItemsForm
-            sFrm.ShowDialog()
+            Using sFrm = New AdditionalItemsForm
+                sFrm.ShowDialog()
+            End Using
         End Sub
 
 
