@@ -39,9 +39,8 @@ Namespace BatchRunner
             Messages.Add(Z.ResourceText.RegistryBase(), DateTime.Now.ToString)
             T.JobQueue.Begin(Z.ResourceText.RegistryBase())
             btnApplyGroups.Enabled = False
-            Dim worker As Thread = New Thread(AddressOf ApplyGroups)
-            applyWorker = worker
-            worker.Start()
+            applyWorker = New Thread(AddressOf ApplyGroups)
+            applyWorker.Start()
         End Sub
 
         ''' <summary>
