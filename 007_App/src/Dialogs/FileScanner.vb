@@ -270,13 +270,13 @@ Namespace Dialogs
 		''' </summary>
 		Private Sub FindFilesInSubfolders(ByVal tempPath As String)
 			Try
-				Dim dirrr As String
-				For Each dirrr In Directory.GetDirectories(tempPath)
+				Dim subfolder As String
+				For Each subfolder In Directory.GetDirectories(tempPath)
 					Try
-						If Me.HasFilesInFolder(dirrr) Then
+						If Me.HasFilesInFolder(subfolder) Then
 							Return
 						End If
-						Me.FindFilesInSubfolders(dirrr)
+						Me.FindFilesInSubfolders(subfolder)
 						If Me.hasFiles Then
 							Return
 						End If
@@ -321,17 +321,17 @@ Namespace Dialogs
 
 		Private Sub ScanEmptyFolders(ByVal dirs As IEnumerable(Of String))
 			Try
-				Dim dirrr As String
-				For Each dirrr In dirs
+				Dim subfolder As String
+				For Each subfolder In dirs
 					Try
 						' Reset for each folder so a previous folder's result does not carry over.
 						Me.hasFiles = False
-						If Not Me.HasFilesInFolder(dirrr) Then
-							Me.FindFilesInSubfolders(dirrr)
+						If Not Me.HasFilesInFolder(subfolder) Then
+							Me.FindFilesInSubfolders(subfolder)
 						End If
 						If Not Me.hasFiles Then
 							' Empty folders are listed with size 0, which parses in AddItem.
-							Me.AddItem(False, dirrr, ResourceText.Default_0, ResourceText.Restore_EmptyProgramMenuFolder)
+							Me.AddItem(False, subfolder, ResourceText.Default_0, ResourceText.Restore_EmptyProgramMenuFolder)
 						End If
 					Catch exception1 As ScanAbortException
 						Throw
@@ -471,13 +471,13 @@ Namespace Dialogs
 
 		Private Sub ScanSubfolders(ByVal tempPath As String)
 			Try
-				Dim dirrr As String
-				For Each dirrr In Directory.GetDirectories(tempPath)
+				Dim subfolder As String
+				For Each subfolder In Directory.GetDirectories(tempPath)
 					' Folders whose lowercased path contains the copy marker are not scanned.
-					If (InStr(dirrr.ToLower, ResourceText.Control_OptiToolCopy, CompareMethod.Binary) = 0) Then
+					If (InStr(subfolder.ToLower, ResourceText.Control_OptiToolCopy, CompareMethod.Binary) = 0) Then
 						Try
-							Me.ScanAllFiles(dirrr)
-							Me.ScanSubfolders(dirrr)
+							Me.ScanAllFiles(subfolder)
+							Me.ScanSubfolders(subfolder)
 						Catch exception1 As ScanAbortException
 							Throw
 						Catch exception2 As Exception
@@ -576,13 +576,13 @@ Namespace Dialogs
 				Me.folderIsEmpty = False
 			End Try
 			Try
-				Dim dirrr As String
-				For Each dirrr In Directory.GetDirectories(path)
+				Dim subfolder As String
+				For Each subfolder In Directory.GetDirectories(path)
 					Try
 						If Not Me.folderIsEmpty Then
 							Return
 						End If
-						Me.CheckFolderEmpty(dirrr)
+						Me.CheckFolderEmpty(subfolder)
 					Catch exception3 As ScanAbortException
 						Throw
 					Catch exception4 As Exception
@@ -676,14 +676,14 @@ Namespace Dialogs
 		''' </summary>
 		Private Sub ScanFolders(ByVal path As String)
 			Try
-				Dim dirrr As String
-				For Each dirrr In Directory.GetDirectories(path)
+				Dim subfolder As String
+				For Each subfolder In Directory.GetDirectories(path)
 					Try
-						If Not FileHelper.JeToOdlozeny(dirrr) AndAlso Not IsExcluded(dirrr) Then
+						If Not FileHelper.JeToOdlozeny(subfolder) AndAlso Not IsExcluded(subfolder) Then
 							Dim handled As Boolean = False
 							Try
-								If OptimizeTool.OptiToolSettings.RemoveTempFolders AndAlso Me.MatchesTempPatterns(dirrr) Then
-									Me.AddItem(False, dirrr, FileHelper.GetFolderSize(dirrr), ResourceText.Restore_Trash_Empty_OGG)
+								If OptimizeTool.OptiToolSettings.RemoveTempFolders AndAlso Me.MatchesTempPatterns(subfolder) Then
+									Me.AddItem(False, subfolder, FileHelper.GetFolderSize(subfolder), ResourceText.Restore_Trash_Empty_OGG)
 									handled = True
 								End If
 							Catch exception1 As ScanAbortException
@@ -691,11 +691,11 @@ Namespace Dialogs
 							Catch exception2 As Exception
 								ErrorReporter.Report(exception2)
 							End Try
-							If Not handled AndAlso OptimizeTool.OptiToolSettings.RemoveEmptyDirectories AndAlso IsRemovableFolder(dirrr) Then
+							If Not handled AndAlso OptimizeTool.OptiToolSettings.RemoveEmptyDirectories AndAlso IsRemovableFolder(subfolder) Then
 								Try
 									' Empty here means no files and no subfolders.
-									If Directory.GetFileSystemEntries(dirrr).Length = 0 Then
-										Me.AddItem(False, dirrr, ResourceText.Default_0, ResourceText.Restore_EmptyDirectory)
+									If Directory.GetFileSystemEntries(subfolder).Length = 0 Then
+										Me.AddItem(False, subfolder, ResourceText.Default_0, ResourceText.Restore_EmptyDirectory)
 										handled = True
 									End If
 								Catch exception3 As ScanAbortException
@@ -706,8 +706,8 @@ Namespace Dialogs
 							End If
 							If Not handled Then
 								Me.CheckRunning()
-								Me.ScanFiles(dirrr)
-								Me.ScanFolders(dirrr)
+								Me.ScanFiles(subfolder)
+								Me.ScanFolders(subfolder)
 							End If
 						End If
 					Catch exception5 As ScanAbortException
