@@ -198,6 +198,28 @@ Namespace Scanning
             End SyncLock
         End Function
 
+        ''' <summary>
+        ''' Reads of one key that close the key again. A missing key makes the subkey and default
+        ''' reads throw; a default value that can't convert to String throws too.
+        ''' </summary>
+        Protected Shared Function ClassesKeyExists(ByVal keyPath As String) As Boolean
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath)
+                Return key IsNot Nothing
+            End Using
+        End Function
+
+        Protected Shared Function ReadSubKeyNames(ByVal root As RegistryKey, ByVal keyPath As String) As String()
+            Using key As RegistryKey = root.OpenSubKey(keyPath)
+                Return key.GetSubKeyNames()
+            End Using
+        End Function
+
+        Protected Shared Function ReadClassesDefault(ByVal keyPath As String) As String
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(keyPath)
+                Return CStr(key.GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText()))
+            End Using
+        End Function
+
         Protected Sub AddRecord(ByVal rootName As String, ByVal keyPath As String, ByVal valueName As String, ByVal data As String, ByVal description As String)
             Dim item As Removal.RegistryItemFoundEventArgs = New Removal.RegistryItemFoundEventArgs(rootName, keyPath, valueName, data, description)
             ' Excluded root and path pairs are dropped before any event is raised.

@@ -157,11 +157,6 @@ Namespace Scanning
                 ErrorReporter.LogError(ex)
             End Try
         End Sub
-        Private Shared Function GetChildKeyNames(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String) As String()
-            Using ParentKey As Microsoft.Win32.RegistryKey = subKey.OpenSubKey(KeyPath, False)
-                Return ParentKey.GetSubKeyNames
-            End Using
-        End Function
         ''' <summary>
         ''' Pre-order walk: each child is checked before its own children. A key that is missing or
         ''' cannot be opened throws here and is logged. A failing child is logged and its siblings
@@ -169,7 +164,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub ScanDriversRecursion(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String)
             Try
-                For Each RegSubKeyName As String In GetChildKeyNames(subKey, KeyPath)
+                For Each RegSubKeyName As String In ReadSubKeyNames(subKey, KeyPath)
                     Try
                         Me.ScanDrivers(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
                         Me.ScanDriversRecursion(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
@@ -202,7 +197,7 @@ Namespace Scanning
         End Sub
         Private Sub CheckKeyEmptyRecursion(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String)
             Try
-                For Each RegSubKeyName As String In GetChildKeyNames(subKey, KeyPath)
+                For Each RegSubKeyName As String In ReadSubKeyNames(subKey, KeyPath)
                     Try
                         Me.CheckKeyEmpty(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
                         Me.CheckKeyEmptyRecursion(subKey, KeyPath & ResourceText.PathSeparator & RegSubKeyName)
@@ -272,7 +267,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub OSSearchRecursion(ByVal subKey As Microsoft.Win32.RegistryKey, ByVal KeyPath As String)
             Try
-                For Each RegSubKeyName As String In GetChildKeyNames(subKey, KeyPath)
+                For Each RegSubKeyName As String In ReadSubKeyNames(subKey, KeyPath)
                     Try
                         ' Skipping here leaves out the protected key together with its whole
                         ' subtree.

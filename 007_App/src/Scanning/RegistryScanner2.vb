@@ -39,24 +39,6 @@ Friend Class RegistryScanner2
         End Try
         Return result
     End Function
-
-    Private Function ReadDefaultValue(ByVal KeyPath As String) As String
-        Using ValueKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyPath, False)
-            Return ValueKey.GetValue(Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText())
-        End Using
-    End Function
-
-    Private Function KeyExists(ByVal KeyPath As String) As Boolean
-        Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyPath, False)
-            Return Key IsNot Nothing
-        End Using
-    End Function
-
-    Private Function ReadSubKeyNames(ByVal KeyPath As String) As String()
-        Using ParentKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(KeyPath)
-            Return ParentKey.GetSubKeyNames
-        End Using
-    End Function
 #End Region
 
 #Region "Scan Methods"
@@ -147,7 +129,7 @@ Friend Class RegistryScanner2
                     ' The lookup opens read-only. A missing value falls back to EmptyText, so
                     ' absent and EmptyText compare equal. A value that can't convert to String
                     ' throws here and this one check is skipped.
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     ' Under this suffix a value equal to EmptyText produces no record; only the
                     ' empty-key test above can report it. Every other suffix below reports an
                     ' EmptyText value.
@@ -170,7 +152,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix2()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage2(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -182,7 +164,7 @@ Friend Class RegistryScanner2
                         ' ClassesRoot and must exist there. If OpenSubKey throws on a malformed
                         ' name, nothing is recorded.
                         Try
-                            If Not KeyExists(Value) Then
+                            If Not ClassesKeyExists(Value) Then
                                 AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.ClsidInvalidMessage2(), Z.ResourceText.ComRecordFlag())
                             End If
                         Catch errorException As Removal.ScanCancelledException
@@ -197,7 +179,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix3()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage3(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -206,7 +188,7 @@ Friend Class RegistryScanner2
                         End If
                     Else
                         Try
-                            If Not KeyExists(Value) Then
+                            If Not ClassesKeyExists(Value) Then
                                 AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.ClsidInvalidMessage3(), Z.ResourceText.ComRecordFlag())
                             End If
                         Catch errorException As Removal.ScanCancelledException
@@ -221,7 +203,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibSuffix()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -236,7 +218,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix4()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage4(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -249,7 +231,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix5()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage5(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -262,7 +244,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix6()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage6(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -275,7 +257,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix7()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage7(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -290,7 +272,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.ClsidSuffix8()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.ClsidEmptyMessage8(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -318,7 +300,7 @@ Friend Class RegistryScanner2
     ''' </summary>
     Private Sub GetCLSID(ByVal CLSIDKeyString As String, ByVal CompleteKeyPath As String)
         Try
-            For Each SubKey As String In ReadSubKeyNames(CompleteKeyPath)
+            For Each SubKey As String In ReadSubKeyNames(Microsoft.Win32.Registry.ClassesRoot, CompleteKeyPath)
                 ' Per-subkey Try lets one failing branch be skipped while its siblings are still
                 ' walked.
                 Try
@@ -342,14 +324,14 @@ Friend Class RegistryScanner2
             ' A TypeLib value that is non-empty but has no braces is not reported.
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibSuffix()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
                         Try
                             ' Here the braced value must exist under the TypeLib prefix itself.
                             ' CLSIDIsValid would also accept a class or interface key.
-                            If Not KeyExists(Z.ResourceText.TypeLibKeyPrefix() & Value) Then
+                            If Not ClassesKeyExists(Z.ResourceText.TypeLibKeyPrefix() & Value) Then
                                 AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Value, Z.ResourceText.TypeLibMissingMessage(), Z.ResourceText.ComRecordFlag())
                             End If
                         Catch errorException As Removal.ScanCancelledException
@@ -365,7 +347,7 @@ Friend Class RegistryScanner2
             ' Only braced values are checked here; other non-empty values pass.
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.InterfaceClsidSuffix()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.InterfaceClsidEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Value.StartsWith(Z.ResourceText.OpenBrace()) AndAlso Value.EndsWith(Z.ResourceText.CloseBrace()) Then
@@ -391,7 +373,7 @@ Friend Class RegistryScanner2
     Private Sub GetCLSIDInterface(ByVal CompleteKeyPath As String)
         Try
             Try
-                For Each SubKey As String In ReadSubKeyNames(CompleteKeyPath)
+                For Each SubKey As String In ReadSubKeyNames(Microsoft.Win32.Registry.ClassesRoot, CompleteKeyPath)
                     CheckCLSIDInterfaceValue(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                     GetCLSIDInterface(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                     CheckRunning()
@@ -415,7 +397,7 @@ Friend Class RegistryScanner2
             Dim Value As String
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibFileSuffix()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibFileEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     Else
@@ -437,7 +419,7 @@ Friend Class RegistryScanner2
             End If
             If CompleteKeyPath.ToLower.EndsWith(Z.ResourceText.TypeLibHelpSuffix()) Then
                 Try
-                    Value = ReadDefaultValue(CompleteKeyPath)
+                    Value = ReadClassesDefault(CompleteKeyPath)
                     If Value = Z.ResourceText.EmptyText() Then
                         AddRecordWithFlag(Z.ResourceText.ComRecordSection(), CompleteKeyPath, Z.ResourceText.EmptyText(), Z.ResourceText.EmptyText(), Z.ResourceText.TypeLibHelpEmptyMessage(), Z.ResourceText.ComRecordFlag())
                     ElseIf Removal.PathValidator.IsInvalidPath(Value) Then
@@ -459,7 +441,7 @@ Friend Class RegistryScanner2
     ''' </summary>
     Private Sub GetCLSIDTypeLib(ByVal CompleteKeyPath As String)
         Try
-            For Each SubKey As String In ReadSubKeyNames(CompleteKeyPath)
+            For Each SubKey As String In ReadSubKeyNames(Microsoft.Win32.Registry.ClassesRoot, CompleteKeyPath)
                 CheckCLSIDTypeLibValue(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                 GetCLSIDTypeLib(CompleteKeyPath & Z.ResourceText.KeySeparator() & SubKey)
                 CheckRunning()

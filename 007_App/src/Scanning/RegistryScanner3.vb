@@ -68,24 +68,6 @@ Namespace Scanning
             End Try
         End Function
 
-        Private Function ClassesKeyExists(ByVal aKeyName As String) As Boolean
-            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(aKeyName)
-                Return key IsNot Nothing
-            End Using
-        End Function
-
-        Private Function GetSubKeyNames(ByVal aRoot As RegistryKey, ByVal aKeyName As String) As String()
-            Using key As RegistryKey = aRoot.OpenSubKey(aKeyName)
-                Return key.GetSubKeyNames()
-            End Using
-        End Function
-
-        Private Function GetClassesDefaultValue(ByVal aKeyName As String) As String
-            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(aKeyName)
-                Return CStr(key.GetValue(ResourceText.EmptyText(), ResourceText.EmptyText()))
-            End Using
-        End Function
-
         ''' <summary>
         ''' Checks the values of a subkey for references to missing files
         ''' </summary>
@@ -141,7 +123,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub CheckShellSubKeysRecursive(ByVal aKeyName As String)
             Try
-                For Each strSubKey As String In GetSubKeyNames(Registry.ClassesRoot, aKeyName)
+                For Each strSubKey As String In ReadSubKeyNames(Registry.ClassesRoot, aKeyName)
                     CheckShellSubKey(aKeyName & ResourceText.KeySeparator() & strSubKey)
 
                     ' Recursion!
@@ -169,7 +151,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub CheckUserSubKeysRecursive(ByVal aKeyName As String)
             Try
-                For Each strSubKey As String In GetSubKeyNames(Registry.CurrentUser, aKeyName)
+                For Each strSubKey As String In ReadSubKeyNames(Registry.CurrentUser, aKeyName)
                     If Not mbAllDefaultOnly Then
                         Return
                     End If
@@ -202,7 +184,7 @@ Namespace Scanning
                 ' A failure here leaves strValue empty, so the rules below treat the key as having
                 ' no default value.
                 Try
-                    strValue = GetClassesDefaultValue(aKeyName)
+                    strValue = ReadClassesDefault(aKeyName)
                 Catch ex As Exception
                     ErrorReporter.LogException(ex)
                 End Try
@@ -254,7 +236,7 @@ Namespace Scanning
                     ' Check handler subkeys
                     If aKeyName.ToLower().EndsWith(ResourceText.HandlerListSuffix()) Then
                         ' It is possible to find subkeys with no default values
-                        For Each strSub As String In GetSubKeyNames(Registry.ClassesRoot, aKeyName)
+                        For Each strSub As String In ReadSubKeyNames(Registry.ClassesRoot, aKeyName)
                             ' A handler subkey may be named by the class identifier itself or
                             ' carry it in its default value; both forms are checked.
                             If strSub.StartsWith(ResourceText.ClsidOpenBrace()) AndAlso strSub.EndsWith(ResourceText.ClsidCloseBrace()) Then
@@ -265,7 +247,7 @@ Namespace Scanning
                                 ' Reuses strValue; the key's own default is not read again after
                                 ' the rules above. An empty default is recorded as a missing
                                 ' handler, a braced one only when that class is unregistered.
-                                strValue = GetClassesDefaultValue(aKeyName & ResourceText.KeySeparator() & strSub)
+                                strValue = ReadClassesDefault(aKeyName & ResourceText.KeySeparator() & strSub)
                                 If strValue = ResourceText.EmptyText() Then
                                     Me.AddRecord(ResourceText.ClassesRootCategory(), aKeyName & ResourceText.KeySeparator() & strSub, ResourceText.EmptyText(), ResourceText.EmptyText(), ResourceText.MissingHandlerReason())
                                 ElseIf strValue.StartsWith(ResourceText.ClsidOpenBrace()) AndAlso strValue.EndsWith(ResourceText.ClsidCloseBrace()) AndAlso Not ClassesKeyExists(ResourceText.ClsidKeyPrefix() & strValue) Then
@@ -324,7 +306,7 @@ Namespace Scanning
         ''' </summary>
         Private Sub CheckShellSubKeys2Rec(ByVal aKeyName As String)
             Try
-                For Each strSubKey As String In GetSubKeyNames(Registry.ClassesRoot, aKeyName)
+                For Each strSubKey As String In ReadSubKeyNames(Registry.ClassesRoot, aKeyName)
                     CheckShellSubKeys(aKeyName & ResourceText.KeySeparator() & strSubKey)
                     ' Recursion!
                     CheckShellSubKeys2Rec(aKeyName & ResourceText.KeySeparator() & strSubKey)
