@@ -29,13 +29,11 @@ Namespace Scanning
                 If key.Contains(ResourceText.ProtectedKeyMarker) Then
                     Return
                 End If
-                Dim subkey As Microsoft.Win32.RegistryKey
-                subkey = registryHive.OpenSubKey(key, False)
-                If subkey Is Nothing Then
-                    Return
-                End If
-                Dim KeyName As String
-                Try
+                Using subkey As Microsoft.Win32.RegistryKey = registryHive.OpenSubKey(key, False)
+                    If subkey Is Nothing Then
+                        Return
+                    End If
+                    Dim KeyName As String
                     For Each KeyName In subkey.GetSubKeyNames
                         Try
                             CheckKeyEmpty(registryHive, key & ResourceText.PathSeparator & KeyName)
@@ -46,9 +44,7 @@ Namespace Scanning
                             ErrorReporter.LogError(ex)
                         End Try
                     Next KeyName
-                Finally
-                    subkey.Close()
-                End Try
+                End Using
             Catch ex As ScanAbortException
                 Throw
             Catch ex As System.Exception
