@@ -142,7 +142,7 @@ public sealed class SplashForm : BaseForm
             m_running = false;
         }
 
-        m_thread.Join();
+        if (m_thread != null) m_thread.Join();
         Application.DoEvents();
         Thread.Sleep(100);
         Application.DoEvents();
