@@ -91,7 +91,7 @@ public class RegistrySettings
 		try
 		{
 			object value = userKey.GetValue(name);
-			return (string)value;
+			return (string)(value ?? defaultValue);
 		}
 		catch (Exception ex)
 		{
