@@ -23,10 +23,10 @@ Public Class BinaryRegistryWriter
 		Dim clearedData(3) As Byte
 		If Not enable Then
 			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "", markedData, RegistryValueKind.Binary)
-			RegistryHelper2.TryDeleteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "")
+			RegistryHelper2.TryDeleteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "Enabled")
 		Else
 			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "", clearedData, RegistryValueKind.Binary)
-			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "", markedData, RegistryValueKind.Binary)
+			RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo", "Enabled", markedData, RegistryValueKind.Binary)
 		End If
 	End Sub
 
