@@ -19,10 +19,10 @@ Public Class MachineFlagToggle3
 
     Public Sub SetEnabled(ByVal value As Boolean) Implements ITweak.SetEnabled
         If value Then
-            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 18),
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 18),
                 Decode("", 18), 1, RegistryValueKind.DWord)
         Else
-            RegistryHelper2.WriteValue(Registry.CurrentUser, Decode("", 18),
+            RegistryHelper2.WriteValue(Registry.LocalMachine, Decode("", 18),
                 Decode("", 18), 0, RegistryValueKind.DWord)
         End If
     End Sub
