@@ -16,8 +16,8 @@ Public Class ConfigurationNotifier : Inherits NotifyingBase
             currentId = Nothing
             currentItem = Nothing
             items = records
-            ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf Devices))
             busy = True
+            ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf Devices))
         Else
             If items IsNot Nothing AndAlso items(0).ItemKind = SetupState.Initial Then
                 SetBusy(True)
