@@ -99,6 +99,7 @@ Partial Public Class ItemStackPanel
     End Sub
 
     Public Sub RefreshEnabledState()
+        If _items Is Nothing Then Return
         If Not _active Then
             For Each _control In _items
                 _control.Collapse()
