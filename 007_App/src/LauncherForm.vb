@@ -96,7 +96,8 @@ Public Class LauncherForm
                     Continue For
                 End Try
             Next
-        Finally
+        Catch ex As InvalidOperationException
+            ' Refresh refilled the list; the thread it starts fills in the new items.
         End Try
     End Sub
 
