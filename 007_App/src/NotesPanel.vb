@@ -84,7 +84,9 @@ Public Class NotesPanel
     ''' <param name="yeni"></param>
     ''' <remarks></remarks>
     Public Sub EnqueueItem(ByVal yeni As AlertEntry)
-        Me.elements.Add(yeni)
+        SyncLock Me.elements
+            Me.elements.Add(yeni)
+        End SyncLock
         If Not Me.IsHandleCreated Then Return
         Me.Invoke(New EventCallback(AddressOf UpdateMessages))
     End Sub
