@@ -79,11 +79,11 @@ Public Class PrivacyCleaner
         surface.ReleaseHdc(hDeviceContext)
         Dim sRetStr As String
         If bReturn Then
-            Dim iLeftMostBackSlash As Integer = InStr(fullPath, "\") - 1
-            If iLeftMostBackSlash <= 0 Then
+            Dim iFirstNull As Integer = InStr(fullPath, vbNullChar) - 1
+            If iFirstNull <= 0 Then
                 sRetStr = fullPath
             Else
-                sRetStr = Left(fullPath, iLeftMostBackSlash)
+                sRetStr = Left(fullPath, iFirstNull)
             End If
         Else
             sRetStr = sOutStr
