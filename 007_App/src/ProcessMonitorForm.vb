@@ -49,6 +49,9 @@ Public Class ProcessMonitorForm
         Dim path As String
 
         processName = cmbProcess.Text
+        If lvModules.SelectedItems.Count = 0 Then
+            Exit Sub
+        End If
         name = lvModules.SelectedItems(0).SubItems(1).Text
         path = lvModules.SelectedItems(0).Text
         Dim found As Boolean = False
