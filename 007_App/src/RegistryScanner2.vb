@@ -57,7 +57,6 @@ Public Class RegistryScanner2
     End Function
 
     Private Shared Function IsUnicode(ByVal Str As String) As Boolean
-        Str = Str.ToLower()
         If Str.Contains("RU") Then Return True
         Select Case Str
             Case "S_RU" : Return True
