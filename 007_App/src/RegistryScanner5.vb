@@ -5,7 +5,7 @@ Friend Class RegistryScanner5
 
     Private hasClassValues As Boolean
     Private hasKeyValues As Boolean
-    Private hasUserValue As Boolean
+    Private hasUserValue As Boolean = True
 
     Private Shared Function ClassKeyExists(ByVal keyName As String) As Boolean
         Try

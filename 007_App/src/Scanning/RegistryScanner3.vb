@@ -27,7 +27,7 @@ Namespace Scanning
         ''' CheckUserSubKeysRecursive stops descending once it is False, and ScanRegistry resets it
         ''' to True after each default-only extension.
         ''' </summary>
-        Private mbAllDefaultOnly As Boolean
+        Private mbAllDefaultOnly As Boolean = True
         ''' <summary>
         ''' Same role as mbExtensionValueFound, but for class keys walked by CheckShellSubKeys.
         ''' </summary>
