@@ -17,11 +17,11 @@ Namespace Scanner
         End Sub
 
         ''' <summary>
-        ''' The second argument becomes the setting key and the first becomes the returned name.
+        ''' The first argument becomes the setting key, as in the other constructors, and the second the returned name.
         ''' </summary>
         Public Sub New(ByVal id As String, ByVal name As String, ByVal enabled As Boolean)
-            MyClass.New(name, enabled)
-            Me.name = id
+            MyClass.New(id, enabled)
+            Me.name = name
         End Sub
 
         Public Sub New(ByVal id As String, ByVal enabled As Boolean)
