@@ -410,7 +410,7 @@ Partial Public Class ServiceManagerForm
         Try
             controller = New System.ServiceProcess.ServiceController(ServiceList.SelectedItems(0).SubItems(4).Text)
             controller.Stop()
-            controller.WaitForStatus(ServiceControllerStatus.Stopped)
+            controller.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
         Catch ex As Exception
             MsgBox("")
         End Try
@@ -428,7 +428,7 @@ Partial Public Class ServiceManagerForm
         Try
             controller = New System.ServiceProcess.ServiceController(ServiceList.SelectedItems(0).SubItems(4).Text)
             controller.Start()
-            controller.WaitForStatus(ServiceControllerStatus.Running)
+            controller.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
         Catch ex As Exception
             MsgBox("")
         End Try
