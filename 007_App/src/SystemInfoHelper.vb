@@ -98,7 +98,7 @@ Friend Module SystemInfoHelper
 
                 ElseIf path.StartsWith(Chr(92) & Chr(63) & Chr(63) & Chr(92)) AndAlso path <> Chr(92) & Chr(63) & Chr(63) & Chr(92) Then   'Если имя файла начинается с '\??\'
                     path = path.Replace(Chr(92) & Chr(63) & Chr(63) & Chr(92), "")
-                    path = Trim(Regex.Split(path, Chr(32))(1))
+                    path = Trim(Regex.Split(path, Chr(32))(0))
 
                 ElseIf path.StartsWith(Environment.SystemDirectory.ToLower() & Chr(92)) AndAlso path <> Environment.SystemDirectory.ToLower() & Chr(92) Then
                     path = Trim(Regex.Split(path, Decode("", 10))(1))
