@@ -134,6 +134,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue <> "" Then
                         If sValue.StartsWith([Module].Decode("", 1)) AndAlso sValue.EndsWith([Module].Decode("", 1)) Then
                             If Not IsClassExists(sValue) Then
@@ -157,6 +158,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf sValue.StartsWith([Module].Decode("", 1)) AndAlso sValue.EndsWith([Module].Decode("", 1)) Then
@@ -188,6 +190,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf sValue.StartsWith([Module].Decode("", 1)) AndAlso sValue.EndsWith([Module].Decode("", 1)) Then
@@ -219,6 +222,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf sValue.StartsWith([Module].Decode("", 1)) AndAlso sValue.EndsWith([Module].Decode("", 1)) AndAlso Not IsClassExists(sValue) Then
@@ -238,6 +242,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf CommandPathResolver.IsInstalledProgram(sValue) Then
@@ -257,6 +262,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf CommandPathResolver.IsInstalledProgram(sValue) Then
@@ -276,6 +282,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf CommandPathResolver.IsInstalledProgram(sValue) Then
@@ -295,6 +302,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf sValue.StartsWith([Module].Decode("", 1)) AndAlso sValue.EndsWith([Module].Decode("", 1)) AndAlso Not IsClassExists(sValue) Then
@@ -314,6 +322,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 1), sKeyPath, "", "", [Module].Decode("", 1), [Module].Decode("", 1))
                     ElseIf sValue.StartsWith([Module].Decode("", 1)) AndAlso sValue.EndsWith([Module].Decode("", 1)) Then
@@ -354,6 +363,7 @@ Friend Class RegistryCleaner
                         ErrorLogger.Log(ex)
                     End Try
                 Next
+                rKey.Close()
             End If
         Catch ex As PanelException
             Throw
@@ -374,6 +384,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 11), sKeyPath, "", "", [Module].Decode("", 11), [Module].Decode("", 11))
                     ElseIf sValue.StartsWith([Module].Decode("", 11)) AndAlso sValue.EndsWith([Module].Decode("", 11)) Then
@@ -397,6 +408,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 11), sKeyPath, "", "", [Module].Decode("", 11), [Module].Decode("", 11))
                     ElseIf sValue.StartsWith([Module].Decode("", 11)) AndAlso sValue.EndsWith([Module].Decode("", 11)) AndAlso Not IsClassExists(sValue) Then
@@ -426,6 +438,7 @@ Friend Class RegistryCleaner
                         ScanReferenceKeys(sKeyPath & [Module].Decode("", 15) & sSubKey)
                         CheckCancelled()
                     Next
+                    rKey.Close()
                 End If
             Catch ex As PanelException
                 Throw
@@ -451,6 +464,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 3), sKeyPath, "", "", [Module].Decode("", 3), [Module].Decode("", 3))
                     Else
@@ -473,6 +487,7 @@ Friend Class RegistryCleaner
                         Return
                     End If
                     sValue = CStr(rSubKey.GetValue("", ""))
+                    rSubKey.Close()
                     If sValue = "" Then
                         AddEntry([Module].Decode("", 3), sKeyPath, "", "", [Module].Decode("", 3), [Module].Decode("", 3))
                     ElseIf CommandPathResolver.IsInstalledProgram(sValue) Then
@@ -501,6 +516,7 @@ Friend Class RegistryCleaner
                     ScanPathKeys(sKeyPath & [Module].Decode("", 9) & sSubKey)
                     CheckCancelled()
                 Next
+                rKey.Close()
             End If
         Catch ex As PanelException
             Throw
