@@ -22,6 +22,25 @@ Public Class TweakTests
     End Sub
 
     <Fact>
+    Public Sub MachineFlagToggleWritesTheMachineHiveItReads()
+        Dim tweak As IBooleanTweaker = New MachineFlagToggle3()
+        tweak.Value = True
+        Assert.Equal(1, Registry.LocalMachine.GetValue(""))
+        tweak.Value = False
+        Assert.Equal(0, Registry.LocalMachine.GetValue(""))
+    End Sub
+
+    <Fact>
+    Public Sub BinaryToggleSetsAndRemovesItsEnabledValue()
+        Dim tweak As IBooleanTweaker = New BinaryRegistryWriter()
+        Dim key As String = "Software\Microsoft\Windows\CurrentVersion\AdvertisingInfo"
+        tweak.Value = True
+        Assert.Equal(New Byte() {25, 0, 0, 0}, Registry.CurrentUser.OpenSubKey(key).GetValue("Enabled"))
+        tweak.Value = False
+        Assert.Null(Registry.CurrentUser.OpenSubKey(key).GetValue("Enabled"))
+    End Sub
+
+    <Fact>
     Public Sub IntervalSettingReadsAMissingSensitivityAsZeroAndStoresItAsText()
         Dim setting As IIntervalSelecter = New CurrentUserSettings()
         Registry.CurrentUser.CreateSubKey("Control Panel\Mouse").DeleteValue("MouseSensitivity", False)
