@@ -16,8 +16,8 @@ Public Class ClassesRegistryWriter
 	End Function
 
 	Public Function IsClassesRegistered() As Boolean
-		Dim defaultValue As String = Convert.ToString(RegistryHelper2.ReadValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection", "", Nothing))
-		Dim shellValue As String = Convert.ToString(RegistryHelper2.ReadValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection\shell", "", Nothing))
+		Dim defaultValue As String = Convert.ToString(RegistryHelper2.ReadValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection", "", Nothing))
+		Dim shellValue As String = Convert.ToString(RegistryHelper2.ReadValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection\shell", "", Nothing))
 		If defaultValue = "Connect to a wireless display" AndAlso shellValue = "connect" Then
 			Return True
 		Else
@@ -27,18 +27,18 @@ Public Class ClassesRegistryWriter
 
 	Public Sub SetClassesRegistered(ByVal enable As Boolean)
 		If Not enable Then
-			RegistryHelper2.TryDeleteSubKeyTree(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection")
-			RegistryHelper2.TryDeleteSubKeyTree(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection")
+			RegistryHelper2.TryDeleteSubKeyTree(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection")
+			RegistryHelper2.TryDeleteSubKeyTree(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection")
 		Else
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection", "", "Connect to a wireless display", RegistryValueKind.String)
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection", "ExplorerFlags", "", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection", "", "Connect to a wireless display", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection", "ExplorerFlags", "", RegistryValueKind.String)
 
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection\shell", "", "connect", RegistryValueKind.String)
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect", "MUIVerb", "Connect to a wireless display", RegistryValueKind.String)
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect", "", "command", RegistryValueKind.String)
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect\command", "CommandId", "", RegistryValueKind.String)
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect\command", "", "", RegistryValueKind.String)
-			RegistryHelper2.WriteValue(Registry.ClassesRoot, "Software\Classes\Microsoft.PPIProjection.Connection", "SW", "", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection\shell", "", "connect", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect", "MUIVerb", "Connect to a wireless display", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect", "", "command", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect\command", "CommandId", "", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection\shell\connect\command", "", "", RegistryValueKind.String)
+			RegistryHelper2.WriteValue(Registry.LocalMachine, "Software\Classes\Microsoft.PPIProjection.Connection", "SW", "", RegistryValueKind.String)
 		End If
 	End Sub
 

@@ -41,6 +41,16 @@ Public Class TweakTests
     End Sub
 
     <Fact>
+    Public Sub ClassesToggleRegistersItsVerbInTheMachineClasses()
+        Dim tweak As IBooleanTweaker = New ClassesRegistryWriter()
+        tweak.Value = True
+        Assert.Equal("connect", Registry.LocalMachine.OpenSubKey("Software\Classes\Microsoft.PPIProjection.Connection\shell").GetValue(""))
+        Assert.True(tweak.Value)
+        tweak.Value = False
+        Assert.False(tweak.Value)
+    End Sub
+
+    <Fact>
     Public Sub IntervalSettingReadsAMissingSensitivityAsZeroAndStoresItAsText()
         Dim setting As IIntervalSelecter = New CurrentUserSettings()
         Registry.CurrentUser.CreateSubKey("Control Panel\Mouse").DeleteValue("MouseSensitivity", False)
