@@ -17,7 +17,7 @@ Public Class ConfigurationNotifier : Inherits NotifyingBase
             currentItem = Nothing
             items = records
             busy = True
-            ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf Devices))
+            ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf Devices), records)
         Else
             If items IsNot Nothing AndAlso items(0).ItemKind = SetupState.Initial Then
                 SetBusy(True)
@@ -27,14 +27,16 @@ Public Class ConfigurationNotifier : Inherits NotifyingBase
     End Sub
 
     Private Sub Devices(ByVal obj As Object)
-        For Each di As ItemRecord In items
+        ' obj is this run's records: a run that a newer QueueItems replaced stops and leaves the new run's state alone.
+        For Each di As ItemRecord In DirectCast(obj, ItemRecord())
             RaiseEvent ItemProcessing(Me, New ItemEventArgs2(di))
             MyBase.ProcessItem(di.ItemName, CInt(di.ItemKind), di.Priority, di.Weight)
             RaiseEvent ItemProcessed(Me, New ItemEventArgs2(di))
-            If busy = False Then
+            If busy = False OrElse items IsNot obj Then
                 Exit For
             End If
         Next
+        If items IsNot obj Then Return
         busy = False
         currentId = Nothing
         currentItem = Nothing
