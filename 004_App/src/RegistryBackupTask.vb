@@ -26,13 +26,13 @@ Public Class RegistryBackupTask
             num_copy += 1
             copy_name = String.Concat(Me.m_filename, DateTime.Now.Year, "-", DateTime.Now.Month, "-", DateTime.Now.Day, "_", num_copy, ".REG", Me.m_programpath)
         End While
-        Shell("regedit.exe /e " + copy_name + "", AppWinStyle.NormalFocus, True, -1)
+        Shell("regedit.exe /e """ + copy_name + """", AppWinStyle.NormalFocus, True, -1)
         Threading.Thread.Sleep(1000)
         Dim finfo As New FileInfo(copy_name)
         If Not finfo.Exists OrElse finfo.Length \ 1024 \ 1024 <= 20 Then
             Throw New Exception("No regedit.exe to use")
         End If
-        Process.Start("regedit.exe", "/e " + copy_name)
+        Process.Start("regedit.exe", "/e """ + copy_name + """")
         ActivityLog.AddEntry("Backed-up registry", DateTime.Now.ToString)
     End Sub
 
