@@ -80,8 +80,9 @@ Friend Module CommandPathResolver
 
         If InStr(commandLine.ToLower, Decode("", 15)) > 0 Then
             Try
-                commandLine = GetProgramPath(commandLine)
-                If commandLine = "" Then Return Not IsInEnvironmentPath(commandLine)
+                programName = GetProgramPath(commandLine)
+                If programName = "" Then Return Not IsInEnvironmentPath(commandLine)
+                commandLine = programName
                 If Trim(Regex.Match(commandLine, ProgramNamePattern).ToString) <> "" Then Return Not PathExists(commandLine)
             Catch ex As Exception
                 ErrorLogger.a(ex)
@@ -184,8 +185,8 @@ Friend Module CommandPathResolver
         Next
 
         For Each folder As String In pathValue.Split(";"c)
-            If Not folder.EndsWith(".asf") Then
-                candidate = folder + ".asf" + fileName
+            If Not folder.EndsWith("\") Then
+                candidate = folder + "\" + fileName
             Else
                 candidate = folder + fileName
             End If

@@ -159,4 +159,20 @@ Public Class ScanPagesTests
         Assert.Equal({"path"}, found)
     End Sub
 
+    ' A program named without a folder is looked for in each folder of the path variable.
+    <Fact>
+    Public Sub ResolverFindsAProgramInAPathFolder()
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "norlaria" & Guid.NewGuid().ToString("N"))).FullName
+        File.WriteAllText(Path.Combine(folder, "tool.exe"), "")
+        Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder)
+        Try
+            Assert.True(CommandPathResolver.IsInEnvironmentPath("tool.exe"))
+            Assert.False(CommandPathResolver.IsInEnvironmentPath("gone.exe"))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class
