@@ -134,8 +134,11 @@ Implements IItemControl
     Return pControlWasChanged
   End Function
   Public Sub Restore() Implements IItemControl.Restore
-    ' This needs an item to have been checked at load time. It sets only that item back to True.
-    tmpCheckBox.Value = True
+    ' Switches off the items that are on now, then switches the item checked at load time, if any, back on.
+    For Each cb As ItemCheckBox In Checks
+      If cb.GetItem() IsNot tmpCheckBox AndAlso cb.GetItem().Value Then cb.GetItem().Value = False
+    Next
+    If tmpCheckBox IsNot Nothing Then tmpCheckBox.Value = True
   End Sub
 #End Region
 End Class
