@@ -27,9 +27,9 @@ Public NotInheritable Class GaugeControl
     End Sub
 
     Private Sub MoveT(ByVal obj As Object)
-        While RefreshOnPaint AndAlso Not IsDisposed AndAlso Me.Enabled
+        While RefreshOnPaint AndAlso Not IsDisposed
             Try
-                If IsHandleCreated Then
+                If IsHandleCreated AndAlso Me.Enabled Then
                     If Math.Abs(h - myValue) >= 0.02 Then
                         Dim ch As Integer
                         If h > myValue Then
@@ -56,7 +56,8 @@ Public NotInheritable Class GaugeControl
 
     Private Sub Refresher()
         If IsDisposed OrElse Not GetRunning() Then Return
-        Invoke(New EventCallback(AddressOf Refresh))
+        ' Posted, not waited for: StopMoving joins this thread on the UI thread.
+        BeginInvoke(New EventCallback(AddressOf Refresh))
     End Sub
 
     Public _highlightColor As Color = Color.GreenYellow
