@@ -240,6 +240,8 @@ Public Class LauncherForm
             Me.lblStatus.Caption = sentence
             ' put focus on a listview.
             Me.ItemListView.Focus()
+        Else
+            Me.FocusFlag = False
         End If
         ' Make validation.
         Me.ValidateFocus(Me.FocusFlag)
