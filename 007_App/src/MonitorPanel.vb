@@ -123,7 +123,12 @@ Partial Public Class MonitorPanel
     End Sub
 
     Private Sub Node_HandleCreated(ByVal source As Object, ByVal e As EventArgs)
-        Me.RefreshDiskInfoCallback()
+        ' A refresh may still be filling the list: a pool thread waits for it, then shows the list on the UI thread.
+        ThreadPool.QueueUserWorkItem(Sub(state)
+                                         SyncLock Me.diskMonitor
+                                             If Me.IsHandleCreated Then Me.Invoke(New EventCallback(AddressOf Me.RefreshDiskInfoCallback))
+                                         End SyncLock
+                                     End Sub)
     End Sub
 
     ''' <summary>
