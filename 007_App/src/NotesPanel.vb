@@ -231,7 +231,7 @@ Public Class NotesPanel
             End If
             SetExpanded2(False)
         Else
-            If recordEvent AndAlso currentElement Is Nothing Then
+            If Not elementsShow.Contains(currentElement) Then
                 currentElement = elementsShow(0)
             End If
             If recordEvent Then
