@@ -30,8 +30,8 @@ Public Class PagingControl
         _items.Clear()
         If items.Length > 0 Then
             _items.AddRange(items)
-            RepositionItems()
         End If
+        RepositionItems()
         Me.ResumeLayout()
 
     End Sub
