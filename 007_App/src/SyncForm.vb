@@ -340,7 +340,7 @@ Public Class SyncForm
 
         VirusScanPercent.Text = "" & state.GetDuration()
 
-        Dim percentstep100tot As Integer = CInt(Math.Truncate(CSng(state.GetPosition()) / CSng(state.GetLength()) * 100.0F))
+        Dim percentstep100tot As Integer = If(state.GetLength() = 0UL, 0, CInt(Math.Truncate(CSng(state.GetPosition()) / CSng(state.GetLength()) * 100.0F)))
         If percentstep100tot >= 100 Then
             percentstep100tot = 99
         End If

@@ -261,8 +261,8 @@ Partial Public Class ScanControl
 
 
         Me.lblElapsed.Text = Texts.ElapsedPrefix() & status.GetDuration()
-        ' Fix truncates, so position 3 of length 8 gives 37.5, shown as 37.
-        Dim zoneProgress As Integer = CInt(Fix(CSng(status.GetPosition()) / CSng(status.GetLength()) * 100.0F))
+        ' Fix truncates, so position 3 of length 8 gives 37.5, shown as 37. A zone of length 0 shows 0.
+        Dim zoneProgress As Integer = If(status.GetLength() = 0UL, 0, CInt(Fix(CSng(status.GetPosition()) / CSng(status.GetLength()) * 100.0F)))
         Me.lblZoneProgress.Text = String.Format(Texts.ZoneProgressFormat(), zoneProgress)
     End Sub
 
