@@ -393,13 +393,13 @@ Public Class ProcessMonitorForm
         End Try
         Try
             str6(0) = Decode(" ", l_len)
-            str6(1) = CStr(proc.TotalProcessorTime.Seconds) & Decode(" ", l_len)
+            str6(1) = CStr(Math.Floor(proc.TotalProcessorTime.TotalSeconds)) & Decode(" ", l_len)
             AddRow(str6, Me.lvInfo)
         Catch
         End Try
         Try
             str6(0) = Decode("  ", l_len)
-            str6(1) = CStr(proc.UserProcessorTime.Seconds) & Decode("  ", l_len)
+            str6(1) = CStr(Math.Floor(proc.UserProcessorTime.TotalSeconds)) & Decode("  ", l_len)
             AddRow(str6, Me.lvInfo)
         Catch
         End Try
