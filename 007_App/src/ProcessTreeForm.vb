@@ -133,8 +133,15 @@ Partial Public Class ProcessTreeForm
     Private Sub KillFocusedProcess(ByVal killTree As Boolean)
         Dim processName As String
         Dim target As Process
+        If Tree.FocusedNode Is Nothing Then Return
         processName = CStr(Tree.FocusedNode.GetValue(""))
-        target = Process.GetProcessById(CInt(CStr(Tree.FocusedNode.GetValue(""))))
+        Try
+            target = Process.GetProcessById(CInt(CStr(Tree.FocusedNode.GetValue(""))))
+        Catch ex As ArgumentException
+            ' The process has already exited: the same box as a kill that fails.
+            MessageBox.Show("" & processName & "", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            Return
+        End Try
         Tree.BeginUpdate()
         If Not killTree Then
             If MessageBox.Show("" & processName & "", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
