@@ -72,6 +72,7 @@ Public Class RadarControl
         [shadows] = New List(Of RadarBlip)
         rnd = New Random(DateTime.Now.Millisecond)
         AddHandler Me.SizeChanged, AddressOf RadarControl_SizeChanged
+        RadarControl_SizeChanged(Me, EventArgs.Empty)
         SweepColor = InactiveSweepColor
         RingColor = InactiveRingColor
     End Sub
@@ -105,7 +106,11 @@ Public Class RadarControl
         If Me.IsDisposed Then
             Return
         End If
-        Me.Invoke(New EventCallback(AddressOf Refresh))
+        Try
+            Me.Invoke(New EventCallback(AddressOf Refresh))
+        Catch ex As InvalidOperationException
+            ' No handle yet, or the control is being disposed: the sweep goes on, or ends with the control.
+        End Try
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
