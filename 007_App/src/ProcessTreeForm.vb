@@ -366,6 +366,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub cmdShowFiles_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
         Dim processId As Integer
+        If Tree.FocusedNode Is Nothing Then Return
         Tree.FocusedNode.SetValue("", "")
         processId = CInt(DirectCast(Tree.FocusedNode.GetValue(""), String))
         SystemInfoHelper.SetProcessPriority(processId, "")
@@ -373,6 +374,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub cmdShowThreads_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
         Dim processId As Integer
+        If Tree.FocusedNode Is Nothing Then Return
         Tree.FocusedNode.SetValue("", "")
         processId = CInt(DirectCast(Tree.FocusedNode.GetValue(""), String))
         SystemInfoHelper.SetProcessPriority(processId, "")
@@ -380,6 +382,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub cmdShowCPU_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
         Dim processId As Integer
+        If Tree.FocusedNode Is Nothing Then Return
         Tree.FocusedNode.SetValue("", "")
         processId = CInt(DirectCast(Tree.FocusedNode.GetValue(""), String))
         SystemInfoHelper.SetProcessPriority(processId, "")
@@ -387,6 +390,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub cmdShowNetWork_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
         Dim processId As Integer
+        If Tree.FocusedNode Is Nothing Then Return
         Tree.FocusedNode.SetValue("", "")
         processId = CInt(DirectCast(Tree.FocusedNode.GetValue(""), String))
         SystemInfoHelper.SetProcessPriority(processId, "")
@@ -394,6 +398,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub cmdShowMemory_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
         Dim processId As Integer
+        If Tree.FocusedNode Is Nothing Then Return
         Tree.FocusedNode.SetValue("", "")
         processId = CInt(DirectCast(Tree.FocusedNode.GetValue(""), String))
         SystemInfoHelper.SetProcessPriority(processId, "")
@@ -401,6 +406,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub cmdSetPriority_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
         Dim processId As Integer
+        If Tree.FocusedNode Is Nothing Then Return
         Tree.FocusedNode.SetValue("", "")
         processId = CInt(DirectCast(Tree.FocusedNode.GetValue(""), String))
         SystemInfoHelper.SetProcessPriority(processId, "")
