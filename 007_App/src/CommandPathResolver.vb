@@ -80,9 +80,9 @@ Friend Module CommandPathResolver
 
         If InStr(commandLine.ToLower, Decode("", 15)) > 0 Then
             Try
-                programName = GetProgramPath(commandLine)
-                If programName = "" Then Return Not IsInEnvironmentPath(commandLine)
-                commandLine = programName
+                Dim programPath As String = GetProgramPath(commandLine)
+                If programPath = "" Then Return Not IsInEnvironmentPath(commandLine)
+                commandLine = programPath
                 If Trim(Regex.Match(commandLine, ProgramNamePattern).ToString) <> "" Then Return Not PathExists(commandLine)
             Catch ex As Exception
                 ErrorLogger.a(ex)
