@@ -141,8 +141,8 @@ Public Class StartupScanner
         Dim targetPath As String
         Try
             If item.SubItems(6).Text = Decode("", 10) Then
-                CallByName(GetStartupLocation(item.SubItems(3).Text, enabled), Decode("", 10), CallType.Method, item.SubItems(0).Text, False)
                 SaveEntry(GetStartupLocation(item.SubItems(3).Text, Not enabled), item.SubItems(0).Text, item.SubItems(1).Text)
+                CallByName(GetStartupLocation(item.SubItems(3).Text, enabled), Decode("", 10), CallType.Method, item.SubItems(0).Text, False)
             Else
                 sourcePath = CStr(GetStartupLocation(item.SubItems(3).Text, enabled) & Path.DirectorySeparatorChar & item.SubItems(0).Text & Decode("", 10) & item.SubItems(6).Text)
                 targetFolder = CStr(GetStartupLocation(item.SubItems(3).Text, Not enabled))
