@@ -34,6 +34,7 @@ Friend Class RegistryCleaner
             Throw
         Catch ex As Exception
             ErrorLogger.Log(ex)
+            bSubKeyExists = True
         End Try
 
         Return bSubKeyExists
