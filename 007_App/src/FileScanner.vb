@@ -349,7 +349,7 @@ Public Class FileScanner
     ''' <returns>True if a mask matches</returns>
     Private Shared Function MatchesFileMask(ByVal filePath As String) As Boolean
         Dim flag As Boolean = False
-        If ProgramState.Options.FileMasks.Count = 0 Then
+        If ProgramState.Options.FileMasks Is Nothing OrElse ProgramState.Options.FileMasks.Count = 0 Then
             Return False
         End If
         Try
@@ -564,7 +564,7 @@ Public Class FileScanner
                 ProgramState.Options.FindEmptyFiles) Then
             Return
         End If
-        If ProgramState.Options.FileMasks Is Nothing OrElse
+        If ProgramState.Options.FileMasks IsNot Nothing AndAlso
            ProgramState.Options.FileMasks.Count > 0 OrElse
            ProgramState.Options.FindBrokenLinks OrElse
            ProgramState.Options.FindEmptyFolders OrElse
