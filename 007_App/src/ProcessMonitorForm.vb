@@ -416,7 +416,7 @@ Public Class ProcessMonitorForm
             Try
                 str(0) = CStr(_process.Threads(loop1).Id)
                 str(1) = CStr(_process.Threads(loop1).StartTime)
-                str(2) = CStr(CInt(_process.Threads(loop1).StartAddress))
+                str(2) = CStr(_process.Threads(loop1).StartAddress.ToInt64())
                 str(3) = CStr(_process.Threads(loop1).ThreadState)
 
                 AddRow(str, Me.lvThreads)
