@@ -415,9 +415,9 @@ Partial Public Class ServiceManagerForm
             MsgBox("")
         End Try
 
+        _selectedIndex = ServiceList.SelectedItems(0).Index
         oCompare = New ColumnSorter(0, ColumnSorter.SortDirection.Ascending)
         Me.ServiceList.ListViewItemSorter = oCompare
-        _selectedIndex = ServiceList.SelectedItems(0).Index
         LoadServices()
     End Sub
 
@@ -442,6 +442,7 @@ Partial Public Class ServiceManagerForm
     Private Sub ResetSort()
         Dim oCompare As New ColumnSorter(0, ColumnSorter.SortDirection.Ascending)
         Me.ServiceList.ListViewItemSorter = oCompare
+        _serviceCount = 0
         LoadServices()
     End Sub
 
@@ -456,9 +457,9 @@ Partial Public Class ServiceManagerForm
             MsgBox("")
         End Try
 
+        _selectedIndex = ServiceList.SelectedItems(0).Index
         oCompare = New ColumnSorter(0, ColumnSorter.SortDirection.Ascending)
         Me.ServiceList.ListViewItemSorter = oCompare
-        _selectedIndex = ServiceList.SelectedItems(0).Index
         LoadServices()
     End Sub
 
@@ -473,9 +474,9 @@ Partial Public Class ServiceManagerForm
             MsgBox("")
         End Try
 
+        _selectedIndex = ServiceList.SelectedItems(0).Index
         oCompare = New ColumnSorter(0, ColumnSorter.SortDirection.Ascending)
         Me.ServiceList.ListViewItemSorter = oCompare
-        _selectedIndex = ServiceList.SelectedItems(0).Index
         LoadServices()
     End Sub
 
@@ -490,9 +491,9 @@ Partial Public Class ServiceManagerForm
             MsgBox("")
         End Try
 
+        _selectedIndex = ServiceList.SelectedItems(0).Index
         oCompare = New ColumnSorter(0, ColumnSorter.SortDirection.Ascending)
         Me.ServiceList.ListViewItemSorter = oCompare
-        _selectedIndex = ServiceList.SelectedItems(0).Index
         LoadServices()
     End Sub
 
