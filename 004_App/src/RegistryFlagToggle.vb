@@ -15,6 +15,8 @@ Public Class RegistryFlagToggle
 
     Public Function IsEnabled() As Boolean Implements ITweak.IsEnabled
 
+        co = False
+        cp = False
         AreKeysAdmissibleToChildReading()
         IsExplorerNew()
 

@@ -29,6 +29,8 @@ namespace LocalMachineTweaks
 		public bool IsEnabled()
 		{
 			bool result;
+			firstKeyNonZero = false;
+			secondKeyNonZero = false;
 			// Called once for their side effect of setting firstKeyNonZero and secondKeyNonZero;
 			// the return values are ignored here and are asked for again below.
 			this.IsFirstKeyMarked();
