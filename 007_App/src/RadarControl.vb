@@ -59,6 +59,7 @@ Public Class RadarControl
     Private maxCount As Integer = 10
     Private stepA As Double = 0.05
     Private dark As Boolean = False
+    Private sweep As Integer
 
 
     ' ctors
@@ -86,7 +87,7 @@ Public Class RadarControl
     End Sub
 
     Private Sub RunClock(ByVal state As Object)
-        While (dark OrElse points.Count > 0) AndAlso Not Me.IsDisposed
+        While (dark OrElse points.Count > 0) AndAlso Not Me.IsDisposed AndAlso CInt(state) = sweep
             SyncLock points
                 angle = If(angle < 2 * Math.PI, angle + stepA, 0.0)
                 If Not (points.Count < maxCount AndAlso dark) Then
@@ -203,7 +204,8 @@ Public Class RadarControl
         End SyncLock
     End Sub
     Private Sub AddShadows()
-        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf RunClock)
+        sweep += 1
+        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf RunClock, sweep)
     End Sub
 
 End Class
