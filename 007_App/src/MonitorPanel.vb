@@ -219,7 +219,7 @@ Partial Public Class MonitorPanel
                     End If
 
                     item.PrimaryLevel = Me.diskMonitor.Reliability
-                    CheckAlerts(item, Me.diskMonitor.TemperatureCelsius)
+                    CheckAlerts(item, temperature)
                 End If
 
                 If Me.numPrevDisks <> Me.diskMonitor.HddCount Then
