@@ -65,6 +65,33 @@ Public Class ScanPagesTests
         Assert.Equal({2}, scan.Finished)
     End Sub
 
+    ' The scan page's radar, stopped and started again while its trail still fades, sweeps as fast as one started from rest.
+    <Fact>
+    Public Sub ARadarRestartedWhileFadingSweepsAtItsOwnPace()
+        Using form As New Form(), radar As New RadarControl() With {.Size = New System.Drawing.Size(80, 80)}
+            form.Controls.Add(radar)
+            form.Show()
+            Dim paints = 0
+            AddHandler radar.Paint, Sub(s, e) paints += 1
+            Dim paintsInASecond = Function() As Integer
+                                      paints = 0
+                                      Dim until = DateTime.Now.AddSeconds(1)
+                                      While DateTime.Now < until
+                                          Application.DoEvents()
+                                          Thread.Sleep(1)
+                                      End While
+                                      Return paints
+                                  End Function
+            radar.SetRunning = True
+            Dim fromRest = paintsInASecond()
+            radar.SetRunning = False
+            radar.SetRunning = True
+            Dim restarted = paintsInASecond()
+            radar.SetRunning = False
+            Assert.True(restarted < fromRest * 1.5, $"{restarted} repaints after the restart, {fromRest} from rest")
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RegistryScanFindsAnOrphanedValueAndTheCleanupDeletesIt()
         Registry.CurrentUser.SetValue("ScanOrphan", "/no/such/dir/orphan.exe")
